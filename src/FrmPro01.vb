@@ -61,6 +61,7 @@ Public Class FrmPro01
             If frmPsPs.Status = False Then
                 Call ClassDatabase.DisConnectAll()      'データベース切断
                 Application.Exit()
+                Exit Sub
             End If
         Else
             ' With login off, the logout button is blank and disabled. The maintenance buttons
@@ -115,6 +116,7 @@ Public Class FrmPro01
             Application.Exit()
             Exit Sub
         End If
+        Status = True
     End Sub
 
     Private Sub BtnFnc09_Click(sender As Object, e As EventArgs) Handles BtnFnc09.Click

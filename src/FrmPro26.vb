@@ -196,7 +196,7 @@ Public Class FrmPro26
                 "Excel File (*.Xlsx)|*.Xlsx|Excel File (*.Xls)|*.Xls|すべてのファイル|*.*"
             SaveFileDialog1.InitialDirectory = strDisktopPathName
             If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
-                Rtn = MdlCommon.XlsFileMake(GridDT, SaveFileDialog1.FileName, 0)
+                MdlCommon.XlsFileMake(GridDT, SaveFileDialog1.FileName, 0)
             End If
             SaveFileDialog1.Dispose()
         Else
@@ -208,7 +208,7 @@ Public Class FrmPro26
                 "Csv File (*.Csv;*.Txt)|*.Csv;*.Txt|すべてのファイル|*.*"
             SaveFileDialog1.InitialDirectory = strDisktopPathName
             If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
-                Rtn = MdlCommon.CsvFileMake(GridDT, SaveFileDialog1.FileName, 0)
+                MdlCommon.CsvFileMake(GridDT, SaveFileDialog1.FileName, 0)
             End If
             SaveFileDialog1.Dispose()
         End If
@@ -385,7 +385,7 @@ Public Class FrmPro26
 
         If GridDT IsNot Nothing Then
             DataGridView1.DataSource = GridDT
-            DataGridView1.Columns(0).HeaderText = "物品CD" & vbIdeographicSpace
+            DataGridView1.Columns(0).HeaderText = "物品CD" & "　"
 
             ' Columns 2 to 7 are the numeric ones, from 回転率 to 平均在庫数. The code, name and unit
             ' columns stay left-aligned.

@@ -363,7 +363,7 @@ Public Class FrmPro27
             ' プリンタを初期化し、印刷を開始します。
             ' 戻り値に０以外が返ってきたときは、エラーです。
             '-------------------------------------------------------------------------------
-            iRtn = cCoPrint.iPrintStart(hPrt, sPrinterName, , "CoReports Document")
+            iRtn = cCoPrint.iPrintStart(hPrt, sPrinterName, "", "CoReports Document")
             ' A non-zero value from iPrintStart or iPrintEnd is an error and ends in the Catch.
             If iRtn <> 0 Then Throw New ApplicationException("Print Start Error. (" & iRtn.ToString() & ")")
 

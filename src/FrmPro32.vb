@@ -119,7 +119,7 @@ Public Class FrmPro32
         ' And binds before Or, so this reads as (printable and below "-") or above "9" or "/".
         ' Digits, "-", "." and control keys such as Backspace get through. For example, "1" passes
         ' while "a" and "+" beep.
-        If e.KeyChar >= ControlChars.Space And e.KeyChar < "-"c Or e.KeyChar > "9"c Or e.KeyChar = "/"c Then
+        If e.KeyChar >= " "c And e.KeyChar < "-"c Or e.KeyChar > "9"c Or e.KeyChar = "/"c Then
             Call Beep()
             e.Handled = True
         End If

@@ -19,7 +19,7 @@ Partial Public Class FrmPro97
         Cmd = "DELETE Temp物品" & String.Format("{0:D3}", gTerminalNo)
         ' The staging table is per terminal, named with the terminal number padded to three
         ' digits: terminal 7 gives "Temp物品007".
-        If (QueryDbByCmdExecute(Cmd) < 0) Then
+        If (CDbCtrl.QueryDbByCmdExecute(Cmd) < 0) Then
             MsgBox("入力用テーブル削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Return False
         End If
@@ -76,7 +76,7 @@ Partial Public Class FrmPro97
         If (DtbGrid IsNot Nothing) Then
             DtbGrid = Nothing
         End If
-        DtbGrid = SelectDbByCmdArray(Cmd)
+        DtbGrid = CDbCtrl.SelectDbByCmdArray(Cmd)
         If DtbGrid.Count <> 0 Then
             ' Collection indexes start at 1.
             TanaKbn = CInt(DtbGrid(1).Item("棚番区分"))
@@ -285,7 +285,7 @@ Partial Public Class FrmPro97
                 If (DtbGrid IsNot Nothing) Then
                     DtbGrid = Nothing
                 End If
-                DtbGrid = SelectDbByCmdArray(Cmd)
+                DtbGrid = CDbCtrl.SelectDbByCmdArray(Cmd)
                 If (DtbGrid.Count = 0) Then
                     ErrMsg = "異常:「棚番CD」マスタ未登録"
                 End If
@@ -300,7 +300,7 @@ Partial Public Class FrmPro97
                 If (DtbGrid IsNot Nothing) Then
                     DtbGrid = Nothing
                 End If
-                DtbGrid = SelectDbByCmdArray(Cmd)
+                DtbGrid = CDbCtrl.SelectDbByCmdArray(Cmd)
                 If (DtbGrid.Count = 0) Then
                     ErrMsg = "異常:「仕入先CD」マスタ未登録"
                 End If
@@ -336,7 +336,7 @@ Partial Public Class FrmPro97
             Cmd = Cmd & Trim(ErrMsg) & "' )"
             ' On a failed insert, rows inserted so far stay in the staging table, and Excel is
             ' closed before returning.
-            If (QueryDbByCmdExecute(Cmd)) < 0 Then
+            If (CDbCtrl.QueryDbByCmdExecute(Cmd)) < 0 Then
                 MsgBox("入力用テーブル登録でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
                 '' Excel終了処理
                 Wbk.Close()

@@ -10,14 +10,6 @@ Imports System.Text.RegularExpressions
 ''' </summary>
 Module MdlCommon
 
-    '----- INIファイルAPIライブラリ宣言 -----
-    Public Declare Unicode Function GetPrivateProfileString Lib "KERNEL32.DLL" Alias "GetPrivateProfileString" (ByVal lpAppName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As System.Text.StringBuilder, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
-    ''' <summary>
-    ''' Declare Unicode marshals strings as UTF-16 and binds to the W entry points of both INI
-    ''' functions.
-    ''' </summary>
-    Public Declare Unicode Function WritePrivateProfileString Lib "KERNEL32.DLL" Alias "WritePrivateProfileString" (ByVal lpAppName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
-
     'アルファベットの文字数
     Private Const NoAC As Integer = 26
 
@@ -248,9 +240,9 @@ Module MdlCommon
         ' empty table.
         ResultList = clsDB.SelectDbByCmdArray(SqlString)
         If ResultList Is Nothing Then
-            If False And (strDBServerName.ToUpper = "(LOCAL)\TANABAN7") Or _
+            If False And ((strDBServerName.ToUpper = "(LOCAL)\TANABAN7") Or _
                 (strDBServerName.ToUpper = "(LOCAL)\TANABAN8") Or _
-                (strDBServerName.ToUpper = "(LOCAL)\TANABAN10") Then
+                (strDBServerName.ToUpper = "(LOCAL)\TANABAN10")) Then
 
                 If (MsgBox("表領域およびユーザーが存在しない可能性があります。" & CRLF2 &
                            "表領域およびユーザーを作成しますか？", MsgBoxStyle.Exclamation +

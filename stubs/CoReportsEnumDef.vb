@@ -1,3 +1,4 @@
+' Stand-in for the report component's enumerations (CoReports).
 Namespace CoReports
 ''' <summary>
 ''' Members left without a value count on from 0.

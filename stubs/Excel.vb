@@ -1,3 +1,4 @@
+' Stand-in for Microsoft Excel, made by CreateObject("Excel.Application").
 Option Strict On
 Option Explicit On
 Namespace Excel

@@ -1,3 +1,4 @@
+' Stand-in for the report component's core enumerations (CoReportsCore).
 Namespace CoReportsCore
 ''' <summary>
 ''' corOrientHorizontal is 1 because it follows 0.

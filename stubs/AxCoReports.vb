@@ -1,3 +1,4 @@
+' Stand-in for the report component's ActiveX draw control (AxCoReports); printing stops at the trial message before it is reached.
 Option Strict On
 Option Explicit On
 Namespace AxCoReports

@@ -1,3 +1,4 @@
+' Stand-in for the report component's form objects (CoReports); printing stops at the trial message before they are reached.
 Option Strict On
 Option Explicit On
 Namespace CoReports
