@@ -168,6 +168,14 @@ Public Module Dialogs
         f.Close()
     End Sub
 
+    ''' <summary>An answer for the next Open or Save file dialog: types the path and confirms.</summary>
+    Public Function FileDialog(fullPath As String) As Action(Of Form)
+        Return Sub(f As Form)
+                   AllControls(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = fullPath
+                   ClickButton(f, {"Save", "Open"})
+               End Sub
+    End Function
+
     Public Function AllControls(parent As Control) As IEnumerable(Of Control)
         Dim list As New List(Of Control)
         For Each c As Control In parent.Controls
