@@ -119,7 +119,7 @@ Public Class FrmPro09
         End If
     End Sub
 
-    Private Sub DataGridView1_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub DataGridView1_KeyDown(sender As Object, e As KeyEventArgs) Handles DataGridView1.KeyDown
         If e.KeyCode = Keys.Enter Then
             e.Handled = True
         End If
@@ -128,7 +128,7 @@ Public Class FrmPro09
     ''' <summary>
     ''' Draws 1-based row numbers right-aligned in the row header, 2 pixels inside the cell.
     ''' </summary>
-    Private Sub DataGridView1_CellPainting(sender As Object, e As DataGridViewCellPaintingEventArgs)
+    Private Sub DataGridView1_CellPainting(sender As Object, e As DataGridViewCellPaintingEventArgs) Handles DataGridView1.CellPainting
         If e.ColumnIndex < 0 And e.RowIndex >= 0 Then
             '背景などを描画する
             e.Paint(e.ClipBounds, DataGridViewPaintParts.All)

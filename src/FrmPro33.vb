@@ -225,8 +225,7 @@ Public Class FrmPro33
     Private Sub BtnFnc06_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnFnc06.Click
         Dim strSql As String                             'SQL文
         Dim dlgret As DialogResult = Nothing             'MsgBox用
-        ' This local Collection hides the form's GridDT field, so the table bound to the grid is
-        ' not touched here.
+        ' The check runs on a ClassDbCtrl of its own: the grid's table lives in CDbCtrl's DataSet.
         Dim GridDT As Collection = Nothing               'データベース検索結果用
 
         strSql = _
@@ -234,7 +233,7 @@ Public Class FrmPro33
                 "FROM 在庫マスタ " & _
                 "WHERE 棚番コード = '" & Replace(Trim(TextBox1.Text), "'", "''") & "' AND 在庫数 <> 0"
 
-        GridDT = CDbCtrl.SelectDbByCmdArray(strSql)
+        GridDT = New ClassDbCtrl().SelectDbByCmdArray(strSql)
 
         '在庫が存在する場合
         If GridDT.Count <> 0 Then

@@ -478,6 +478,7 @@ Public Class FrmPro34
         ComboBox7.SelectedIndex = 0
         ComboBox8.SelectedIndex = 0
         ComboBox9.SelectedIndex = 0
+        ComboBox9.Enabled = True
         Label98.Text = ""
         Label99.Text = ""
 

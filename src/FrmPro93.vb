@@ -256,6 +256,7 @@ Public Class FrmPro93
             .JisSeq = CInt(DataGridView1.CurrentRow.Cells(24).Value)
             .TermNo = CInt(DataGridView1.CurrentRow.Cells(25).Value)
         End With
+        cSelectListJis = New Collection
         NewSub.ShowDialog()
 
         If cSelectListJis.Count <> 0 Then

@@ -443,6 +443,19 @@ Public Class FrmPro99
             Exit Sub
         End If
 
+        SQLStr = "SELECT 物品コード, 在庫数 FROM View在庫数 ORDER BY 物品コード"
+        If ColData IsNot Nothing Then
+            ColData = Nothing
+        End If
+        ColData = CDbCtrl.SelectDbByCmdArray(SQLStr)
+
+        ' The demo limit is checked before anything is deleted, counting the rows the new snapshot
+        ' adds less the mode-99 rows it replaces.
+        Dim OldData As Collection = CDbPost.SelectDbByCmdArray("SELECT COUNT(*) CNT FROM 実績データ WHERE 処理モード = 99")
+        If ColData.Count <> 0 AndAlso MdlCommon.CheckDemoLimit("実績データ", ColData.Count - CInt(OldData(1).Item("CNT"))) = False Then
+            Exit Sub
+        End If
+
         ' All earlier mode-99 rows are removed before the new snapshot is written. Every row
         ' written below carries gInvDate, so only one close date remains.
         SQLStr = "DELETE FROM 実績データ WHERE 処理モード = 99"
@@ -452,19 +465,9 @@ Public Class FrmPro99
             Exit Sub
         End If
 
-        SQLStr = "SELECT 物品コード, 在庫数 FROM View在庫数 ORDER BY 物品コード"
-        If ColData IsNot Nothing Then
-            ColData = Nothing
-        End If
-        ColData = CDbCtrl.SelectDbByCmdArray(SQLStr)
         If ColData.Count <> 0 Then
 
             Dim ResultCount As Integer = 0
-
-            ' The demo limit is checked against the full row count before any insert is made.
-            If MdlCommon.CheckDemoLimit("実績データ", ColData.Count) = False Then
-                Exit Sub
-            End If
 
             For Each RowData As Collection In ColData
                 ' 実績順序 runs 1 to n in item-code order within this snapshot.

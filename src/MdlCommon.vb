@@ -1321,14 +1321,13 @@ NoPut2:
         ElseIf strText = "" Then
             Return ""
         End If
-        ' Start is a 0-based byte offset. Encoding.Default is the system ANSI code page in .NET
-        ' Framework, so offsets line up with Shift_JIS only where that is the system code page.
+        ' Start is a 0-based Shift_JIS byte offset, as chkLength and getStrCut count.
         Try
             'バイト数の確認
-            Dim sourceByte As Byte() = System.Text.Encoding.Default.GetBytes(strText)
+            Dim sourceByte As Byte() = System.Text.Encoding.GetEncoding("Shift_JIS").GetBytes(strText)
 
             'バイト数に変換した部分を切り出すのが目的
-            Dim substringByte As String = System.Text.Encoding.Default.GetString(sourceByte, Start, Length)
+            Dim substringByte As String = System.Text.Encoding.GetEncoding("Shift_JIS").GetString(sourceByte, Start, Length)
 
             ' The piece is passed through getStrCut so the result is padded or cut to Length
             ' Shift_JIS bytes.

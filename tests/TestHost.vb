@@ -214,6 +214,7 @@ Public Module TestEnv
         ClassDatabase.ConnectAll(1)
         MdlCommon.CreateTable()
         MdlCommon.InsertTable()
+        MdlCommon.CreateView()
         Dim sysData As Microsoft.VisualBasic.Collection = Nothing
         MdlCommon.getSysDataInfo(sysData)
         Return RunDir

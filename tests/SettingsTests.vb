@@ -1,0 +1,24 @@
+Public Class SettingsTests
+
+    <Fact>
+    Public Sub StockCloseRefusedAtTrialCapKeepsEarlierSnapshot()
+        Ui.Run(Sub()
+                   TestEnv.NewRun()
+                   Db.Exec("INSERT INTO 物品マスタ (物品コード, 物品名, 管理区分, 在庫数) VALUES ('P001', 'A', 0, 3), ('P002', 'B', 0, 4)",
+                           "INSERT INTO 在庫マスタ (物品コード, 棚番コード, ロット番号, 在庫数) VALUES ('P001', 'L01', '', 3), ('P002', 'L01', '', 4)")
+                   ' One earlier snapshot row and 99 others: 100 rows, the cap.
+                   Db.Exec("INSERT INTO 実績データ (実績日付, 実績時刻, 実績順序, 端末番号, 処理日付, 処理モード, 物品コード, 入庫数) VALUES ('2026/11/30', '10:00:00', 1, 1, '2026/11/30', 99, 'P001', 3)")
+                   For i As Integer = 1 To 99
+                       Db.Exec("INSERT INTO 実績データ (実績日付, 実績時刻, 実績順序, 端末番号, 処理日付, 処理モード, 物品コード, 入庫数, 出庫数, 返却数) VALUES ('2026/12/01', '10:00:00', " & i & ", 1, '2026/12/01', 1, 'P001', 1, 0, 0)")
+                   Next
+                   Dim f As FrmPro99 = Ui.Open(Of FrmPro99)()
+                   Dialogs.Answer(Sub(w As FrmWin08) w.BtnFnc01.PerformClick(), "Yes")
+                   f.BtnFnc07.PerformClick()
+                   Ui.Pump(200)
+                   Assert.StartsWith("試用版では実績データは100件までです。", Dialogs.LastMessage)
+                   Assert.Equal(100L, Db.Scalar("SELECT COUNT(*) FROM 実績データ"))
+                   Assert.Equal("2026/11/30", Db.Scalar("SELECT 実績日付 FROM 実績データ WHERE 処理モード = 99"))
+               End Sub)
+    End Sub
+
+End Class
