@@ -148,7 +148,8 @@ Public Module Dialogs
                 If Not handler.Method.GetParameters()(0).ParameterType.IsInstanceOfType(f) Then Continue For
                 Seen.Add(f)
                 Answers.RemoveAt(0)
-                handler.DynamicInvoke(f)
+                ' Run after this Tick returns, so that dialogs the handler opens get answered too.
+                f.BeginInvoke(New Action(Sub() handler.DynamicInvoke(f)))
                 Exit For
             End If
         Next
