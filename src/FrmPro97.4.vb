@@ -16,7 +16,7 @@ Partial Public Class FrmPro97
         ''------------------------------------------------------------
         '' 入力用テーブル削除
         ''------------------------------------------------------------
-        Cmd = "DELETE Temp物品" & String.Format("{0:D3}", gTerminalNo)
+        Cmd = "DELETE FROM Temp物品" & String.Format("{0:D3}", gTerminalNo)
         ' The staging table is per terminal, named with the terminal number padded to three
         ' digits: terminal 7 gives "Temp物品007".
         If (CDbCtrl.QueryDbByCmdExecute(Cmd) < 0) Then

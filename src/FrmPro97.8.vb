@@ -25,7 +25,7 @@ Partial Public Class FrmPro97
         Dim Yuko9 As Integer
 
         '入力用テーブル初期化
-        CmdString = "DELETE Temp担当者" & String.Format("{0:D3}", gTerminalNo)
+        CmdString = "DELETE FROM Temp担当者" & String.Format("{0:D3}", gTerminalNo)
         '入力用テーブルを削除
         If CDbCtrl.QueryDbByCmdExecute(CmdString) < 0 Then
             ' The table name carries the terminal number padded to three digits, so terminal 7

@@ -1049,20 +1049,8 @@ NoPut1:
         ' One assignment fills the whole block, far fewer COM calls than writing cell by cell.
         xlRange.Value = PutDataT
 
-        If Not xlRange Is Nothing Then
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(xlRange)
-            xlRange = Nothing
-        End If
         Call MRComObject(Of Object)(xlRange)
-        If Not xlCellStart Is Nothing Then
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(xlCellStart)
-            xlCellStart = Nothing
-        End If
         Call MRComObject(Of Object)(xlCellStart)
-        If Not xlCellEnd Is Nothing Then
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(xlCellEnd)
-            xlCellEnd = Nothing
-        End If
         Call MRComObject(Of Object)(xlCellEnd)
 
         '列幅設定
@@ -1072,10 +1060,6 @@ NoPut1:
             If Not DataTbl.Columns(j - 1).DataType.ToString = "System.String" Then
                 xlRange = xlSheet.Range(ColumnName(j) & "1:" & ColumnName(j) & CStr(DataTbl.Rows.Count + 1))
                 xlRange.HorizontalAlignment = -4152 '右寄せ
-                If Not xlRange Is Nothing Then
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(xlRange)
-                    xlRange = Nothing
-                End If
                 Call MRComObject(Of Object)(xlRange)
             End If
 
