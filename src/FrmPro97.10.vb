@@ -50,6 +50,10 @@ Partial Public Class FrmPro97
             MsgBox("指定されたファイルが存在しませんでした。" & vbCrLf & vbCrLf & "もう一度確認して下さい。", MsgBoxStyle.Exclamation, "警告")
             Return False
         End If
+        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp仕入先" & String.Format("{0:D3}", gTerminalNo)) < 0 Then
+            MsgBox("入力用テーブル削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
+            Return False
+        End If
 
         ' ファイルの読込み
         Dim Csvdata As New Microsoft.VisualBasic.FileIO.TextFieldParser(CsvFileName, System.Text.Encoding.GetEncoding("Shift_Jis")) With {
@@ -233,7 +237,7 @@ Partial Public Class FrmPro97
         Dim wErrData As Boolean = False
 
         '故に入力用テーブル内容全件削除
-        SQL = "DELETE Temp出荷先" & String.Format("{0:D3}", gTerminalNo)
+        SQL = "DELETE FROM Temp出荷先" & String.Format("{0:D3}", gTerminalNo)
         ' Empties this terminal's Temp出荷先 table first, so the list shows only rows from this
         ' workbook. A failure here stops before Excel is started.
         Ret = CDbCtrl.QueryDbByCmdExecute(SQL)
@@ -443,10 +447,13 @@ ExcelImport_End:
         Dim wErrData As Boolean = False
         Dim wRecCount As Integer = 0
 
-        ' Same steps as CsvImportSii, writing to Temp出荷先 with the 出荷先 labels. This function does
-        ' not empty the work table, so its rows are added to whatever the table already holds.
+        ' Same steps as CsvImportSii, writing to Temp出荷先 with the 出荷先 labels.
         If System.IO.File.Exists(CsvFileName) = False Then
             MsgBox("指定されたファイルが存在しませんでした。" & vbCrLf & vbCrLf & "もう一度確認して下さい。", MsgBoxStyle.Exclamation, "警告")
+            Return False
+        End If
+        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp出荷先" & String.Format("{0:D3}", gTerminalNo)) < 0 Then
+            MsgBox("入力用テーブル削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Return False
         End If
 

@@ -154,6 +154,10 @@ Partial Public Class FrmPro97
                    "もう一度確認して下さい。", vbOKOnly + vbExclamation, "警告")
             Return False
         End If
+        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Tempカテゴリ" & String.Format("{0:D3}", gTerminalNo)) < 0 Then
+            MsgBox("入力用テーブル削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
+            Return False
+        End If
 
         ' The file is decoded as Shift_JIS, so non-ASCII text from a file saved in another
         ' encoding is misread.

@@ -48,6 +48,10 @@ Partial Public Class FrmPro97
             MsgBox("指定されたファイルが存在しませんでした。" & vbCrLf & vbCrLf & "もう一度確認して下さい。", MsgBoxStyle.Exclamation, "警告")
             Return False
         End If
+        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp物品" & String.Format("{0:D3}", gTerminalNo)) < 0 Then
+            MsgBox("入力用テーブル削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
+            Return False
+        End If
 
         'Create a TextFieldParser Object
         Dim MyReader As New TextFieldParser(CsvFileName, System.Text.Encoding.GetEncoding("Shift_Jis"))

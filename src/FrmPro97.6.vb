@@ -12,7 +12,7 @@ Partial Public Class FrmPro97
         Dim ResultList As Collection = Nothing
         ' Clears this terminal's staging table before the import. The suffix is the terminal
         ' number padded to three digits, so terminal 7 uses Temp在庫007.
-        Dim sCmd As String = "DELETE Temp在庫" & String.Format("{0:D3}", gTerminalNo)
+        Dim sCmd As String = "DELETE FROM Temp在庫" & String.Format("{0:D3}", gTerminalNo)
         ' A negative result from QueryDbByCmdExecute is treated as failure here and after each
         ' insert.
         If CDbCtrl.QueryDbByCmdExecute(sCmd) < 0 Then
@@ -247,6 +247,10 @@ Partial Public Class FrmPro97
         Dim result As Boolean = IO.File.Exists(CsvFileName)
         If result = False Then
             MsgBox("指定されたファイルが存在しませんでした。" & vbCrLf & vbCrLf & "もう一度確認して下さい。", MsgBoxStyle.Exclamation, "警告")
+            Return False
+        End If
+        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp在庫" & String.Format("{0:D3}", gTerminalNo)) < 0 Then
+            MsgBox("入力用テーブル削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Return False
         End If
         ' The CSV is read as Shift_JIS with comma delimiters; quoted fields are handled by

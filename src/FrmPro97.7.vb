@@ -27,7 +27,7 @@ Partial Public Class FrmPro97
         '前処理
         '-----------------------------------------------------------------------
         '入力用テーブルクリア
-        Sql = "DELETE Temp棚番" & String.Format("{0:D3}", gTerminalNo)
+        Sql = "DELETE FROM Temp棚番" & String.Format("{0:D3}", gTerminalNo)
 
         If CDbCtrl.QueryDbByCmdExecute(Sql) < 0 Then
             MsgBox("入力用テーブル削除でエラーが発生しました。", vbCritical + vbOKOnly, "異常")
@@ -200,6 +200,10 @@ Partial Public Class FrmPro97
             MsgBox("指定されたファイルが存在しませんでした。" & vbCrLf & vbCrLf & _
                    "もう一度確認して下さい。", vbExclamation + vbOKOnly, "警告")
             Return (False)
+        End If
+        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp棚番" & String.Format("{0:D3}", gTerminalNo)) < 0 Then
+            MsgBox("入力用テーブル削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
+            Return False
         End If
 
         '-----------------------------------------------------------------------

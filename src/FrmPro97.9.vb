@@ -18,7 +18,7 @@ Partial Public Class FrmPro97
     ''-----------------------------------------
     Private Function CsvImportSya(ByVal CsvFileName As String) As Boolean
 
-        ' Rows are added to Temp担当者NNN without clearing it first. A row with faulty fields is
+        ' Temp担当者NNN is cleared first, then rows are added. A row with faulty fields is
         ' still inserted, and its error text goes into Excel取込. Only a missing file or a database
         ' failure returns False.
         Dim SqlStr As String
@@ -36,6 +36,10 @@ Partial Public Class FrmPro97
             MsgBox("指定されたファイルが存在しませんでした。" & vbCrLf & vbCrLf & _
                    "もう一度確認して下さい。", MsgBoxStyle.Exclamation, "警告")
             Return (False)
+        End If
+        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp担当者" & String.Format("{0:D3}", gTerminalNo)) < 0 Then
+            MsgBox("入力用テーブル削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
+            Return False
         End If
 
         ''ＣＳＶファイルインポート
@@ -336,7 +340,7 @@ Partial Public Class FrmPro97
         Dim wOnOff As Boolean
 
         ''取り込み用テーブル(Temp仕入先)をクリアする
-        SqlStr = "DELETE Temp仕入先" & String.Format("{0:D3}", gTerminalNo)
+        SqlStr = "DELETE FROM Temp仕入先" & String.Format("{0:D3}", gTerminalNo)
         If CDbCtrl.QueryDbByCmdExecute(SqlStr) < 0 Then
             MsgBox("入力用テーブル削除でエラーが発生しました。", vbCritical + vbOKOnly, "異常")
             Return (False)
