@@ -97,7 +97,7 @@ Public Class Workbook
         End Using
     End Sub
 
-    Public Sub Close(Optional SaveChanges As Object = Nothing)
+    Public Sub Close()
         Owner.Books.Remove(Me)
     End Sub
 
