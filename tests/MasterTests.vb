@@ -54,4 +54,83 @@ Public Class MasterTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub StockDataAddsAShelfRowAndRefusesTheSameShelfAgain()
+        Ui.Run(Sub()
+                   TestEnv.NewRun()
+                   Db.Exec("INSERT INTO 棚番マスタ (棚番コード, 棚番名) VALUES ('A-01', '棚A')",
+                           "INSERT INTO 物品マスタ (物品コード, 物品名, 管理区分, 在庫数) VALUES ('P001', 'ボルト', 0, 0)")
+                   Dim f As FrmPro32 = Ui.Open(Of FrmPro32)()
+                   Ui.Enter(f.TextBox1, "P001")
+                   f.BtnFnc03.PerformClick()
+                   f.TextBox6.Text = "A-01"
+                   f.TextBox11.Text = "10"
+                   Dialogs.Answer("Yes")
+                   f.BtnFnc01.PerformClick()
+                   Assert.Equal(10L, CLng(Db.Scalar("SELECT 在庫数 FROM 在庫マスタ WHERE 物品コード = 'P001' AND 棚番コード = 'A-01'")))
+                   Assert.Equal(10L, CLng(Db.Scalar("SELECT 在庫数 FROM 物品マスタ WHERE 物品コード = 'P001'")))
+                   f.BtnFnc03.PerformClick()
+                   f.TextBox6.Text = "A-01"
+                   f.TextBox11.Text = "5"
+                   f.BtnFnc01.PerformClick()
+                   Assert.Equal("指定された棚番には既に登録済みです。", Dialogs.LastMessage)
+                   Assert.Equal(1L, Db.Scalar("SELECT COUNT(*) FROM 在庫マスタ"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SupplierAndDestinationMastersRegisterReadBackAndDelete()
+        Ui.Run(Sub()
+                   TestEnv.NewRun()
+                   Dim s As FrmPro35 = Ui.Open(Of FrmPro35)()
+                   Ui.Enter(s.TextBox1, "S01")
+                   s.TextBox2.Text = "テスト商事"
+                   Dialogs.Answer("Yes")
+                   s.BtnFnc01.PerformClick()
+                   Ui.Enter(s.TextBox1, "S01")
+                   Assert.Equal("テスト商事", s.TextBox2.Text)
+                   Assert.True(s.BtnFnc06.Enabled)
+                   Dialogs.Answer("Yes")
+                   s.BtnFnc06.PerformClick()
+                   Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM 仕入先マスタ"))
+                   s.Dispose()
+
+                   Dim t As FrmPro36 = Ui.Open(Of FrmPro36)()
+                   Ui.Enter(t.TextBox1, "T01")
+                   t.TextBox2.Text = "東京倉庫"
+                   Dialogs.Answer("Yes")
+                   t.BtnFnc01.PerformClick()
+                   Ui.Enter(t.TextBox1, "T01")
+                   Assert.Equal("東京倉庫", t.TextBox2.Text)
+                   Dialogs.Answer("Yes")
+                   t.BtnFnc06.PerformClick()
+                   Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM 出荷先マスタ"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BulkMasterDeleteRefusesItemsWithStockAndKeepsStaff99999()
+        Ui.Run(Sub()
+                   TestEnv.NewRun()
+                   Db.Exec("INSERT INTO 物品マスタ (物品コード, 物品名, 管理区分, 在庫数) VALUES ('P001', 'ボルト', 0, 5)",
+                           "INSERT INTO 在庫マスタ (物品コード, 棚番コード, ロット番号, 在庫数) VALUES ('P001', 'A-01', '', 5)",
+                           "INSERT INTO 担当者マスタ (担当者コード, 担当者名) VALUES ('00001', '山田')",
+                           "INSERT INTO 実績データ (実績日付, 実績時刻, 実績順序, 端末番号, 処理日付, 処理モード, 物品コード, 入庫数) VALUES ('2026/11/30', '10:00:00', 1, 1, '2026/11/30', 99, 'P001', 5)")
+                   Dim f As FrmPro96 = Ui.Open(Of FrmPro96)()
+                   f.CheckBox1.Checked = True
+                   f.BtnFnc01.PerformClick()
+                   Assert.Equal("物品マスタに関連する在庫が存在するため削除できません。", Dialogs.LastMessage)
+                   Assert.Equal(1L, Db.Scalar("SELECT COUNT(*) FROM 物品マスタ"))
+                   f.CheckBox2.Checked = True
+                   f.CheckBox4.Checked = True
+                   f.CheckBox7.Checked = True
+                   Dialogs.Answer("Yes")
+                   f.BtnFnc01.PerformClick()
+                   Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM 物品マスタ"))
+                   Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM 在庫マスタ"))
+                   Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM 実績データ WHERE 処理モード = 99"))
+                   Assert.Equal("99999", Db.Scalar("SELECT 担当者コード FROM 担当者マスタ"))
+               End Sub)
+    End Sub
+
 End Class

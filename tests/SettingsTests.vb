@@ -21,4 +21,25 @@ Public Class SettingsTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub TerminalNumberIsSavedAndStockCloseSnapshotsEachItem()
+        Ui.Run(Sub()
+                   TestEnv.NewRun()
+                   Db.Exec("INSERT INTO 物品マスタ (物品コード, 物品名, 管理区分, 在庫数) VALUES ('P001', 'A', 0, 3), ('P002', 'B', 0, 0)",
+                           "INSERT INTO 在庫マスタ (物品コード, 棚番コード, ロット番号, 在庫数) VALUES ('P001', 'L01', '', 3)")
+                   Dim f As FrmPro99 = Ui.Open(Of FrmPro99)()
+                   f.TextBox2.Text = "2"
+                   Dialogs.Answer("Yes")
+                   f.BtnFnc01.PerformClick()
+                   Assert.Equal("2", TestEnv.IniValue("SYSTEM", "TERMINAL"))
+                   Dialogs.Answer(Sub(w As FrmWin08) w.BtnFnc01.PerformClick(), "Yes")
+                   f.BtnFnc07.PerformClick()
+                   Assert.Equal("在庫確定が完了しました。", Dialogs.LastMessage)
+                   Dim rows As DataTable = Db.Rows("SELECT 物品コード, 入庫数 FROM 実績データ WHERE 処理モード = 99 ORDER BY 物品コード")
+                   Assert.Equal(2, rows.Rows.Count)
+                   Assert.Equal(3L, CLng(rows.Rows(0)("入庫数")))
+                   Assert.Equal(0L, CLng(rows.Rows(1)("入庫数")))
+               End Sub)
+    End Sub
+
 End Class
