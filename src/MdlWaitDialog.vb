@@ -1,5 +1,20 @@
-' Placeholder until the issue that writes MdlWaitDialog replaces it: a bare form so that the build compiles.
+''' <summary>
+''' Modeless wait form. The caller sets MainMsg, calls Show, does its work on the UI thread and then
+''' calls Close, so the form paints itself as it is shown.
+''' </summary>
 Public Class MdlWaitDialog
-    Inherits System.Windows.Forms.Form
+
     Public MainMsg As String
+
+    Private Sub MdlWaitDialog_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Label1.Text = MainMsg
+    End Sub
+
+    Private Sub MdlWaitDialog_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        ' No messages are pumped while the caller works, so paint now.
+        Application.DoEvents()
+        Me.Refresh()
+        Application.DoEvents()
+    End Sub
+
 End Class
