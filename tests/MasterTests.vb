@@ -87,6 +87,9 @@ Public Class MasterTests
                    s.TextBox2.Text = "テスト商事"
                    Dialogs.Answer("Yes")
                    s.BtnFnc01.PerformClick()
+                   Dialogs.Answer(Sub(w As FrmProLb) w.BtnFnc01.PerformClick())
+                   s.BtnFnc09.PerformClick()
+                   Assert.Contains("印刷機能は試用版では利用できません。", Dialogs.Messages)
                    Ui.Enter(s.TextBox1, "S01")
                    Assert.Equal("テスト商事", s.TextBox2.Text)
                    Assert.True(s.BtnFnc06.Enabled)
@@ -100,6 +103,9 @@ Public Class MasterTests
                    t.TextBox2.Text = "東京倉庫"
                    Dialogs.Answer("Yes")
                    t.BtnFnc01.PerformClick()
+                   Dialogs.Answer(Sub(w As FrmProLb) w.BtnFnc01.PerformClick())
+                   t.BtnFnc09.PerformClick()
+                   Assert.Contains("印刷機能は試用版では利用できません。", Dialogs.Messages)
                    Ui.Enter(t.TextBox1, "T01")
                    Assert.Equal("東京倉庫", t.TextBox2.Text)
                    Dialogs.Answer("Yes")
