@@ -175,13 +175,13 @@ Partial Public Class FrmPro10
         SyaCheck(False)
     End Sub
 
-    Private Sub DataGridView1_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub DataGridView1_KeyDown(sender As Object, e As KeyEventArgs) Handles DataGridView1.KeyDown
         If e.KeyCode = Keys.Enter Then
             e.Handled = True
         End If
     End Sub
 
-    Private Sub DataGridView1_CellPainting(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellPaintingEventArgs)
+    Private Sub DataGridView1_CellPainting(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellPaintingEventArgs) Handles DataGridView1.CellPainting
         '行ヘッダーに行番号を描画する
         If e.ColumnIndex < 0 And 0 <= e.RowIndex Then
             ' The default background is painted first, then the row number is drawn over it.
@@ -433,6 +433,9 @@ Partial Public Class FrmPro10
                     MsgBox("入力用テーブル登録でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
                     Exit Sub
                 End If
+                ' The bound boxes do not write into the grid row under Mono, so the grid is read back
+                ' from Temp入出登録 before the next line; the posting reads the grid.
+                Call DataRead()
                 ' Resets the entry fields for the next line.
                 Call DataIns()
             End If
@@ -449,6 +452,7 @@ Partial Public Class FrmPro10
                     MsgBox("入力用テーブル登録でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
                     Exit Sub
                 End If
+                Call DataRead()
                 Call DataEnd()
             End If
 
