@@ -290,7 +290,11 @@ Partial Public Class FrmPro10
 
         End If
 
-        If CheckDemoLimit("実績データ", DataGridView1.RowCount * 2) = True Then
+        ' DataUpdate1 writes the receipt and one row per line; DataUpdate2 (単品, 自動割付) writes one
+        ' row per unit received and per unit issued (入庫数 + 入庫数 - 残数).
+        Dim iRows As Integer = 1 + DataGridView1.RowCount
+        If Trim(TextBox7.Text) = "自動割付" And TextBox3.Tag = 2 Then iRows = 2 * Int32.Parse(Trim(TextBox8.Text)) - Int32.Parse(Trim(TextBox10.Text))
+        If CheckDemoLimit("実績データ", iRows) = True Then
 
             If MsgBox("更新します。" & vbNewLine & vbNewLine & "よろしいですか？", _
             MsgBoxStyle.Question + MsgBoxStyle.YesNo, "確認") <> MsgBoxResult.Yes Then
