@@ -560,9 +560,9 @@ Label1:
             Exit Sub
         End If
 
-        ' The grid row is removed only after the table delete succeeds, which keeps the grid and
-        ' the staging table in step.
-        Me.DataGridView1.Rows.RemoveAt(Me.DataGridView1.CurrentCell.RowIndex)
+        ' The grid is read back only after the table delete succeeds, which keeps the grid and the
+        ' staging table in step (under Mono, Rows.RemoveAt on the bound grid left the wrong row).
+        Call DataRead()
         If (Me.DataGridView1.RowCount <> 0) Then
             Me.DataGridView1.Rows(Me.DataGridView1.CurrentCell.RowIndex).Selected = True
         End If

@@ -36,7 +36,7 @@ Public Class ReceiveIssueTests
     End Function
 
     <Fact>
-    Public Sub ReceiptIssuedToTwoLinesPostsHistoryAndKeepsTheRestInStock()
+    Public Sub ReceiptIssuedToLinesPostsHistoryAndKeepsTheRestInStock()
         Ui.Run(Sub()
                    TestEnv.NewRun()
                    Masters(1)
@@ -47,11 +47,21 @@ Public Class ReceiveIssueTests
                    Assert.Equal("S01", f.TextBox5.Text)
                    Assert.Equal(100.0, CDbl(f.TextBox9.Text))
                    Assert.Equal("10", Trim(f.TextBox10.Text))
-                   Issue(f, "3")
+                   Issue(f, "1")
+                   Issue(f, "2")
                    Assert.Equal("7", Trim(f.TextBox10.Text))
                    Issue(f, "4")
-                   Assert.Equal("3", Trim(f.TextBox10.Text))
                    f.BtnFnc10.PerformClick()
+                   ' 削除 of the first line and 訂正 of the next change the grid the posting reads.
+                   f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells(1)
+                   Dialogs.Answer("Yes")
+                   f.BtnFnc05.PerformClick()
+                   f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells(1)
+                   f.BtnFnc04.PerformClick()
+                   Ui.Enter(f.TextBox14, "3")
+                   Dialogs.Answer("Yes")
+                   f.BtnFnc01.PerformClick()
+                   Assert.Equal("3", Trim(f.TextBox10.Text))
                    Assert.Equal(2, f.DataGridView1.RowCount)
                    Dialogs.Answer("Yes")
                    f.BtnFnc08.PerformClick()
