@@ -92,4 +92,36 @@ Public Class StartupTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub LoginAtStartEnablesOnlyTheStaffMembersJobs()
+        Ui.Run(Sub()
+                   TestEnv.NewRun()
+                   Db.Exec("UPDATE 設定データ SET ログイン入力扱い = 1 WHERE システムキー = 0",
+                           "INSERT INTO 担当者マスタ (担当者コード, 担当者名, 担当者パスワード, 有効1, 有効2, 有効3, 有効4, 有効5, 有効6, 有効7, 有効8, 有効9) VALUES ('00001', '山田', 'pw1', 1, 0, 0, 0, 0, 0, 0, 0, 0)")
+                   Global.Zaiko10.My.MyProject.Forms.FrmPro01 = Nothing
+                   Dim menu As FrmPro01 = Global.Zaiko10.My.MyProject.Forms.FrmPro01
+                   Dialogs.Answer(Sub(f As FrmDemoSelect) f.BtnFnc01.PerformClick(),
+                                  Sub(p As FrmProPs)
+                                      p.TextBox1.Text = "00001"
+                                      p.TextBox2.Text = "wrong"
+                                      p.BtnFnc01.PerformClick()
+                                      Assert.Equal("指定された担当者コードのパスワードと一致しません。", Dialogs.LastMessage)
+                                      Assert.False(p.Status)
+                                      p.TextBox2.Text = "pw1"
+                                      p.BtnFnc01.PerformClick()
+                                  End Sub)
+                   menu.Show()
+                   Ui.Pump(1500)
+                   Assert.True(menu.Status)
+                   Assert.Equal("00001", MdlCommon.strLoginSyaCD)
+                   Dim enabled As String() = {"BtnPro02", "BtnPro10"}
+                   For Each name As String In {"BtnPro02", "BtnPro03", "BtnPro04", "BtnPro05", "BtnPro10", "BtnPro21", "BtnPro31", "BtnPro99"}
+                       Dim b As Button = CType(menu.Controls.Find(name, True)(0), Button)
+                       Assert.True(b.Enabled = enabled.Contains(name), name)
+                   Next
+                   menu.Status = False
+                   menu.Dispose()
+               End Sub)
+    End Sub
+
 End Class
