@@ -66,4 +66,71 @@ Public Class ReturnMoveTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub MoveWritesThePairAndMovesTheStock()
+        Ui.Run(Sub()
+                   Masters()
+                   Dim today As String = Format(Date.Today, "yyyy/MM/dd")
+                   Dim f As FrmPro07 = Ui.Open(Of FrmPro07)()
+                   Ui.Enter(f.TextBox1, "A001")
+                   Ui.Enter(f.TextBox3, "T01")
+                   Ui.Enter(f.TextBox6, "T02")
+                   Assert.Equal("第二棚", f.TextBox7.Text)
+                   Ui.Enter(f.TextBox8, "4")
+                   Dialogs.Answer("Yes")
+                   f.BtnFnc01.PerformClick()
+                   Dialogs.Answer("Yes")
+                   f.BtnFnc08.PerformClick()
+                   Ui.Pump(100)
+
+                   Dim j As DataTable = Db.Rows("SELECT * FROM 実績データ ORDER BY 実績順序")
+                   Dim cols As String() = {"実績順序", "処理モード", "処理日付", "棚番コード", "入庫数", "出庫数", "返却数", "入庫回数", "出庫回数", "返却回数", "仕入先コード", "受入単価"}
+                   Assert.Equal({"1,32," & today & ",T01,0,4,0,0,1,0,S01,150", "2,31," & today & ",T02,4,0,0,1,0,0,S01,150"},
+                                j.Rows.Cast(Of DataRow)().Select(Function(r) Vals(r, cols)).ToArray())
+                   ' The destination row is new and takes 仕入先コード and 受入単価 from the source row.
+                   Assert.Equal({"T01,6,S01,150", "T02,4,S01,150"},
+                                Db.Rows("SELECT * FROM 在庫マスタ ORDER BY 棚番コード").Rows.Cast(Of DataRow)().Select(Function(r) Vals(r, "棚番コード", "在庫数", "仕入先コード", "受入単価")).ToArray())
+                   Assert.Equal(10L, Db.Scalar("SELECT 在庫数 FROM 物品マスタ WHERE 物品コード = 'A001'"))
+                   Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM Temp移動登録"))
+                   Assert.Equal({"移動(出):4", "移動(入):4"}, History(4))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MoveRefusesBadLinesAndTheTrialCap()
+        Ui.Run(Sub()
+                   Masters()
+                   Db.Exec("UPDATE 設定データ SET 在庫数扱い = 1")
+                   Dim f As FrmPro07 = Ui.Open(Of FrmPro07)()
+                   ' Empty 物品CD, the same shelf at both ends, and (マイナス在庫なし) more than the 10 on T01.
+                   Ui.Enter(f.TextBox3, "T01")
+                   Ui.Enter(f.TextBox6, "T02")
+                   f.BtnFnc01.PerformClick()
+                   Assert.Equal("物品CDが未入力です。", Dialogs.LastMessage)
+                   Ui.Enter(f.TextBox1, "A001")
+                   f.TextBox6.Text = "T01"
+                   f.BtnFnc01.PerformClick()
+                   Assert.Equal("移動元と移動先が同じです。", Dialogs.LastMessage)
+                   f.TextBox6.Text = "T02"
+                   f.TextBox8.Text = "11"
+                   f.BtnFnc01.PerformClick()
+                   Assert.Equal("移動数に対して在庫数が不足しています。", Dialogs.LastMessage)
+                   Assert.Equal(3, Dialogs.Messages.Count)
+                   Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM Temp移動登録"))
+                   ' 10 is allowed; the line needs two 実績データ rows, and 99 of the trial's 100 are used.
+                   f.TextBox8.Text = "10"
+                   Dialogs.Answer("Yes")
+                   f.BtnFnc01.PerformClick()
+                   Assert.Equal(1L, Db.Scalar("SELECT COUNT(*) FROM Temp移動登録"))
+                   For i As Integer = 1 To 99
+                       Db.Exec("INSERT INTO 実績データ (実績日付, 実績時刻, 実績順序, 端末番号, 処理モード) VALUES ('2026/01/01', '00:00:00', " & i & ", 9, 99)")
+                   Next
+                   f.BtnFnc08.PerformClick()
+                   Assert.StartsWith("試用版では実績データは100件までです。", Dialogs.LastMessage)
+                   Assert.Equal(99L, Db.Scalar("SELECT COUNT(*) FROM 実績データ"))
+                   Assert.Equal(10L, Db.Scalar("SELECT 在庫数 FROM 在庫マスタ WHERE 棚番コード = 'T01'"))
+                   Assert.Equal(1L, Db.Scalar("SELECT COUNT(*) FROM Temp移動登録"))
+               End Sub)
+    End Sub
+
 End Class
