@@ -386,6 +386,10 @@ Public Class FrmPro06
             GridDT = Nothing
             DataGridView1.DataSource = Nothing
         End If
+        ' An empty table leaves the bound fields as they were, so the last line is cleared off them.
+        For Each Box As TextBox In New TextBox() {TextBox1, TextBox2, TextBox3, TextBox4, TextBox5, TextBox6, TextBox7, TextBox8, TextBox9, TextBox10, TextBox11, TextBox12}
+            Box.Text = ""
+        Next
         TableLayoutPanel7.Enabled = False
         DataGridView1.Focus()
     End Sub

@@ -73,7 +73,10 @@ Public Class ReturnMoveTests
                    Dim today As String = Format(Date.Today, "yyyy/MM/dd")
                    Dim f As FrmPro07 = Ui.Open(Of FrmPro07)()
                    Ui.Enter(f.TextBox1, "A001")
-                   Ui.Enter(f.TextBox3, "T01")
+                   ' LotNo.検索 picks the stock to move: it sets 移動元 (and the lot, empty for 全数).
+                   Dialogs.Answer(Sub(w As FrmWin32) w.BtnFnc01.PerformClick())
+                   f.Button2.PerformClick()
+                   Assert.Equal({"T01", "第一棚"}, {f.TextBox3.Text, f.TextBox4.Text})
                    Ui.Enter(f.TextBox6, "T02")
                    Assert.Equal("第二棚", f.TextBox7.Text)
                    Ui.Enter(f.TextBox8, "4")
