@@ -94,11 +94,18 @@ Public Class ExcelTests
     End Function
 
     <Fact>
-    Public Sub SecondCsvImportReplacesTheStagedRows()
+    Public Sub CsvExportImportsBackAndASecondImportReplacesTheStagedRows()
         Ui.Run(Sub()
-                   TestEnv.NewRun(CsvIni)
+                   TestEnv.NewRun(CsvIni & "[EXP-FILE-TYPE]" & vbCrLf & "PRO98=1" & vbCrLf)
+                   Db.Exec("INSERT INTO 物品マスタ (物品コード, 物品名, 入数, 単位, 受入単価, 払出単価, 最低在庫数, 在庫数, 管理区分) VALUES ('B001', 'ボルト', 1, '個', 1, 1, 0, 0, 0), ('B002', 'ナット', 1, '個', 1, 1, 0, 0, 0)")
+                   Dim file As String = Path.Combine(TestEnv.RunDir, "物品マスタ.csv")
+                   Dim exp As FrmPro98 = Ui.Open(Of FrmPro98)()
+                   Dialogs.Answer(Dialogs.FileDialog(file))
+                   exp.BtnFnc08.PerformClick()
+                   exp.Close()
+                   ' The file's header is the layout the import screen shows.
+                   Dim header As String() = System.IO.File.ReadAllLines(file, System.Text.Encoding.GetEncoding("Shift_JIS"))(0).Split(","c)
                    Dim f As FrmPro97 = Ui.Open(Of FrmPro97)()
-                   Dim file As String = ItemCsv("B001", "B002")
                    For i As Integer = 1 To 2
                        Dialogs.Answer(Dialogs.FileDialog(file))
                        f.BtnFnc02.PerformClick()
@@ -106,6 +113,9 @@ Public Class ExcelTests
                        Assert.DoesNotContain("入力用テーブル登録でエラーが発生しました。", Dialogs.Messages)
                        Assert.Equal(2, f.DataGridView1.RowCount)
                    Next
+                   Assert.Equal(16, header.Length)
+                   Assert.Equal(header.Take(12), Enumerable.Range(1, 12).Select(Function(c) f.DataGridView1.Columns(c).HeaderText.Trim(ChrW(12288), " "c)))
+                   Assert.Equal("ボルト", f.DataGridView1.Rows(0).Cells(2).Value)
                    Dialogs.Answer("Yes")
                    f.Close()
                End Sub)
