@@ -79,6 +79,7 @@ Public Class FrmSub05
 
         If ComboBox3.SelectedIndex = 1 AndAlso (ComboBox1.SelectedIndex = 0 Or ComboBox1.SelectedIndex = 1) Then
             MsgBox("リスト形式がトータルの場合は、" & vbCrLf & vbCrLf & "出荷番号順の指定はできません。", MsgBoxStyle.Exclamation, "警告")
+            Exit Sub
         End If
 
         If MsgBox("印刷します。" + vbCrLf + vbCrLf + "よろしいですか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "確認") <> MsgBoxResult.Yes Then

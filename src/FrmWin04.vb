@@ -382,7 +382,7 @@ Public Class FrmWin04
             DataGridView1.Focus()
 
         End If
-
+        cSelectListSyu = New Collection
 
     End Sub
 
@@ -473,6 +473,7 @@ Public Class FrmWin04
 
 
         If MsgBox("選択されているデータを削除します。" & vbCrLf & vbCrLf & "よろしいですか？", vbQuestion + vbYesNo, "確認") <> vbYes Then
+            cSelectListSyu = New Collection
             DataGridView1.Focus()
             Exit Sub
         End If
@@ -500,6 +501,7 @@ Public Class FrmWin04
                 Exit Sub
             End If
         Next
+        cSelectListSyu = New Collection
 
         If CDbCtrl IsNot Nothing Then
             DataFind()
