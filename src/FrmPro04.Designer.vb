@@ -407,7 +407,7 @@ Partial Class FrmPro04
         Me.Button2.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Button2.ForeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(58, 24)
+        Me.Button2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Button2.TabIndex = 50
         Me.Button2.TabStop = False
         Me.Button2.Text = "検索"
@@ -418,7 +418,7 @@ Partial Class FrmPro04
         Me.Button3.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Button3.ForeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.Button3.Name = "Button3"
-        Me.Button3.Size = New System.Drawing.Size(58, 24)
+        Me.Button3.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Button3.TabIndex = 50
         Me.Button3.TabStop = False
         Me.Button3.Text = "検索"
@@ -429,7 +429,7 @@ Partial Class FrmPro04
         Me.Button1.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Button1.ForeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(58, 24)
+        Me.Button1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Button1.TabIndex = 50
         Me.Button1.TabStop = False
         Me.Button1.Text = "検索"
@@ -440,7 +440,7 @@ Partial Class FrmPro04
         Me.Button4.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Button4.ForeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.Button4.Name = "Button4"
-        Me.Button4.Size = New System.Drawing.Size(58, 24)
+        Me.Button4.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Button4.TabIndex = 50
         Me.Button4.TabStop = False
         Me.Button4.Text = "検索"
@@ -453,7 +453,13 @@ Partial Class FrmPro04
         Me.DataGridView1.AllowUserToResizeRows = False
         DataGridViewCellStyle1.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.DataGridView1.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle1
+        DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle2.BackColor = System.Drawing.SystemColors.Window
         DataGridViewCellStyle2.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        DataGridViewCellStyle2.ForeColor = System.Drawing.SystemColors.ControlText
+        DataGridViewCellStyle2.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle2.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
         Me.DataGridView1.DefaultCellStyle = DataGridViewCellStyle2
         Me.DataGridView1.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DataGridView1.Dock = System.Windows.Forms.DockStyle.Fill

@@ -85,6 +85,10 @@ Public Class FrmPro05
         Dim shiftFlg As Boolean = Not (e.Modifiers = Keys.Shift)
         Select Case e.KeyCode
             Case Keys.Enter
+                ' The item is looked up before focus moves, so a lot it locks is skipped.
+                If ActiveControl Is TextBox6 Then
+                    Call HinCheck(False)
+                End If
                 Me.SelectNextControl(ActiveControl, shiftFlg, True, True, True)
                 DataGridView1.Refresh()
         End Select

@@ -127,6 +127,26 @@ Public Class ShipmentTests
     End Sub
 
     <Fact>
+    Public Sub PlansDeletedInTheTakeInListAreNotTakenInOnClose()
+        Ui.Run(Sub()
+                   Masters()
+                   Db.Exec("INSERT INTO 出荷データ (出荷日付, 物品コード, ロット番号, 出庫数, 出荷先コード) VALUES ('" & sToday & "', 'A001', '', 2, 'C01')")
+                   Dim f As FrmPro05 = Ui.Open(Of FrmPro05)()
+                   f.BtnFnc10.PerformClick()
+                   ' Tick the plan, 削除 it, then close the list with × (not 閉じる).
+                   Dialogs.Answer(Sub(w As FrmWin04) w.BeginInvoke(Sub()
+                                                                       w.DataGridView1.Rows(0).Cells(0).Value = True
+                                                                       w.BtnFnc05.PerformClick()
+                                                                       w.Close()
+                                                                   End Sub), "Yes")
+                   f.BtnFnc07.PerformClick()
+                   Ui.Pump(200)
+                   Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM 出荷データ"))
+                   Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM Temp出庫登録"))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub NegativeStockIsRefusedOnlyUnderMinusStockNone()
         Ui.Run(Sub()
                    Masters()
