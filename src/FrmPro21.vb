@@ -629,7 +629,7 @@ Public Class FrmPro21
         CDbCtrl = New ClassDbCtrl
         ' Column positions in this SELECT are relied on elsewhere. Label printing reads cells 0,
         ' 1, 2, 3, 5, 6, 7, 10, 18 and 19, and BtnFnc08 sets captions by the same indexes.
-        Dim SQLDEL As String = "SELECT B.棚番コード, C.棚番名, A.物品コード, A.物品名, A.型式, A.形状寸法, IFNULL(B.ロット番号, '') ロット番号, IFNULL(B.在庫数, 0) 在庫数, A.単位, IFNULL(B.受入単価, 0) 受入単価, A.払出単価, A.その他1, A.その他2, A.その他3, B.仕入先コード, D.仕入先名, B.入庫日付, B.出庫日付, A.最低在庫数, A.メーカー FROM 物品マスタ A LEFT OUTER JOIN 在庫マスタ B ON (A.物品コード = B.物品コード) LEFT OUTER JOIN 棚番マスタ C ON (B.棚番コード = C.棚番コード) LEFT OUTER JOIN 仕入先マスタ D ON (B.仕入先コード = D.仕入先コード) WHERE A.物品コード IS NOT NULL"
+        Dim SQLDEL As String = "SELECT B.棚番コード, C.棚番名, A.物品コード, A.物品名, A.型式, A.形状寸法, IFNULL(B.ロット番号, '') ロット番号, IFNULL(B.在庫数, 0) 在庫数, A.単位, CAST(IFNULL(B.受入単価, 0) AS REAL) 受入単価, A.払出単価, A.その他1, A.その他2, A.その他3, B.仕入先コード, D.仕入先名, B.入庫日付, B.出庫日付, A.最低在庫数, A.メーカー FROM 物品マスタ A LEFT OUTER JOIN 在庫マスタ B ON (A.物品コード = B.物品コード) LEFT OUTER JOIN 棚番マスタ C ON (B.棚番コード = C.棚番コード) LEFT OUTER JOIN 仕入先マスタ D ON (B.仕入先コード = D.仕入先コード) WHERE A.物品コード IS NOT NULL"
         If (Trim(TextBox1.Text) <> "") Then
             SQLDEL = SQLDEL & " AND A.物品コード LIKE '%" & SqlEsc(Trim(TextBox1.Text)) & "%'"
         End If

@@ -148,7 +148,7 @@ Public Class FrmPro24
         If (TextBox1.Tag = 0) Then                                              '----- 単価０(If 0)
             SelectSql = "SELECT B.棚番コード, C.棚番名, A.物品コード, A.物品名, A.型式, A.形状寸法, "
             SelectSql = SelectSql & "B.ロット番号, IFNULL(B.在庫数, 0) 在庫数, A.単位, A.その他1, A.その他2, A.その他3, "
-            SelectSql = SelectSql & "IFNULL(B.受入単価, 0) 在庫単価, IFNULL(B.在庫数, 0) * IFNULL(B.受入単価, 0) 在庫金額 "
+            SelectSql = SelectSql & "CAST(IFNULL(B.受入単価, 0) AS REAL) 在庫単価, CAST(IFNULL(B.在庫数, 0) * IFNULL(B.受入単価, 0) AS REAL) 在庫金額 "
             SelectSql = SelectSql & "FROM 物品マスタ A LEFT OUTER JOIN 在庫マスタ B "
             SelectSql = SelectSql & "ON (A.物品コード = B.物品コード) LEFT OUTER JOIN 棚番マスタ C "
             SelectSql = SelectSql & "ON (B.棚番コード = C.棚番コード) "
@@ -156,7 +156,7 @@ Public Class FrmPro24
         Else                                                                    '----- 物品マスタの単価(If 0)
             SelectSql = "SELECT B.棚番コード, C.棚番名, A.物品コード, A.物品名, A.型式, A.形状寸法, "
             SelectSql = SelectSql & "B.ロット番号, IFNULL(B.在庫数, 0) 在庫数, A.単位, A.その他1, A.その他2, A.その他3, "
-            SelectSql = SelectSql & "IFNULL(A.受入単価, 0) 在庫単価, IFNULL(B.在庫数, 0) * IFNULL(A.受入単価, 0) 在庫金額 "
+            SelectSql = SelectSql & "CAST(IFNULL(A.受入単価, 0) AS REAL) 在庫単価, CAST(IFNULL(B.在庫数, 0) * IFNULL(A.受入単価, 0) AS REAL) 在庫金額 "
             SelectSql = SelectSql & "FROM 物品マスタ A LEFT OUTER JOIN 在庫マスタ B "
             SelectSql = SelectSql & "ON (A.物品コード = B.物品コード) LEFT OUTER JOIN 棚番マスタ C "
             SelectSql = SelectSql & "ON (B.棚番コード = C.棚番コード) "
