@@ -98,7 +98,7 @@ Public Class FrmPro21
         End Select
     End Sub
 
-    Private Sub ComboBox2_TextChanged(sender As Object, e As EventArgs) Handles ComboBox2.TextChanged
+    Private Sub ComboBox2_TextChanged(sender As Object, e As EventArgs) Handles ComboBox2.SelectedIndexChanged
         ' Index 4 is the as-of-date view, the only one that uses the picker. ZaiDateChk is called
         ' just to refresh DispDate, and its result is ignored here.
         If (ComboBox2.SelectedIndex = 4) Then

@@ -31,6 +31,7 @@ Public Class ReportTests
                            "INSERT INTO 在庫マスタ (物品コード, 棚番コード, ロット番号, 受入単価, 在庫数) VALUES ('P001', 'L02', 'X', 1, 0)")
                    Dim f As FrmPro21 = Ui.Open(Of FrmPro21)()
                    Assert.Equal("物品CDを個別で表示", f.ComboBox2.Text)
+                   Assert.False(f.DateTimePicker1.Visible)
                    Assert.Equal("Csv出力", f.BtnFnc08.Text)
                    f.BtnFnc03.PerformClick()
                    Assert.Equal(2, f.DataGridView1.RowCount)
