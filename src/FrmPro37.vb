@@ -74,7 +74,7 @@ Public Class FrmPro37
 
     End Sub
 
-    Private Sub DataGridView1_CellPainting(sender As Object, e As System.Windows.Forms.DataGridViewCellPaintingEventArgs)
+    Private Sub DataGridView1_CellPainting(sender As Object, e As System.Windows.Forms.DataGridViewCellPaintingEventArgs) Handles DataGridView1.CellPainting
 
         '行番号
         If e.ColumnIndex < 0 And e.RowIndex >= 0 Then
