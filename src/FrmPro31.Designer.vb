@@ -656,7 +656,7 @@ Partial Class FrmPro31
         Me.Label97.Size = New System.Drawing.Size(144, 32)
         Me.Label97.TabIndex = 79
         Me.Label97.Text = ""
-        Me.Label97.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.Label97.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'Label98
         '
@@ -683,6 +683,7 @@ Partial Class FrmPro31
         Me.Label99.TabIndex = 81
         Me.Label99.Text = ""
         Me.Label99.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.TableLayoutPanel7.SetColumnSpan(Me.Label99, 2)
         '
         'TextBox2
         '
@@ -1031,13 +1032,14 @@ Partial Class FrmPro31
         Me.Button1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Button1.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Button1.ForeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer))
-        Me.Button1.Location = New System.Drawing.Point(313, 3)
+        Me.Button1.Location = New System.Drawing.Point(313, 1)
         Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(64, 24)
+        Me.Button1.Size = New System.Drawing.Size(64, 28)
         Me.Button1.TabIndex = 2
         Me.Button1.TabStop = False
         Me.Button1.Text = "検索"
         Me.Button1.UseVisualStyleBackColor = True
+        Me.Button1.Margin = New System.Windows.Forms.Padding(3, 1, 3, 1)
         '
         'Label2
         '
