@@ -59,22 +59,24 @@ Public Class MasterTests
         Ui.Run(Sub()
                    TestEnv.NewRun()
                    Db.Exec("INSERT INTO 棚番マスタ (棚番コード, 棚番名) VALUES ('A-01', '棚A')",
-                           "INSERT INTO 物品マスタ (物品コード, 物品名, 管理区分, 在庫数) VALUES ('P001', 'ボルト', 0, 0)")
+                           "INSERT INTO 物品マスタ (物品コード, 物品名, 管理区分, 在庫数) VALUES ('P001', 'ボルト', 0, 0)",
+                           "INSERT INTO 在庫マスタ (物品コード, 棚番コード, ロット番号, 受入単価, 在庫数) VALUES ('P001', 'A-00', '', 8, 1), ('P001', 'A-02', '', 3.5, 1)")
                    Dim f As FrmPro32 = Ui.Open(Of FrmPro32)()
                    Ui.Enter(f.TextBox1, "P001")
+                   Assert.Equal(3.5, CDbl(f.DataGridView1.Rows(1).Cells(4).Value))
                    f.BtnFnc03.PerformClick()
                    f.TextBox6.Text = "A-01"
                    f.TextBox11.Text = "10"
                    Dialogs.Answer("Yes")
                    f.BtnFnc01.PerformClick()
                    Assert.Equal(10L, CLng(Db.Scalar("SELECT 在庫数 FROM 在庫マスタ WHERE 物品コード = 'P001' AND 棚番コード = 'A-01'")))
-                   Assert.Equal(10L, CLng(Db.Scalar("SELECT 在庫数 FROM 物品マスタ WHERE 物品コード = 'P001'")))
+                   Assert.Equal(12L, CLng(Db.Scalar("SELECT 在庫数 FROM 物品マスタ WHERE 物品コード = 'P001'")))
                    f.BtnFnc03.PerformClick()
                    f.TextBox6.Text = "A-01"
                    f.TextBox11.Text = "5"
                    f.BtnFnc01.PerformClick()
                    Assert.Equal("指定された棚番には既に登録済みです。", Dialogs.LastMessage)
-                   Assert.Equal(1L, Db.Scalar("SELECT COUNT(*) FROM 在庫マスタ"))
+                   Assert.Equal(3L, Db.Scalar("SELECT COUNT(*) FROM 在庫マスタ"))
                End Sub)
     End Sub
 
