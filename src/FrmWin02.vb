@@ -324,6 +324,7 @@ Public Class FrmWin02
         fSubChg.HinCode = Trim(DataGridView1.CurrentRow.Cells(3).Value)
         fSubChg.LotNo = DataGridView1.CurrentRow.Cells(6).Value
         fSubChg.SiiCode = DataGridView1.CurrentRow.Cells(9).Value
+        cSelectListNyu = New Collection
         fSubChg.ShowDialog()
 
         If cSelectListNyu.Count <> 0 Then
@@ -626,7 +627,7 @@ Public Class FrmWin02
                         ' the result is 0 and the row is removed.
                         DataGridView1.CurrentRow.Cells(7).Value -= Integer.Parse(cViewColl(1).Item("入庫数"))
                         If DataGridView1.CurrentRow.Cells(7).Value < 1 Then
-                            DataGridView1.Rows.RemoveAt(lngCnt)
+                            GridDT.Rows.RemoveAt(lngCnt)
                         Else
                             lngCnt += 1
                         End If
