@@ -192,9 +192,9 @@ Partial Class FrmPro02
         Me.TableLayoutPanel7.Controls.Add(Me.Label3, 0, 1)
         Me.TableLayoutPanel7.Controls.Add(Me.Label4, 4, 1)
         Me.TableLayoutPanel7.Controls.Add(Me.Label5, 0, 2)
-        Me.TableLayoutPanel7.Controls.Add(Me.Label6, 4, 2)
+        Me.TableLayoutPanel7.Controls.Add(Me.Label6, 4, 3)
         Me.TableLayoutPanel7.Controls.Add(Me.Label7, 0, 3)
-        Me.TableLayoutPanel7.Controls.Add(Me.Label8, 4, 3)
+        Me.TableLayoutPanel7.Controls.Add(Me.Label8, 4, 2)
         Me.TableLayoutPanel7.Controls.Add(Me.Label9, 0, 4)
         Me.TableLayoutPanel7.Controls.Add(Me.Label10, 4, 4)
         Me.TableLayoutPanel7.Controls.Add(Me.Label11, 0, 5)
@@ -202,10 +202,10 @@ Partial Class FrmPro02
         Me.TableLayoutPanel7.Controls.Add(Me.TextBox1, 5, 1)
         Me.TableLayoutPanel7.Controls.Add(Me.TextBox2, 1, 2)
         Me.TableLayoutPanel7.Controls.Add(Me.TextBox3, 3, 2)
-        Me.TableLayoutPanel7.Controls.Add(Me.TextBox7, 5, 2)
+        Me.TableLayoutPanel7.Controls.Add(Me.TextBox7, 5, 3)
         Me.TableLayoutPanel7.Controls.Add(Me.TextBox4, 1, 3)
         Me.TableLayoutPanel7.Controls.Add(Me.TextBox5, 3, 3)
-        Me.TableLayoutPanel7.Controls.Add(Me.TextBox6, 5, 3)
+        Me.TableLayoutPanel7.Controls.Add(Me.TextBox6, 5, 2)
         Me.TableLayoutPanel7.Controls.Add(Me.TextBox9, 1, 4)
         Me.TableLayoutPanel7.Controls.Add(Me.TextBox10, 3, 4)
         Me.TableLayoutPanel7.Controls.Add(Me.TextBox8, 5, 4)
@@ -640,6 +640,7 @@ Partial Class FrmPro02
         '
         'Button1
         '
+        Me.Button1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Button1.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Button1.ForeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.Button1.Name = "Button1"
@@ -650,6 +651,7 @@ Partial Class FrmPro02
         '
         'Button2
         '
+        Me.Button2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Button2.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Button2.ForeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.Button2.Name = "Button2"
@@ -660,6 +662,7 @@ Partial Class FrmPro02
         '
         'Button3
         '
+        Me.Button3.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Button3.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Button3.ForeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.Button3.Name = "Button3"
@@ -670,6 +673,7 @@ Partial Class FrmPro02
         '
         'Button4
         '
+        Me.Button4.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Button4.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Button4.ForeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.Button4.Name = "Button4"

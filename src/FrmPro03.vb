@@ -362,6 +362,7 @@ Public Class FrmPro03
         NewRow("仕入先コード") = ""
         NewRow("担当者コード") = If(TextBox11.Tag = 1, strLoginSyaCD, "")
         GridDT.Rows.Add(NewRow)
+        DataGridView1.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
         DataGridView1.CurrentCell = DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells("入庫日付")
         TableLayoutPanel7.Tag = 1
         Call EntryOpen()
@@ -463,7 +464,7 @@ Public Class FrmPro03
         DataGridView1.AllowUserToResizeColumns = True
 
         ' The entry fields show the current line. 登録 reads them, not the grid row.
-        Dim Binds As New Dictionary(Of Control, String) From {{DateTimePicker2, "入庫日付"}, {TextBox1, "発注番号"}, {TextBox2, "棚番コード"},
+        Dim Binds As New Dictionary(Of Control, String) From {{DateTimePicker2, "入庫日付"}, {TextBox1, "発注番号"}, {TextBox2, "棚番コード"}, {TextBox3, "棚番名"}, {TextBox5, "物品名"}, {TextBox10, "仕入先名"}, {TextBox12, "担当者名"},
             {TextBox4, "物品コード"}, {TextBox6, "ロット番号"}, {TextBox7, "入庫数"}, {TextBox8, "受入単価"}, {TextBox9, "仕入先コード"}, {TextBox11, "担当者コード"}, {TextBox13, "入庫理由"}}
         For Each Bind As KeyValuePair(Of Control, String) In Binds
             Bind.Key.DataBindings.Clear()
