@@ -56,6 +56,18 @@ Public Class ArrivalTests
                    f.BtnFnc07.PerformClick()
                    Assert.Equal(1, listed)
                    Assert.Equal(12D, CDec(Db.Scalar("SELECT 入庫数 FROM 入荷データ")))
+                   ' A 削除 declined, then 訂正 closed with the title-bar ×: nothing is pasted back into the list.
+                   Dialogs.Answer(Sub(w As FrmWin02)
+                                      w.BeginInvoke(Sub()
+                                                        w.DataGridView1.Rows(0).Cells(0).Value = True
+                                                        w.BtnFnc05.PerformClick()
+                                                        w.BtnFnc04.PerformClick()
+                                                        listed = CInt(w.DataGridView1.Rows(0).Cells(7).Value)
+                                                        w.Close()
+                                                    End Sub)
+                                  End Sub, "No", Sub(s As FrmSub02) s.BeginInvoke(Sub() s.Close()))
+                   f.BtnFnc07.PerformClick()
+                   Assert.Equal(12, listed)
                End Sub)
     End Sub
 
