@@ -565,22 +565,6 @@ Public Class FrmPro02
     End Function
 
     ''' <summary>
-    ''' A new lot for the item and date: yy + MonthMark(month) + dd + a 5-digit serial one past the
-    ''' highest such lot in 入荷データ, 実績データ and 在庫マスタ (as FrmPro10's LastLotGet).
-    ''' </summary>
-    Private Function LotNew(ByVal HinCode As String, ByVal LotDate As Date) As String
-        Dim sLot As String = Format(LotDate, "yy") & MonthMark(LotDate.Month) & Format(LotDate, "dd")
-        Dim LastNo As Integer = 0
-        For Each sTable As String In New String() {"入荷データ", "実績データ", "在庫マスタ"}
-            Dim RecG As Collection = CDbPost.SelectDbByCmdArray("SELECT MAX(ロット番号) 最大ロット FROM " & sTable & " WHERE 物品コード = '" & Replace(Trim(HinCode), "'", "''") & "' AND ロット番号 LIKE '" & sLot & "%'")
-            If RecG.Count <> 0 AndAlso chkLength(RecG(1).Item("最大ロット")) = 10 Then
-                LastNo = Math.Max(LastNo, Integer.Parse(getMidB(RecG(1).Item("最大ロット"), 5, 5)))
-            End If
-        Next
-        Return sLot & String.Format("{0:00000}", LastNo + 1)
-    End Function
-
-    ''' <summary>
     ''' Posts each staged line to 入荷データ (adding to 入庫数 where the date, item and lot exist) and
     ''' removes it from Temp入荷登録. Stops at the first failure.
     ''' </summary>

@@ -1296,6 +1296,22 @@ NoPut2:
 
     End Function
 
+    ''' <summary>
+    ''' A new lot for the item and date: yy + MonthMark(month) + dd + a 5-digit serial one past the
+    ''' highest such lot in 入荷データ, 実績データ and 在庫マスタ (as FrmPro10's LastLotGet).
+    ''' </summary>
+    Public Function LotNew(ByVal HinCode As String, ByVal LotDate As Date) As String
+        Dim sLot As String = Format(LotDate, "yy") & MonthMark(LotDate.Month) & Format(LotDate, "dd")
+        Dim LastNo As Integer = 0
+        For Each sTable As String In New String() {"入荷データ", "実績データ", "在庫マスタ"}
+            Dim RecG As Collection = New ClassDbCtrl().SelectDbByCmdArray("SELECT MAX(ロット番号) 最大ロット FROM " & sTable & " WHERE 物品コード = '" & Replace(Trim(HinCode), "'", "''") & "' AND ロット番号 LIKE '" & sLot & "%'")
+            If RecG.Count <> 0 AndAlso chkLength(RecG(1).Item("最大ロット")) = 10 Then
+                LastNo = Math.Max(LastNo, Integer.Parse(getMidB(RecG(1).Item("最大ロット"), 5, 5)))
+            End If
+        Next
+        Return sLot & String.Format("{0:00000}", LastNo + 1)
+    End Function
+
     'バイト指定の部分文字列を返す
     '
     Public Function getMidB(strText As String, Start As Integer, Length As Integer) As String
