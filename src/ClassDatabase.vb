@@ -209,7 +209,7 @@ Public Class ClassDatabase
     End Function
 
     '�f�[�^����̃N�G��---------------------------------------------------------------------------
-    Public Function SelectRecord(command As String) As DataTable
+    Public Function SelectRecord(command As String, ParamArray values() As Object) As DataTable
 
         SelectRecord = Nothing
 
@@ -224,6 +224,7 @@ Public Class ClassDatabase
             '�p�����[�^�[�Ƀf�[�^���Z�b�g
             _CommandDBAccess.Transaction = _SqlTrans
             _CommandDBAccess.CommandText = command
+            SetValues(values)
             _CommandDBAccess.CommandType = CommandType.Text
             _AdpDBAccess.SelectCommand = _CommandDBAccess
 
@@ -244,7 +245,14 @@ Public Class ClassDatabase
         Return SelectRecord
     End Function
     '�f�[�^����ȊO�̃N�G��
-    Public Function ExecuteNonQueryInsUpdDel(command As String) As Integer
+    ' Binds the values in order to the ? placeholders of the command text (none: no parameters).
+    Private Sub SetValues(values() As Object)
+        _CommandDBAccess.Parameters.Clear()
+        For Each v As Object In values
+            _CommandDBAccess.Parameters.Add(New SQLiteParameter With {.Value = v})
+        Next
+    End Sub
+    Public Function ExecuteNonQueryInsUpdDel(command As String, ParamArray values() As Object) As Integer
 
         ExecuteNonQueryInsUpdDel = -1
 
@@ -253,6 +261,7 @@ Public Class ClassDatabase
             ' Unlike ExecuteNonQuery, the command is not tied to _SqlTrans here.
             _CommandDBAccess.Transaction = Nothing
             _CommandDBAccess.CommandText = command
+            SetValues(values)
             ' The return value is the affected row count, or -1 on an exception.
             ExecuteNonQueryInsUpdDel = _CommandDBAccess.ExecuteNonQuery()
         Catch ex As Exception

@@ -26,12 +26,12 @@ Public Class ClassDbCtrl
     ''' Nothing means failure; an empty collection means no rows. Each row is a collection keyed by
     ''' column name.
     ''' </summary>
-    Function SelectDbByCmdArray(ByVal cmdtext As String) As Collection
+    Function SelectDbByCmdArray(ByVal cmdtext As String, ByVal ParamArray values() As Object) As Collection
         Dim collectionHead As Collection = Nothing 'DB検索結果格納用ヘッダコレクション
         Dim collectionUnit As Collection            'DB検索結果格納用単位コレクション
         Dim datatable As DataTable = Nothing        'DBクエリー結果データテーブル
 
-        datatable = CDbAccess.SelectRecord(cmdtext)
+        datatable = CDbAccess.SelectRecord(cmdtext, values)
         If (datatable Is Nothing) Then
             LastErrorMessage = ClassDatabase.CDBERR_MESSAGE(ClassDatabase.errno) + vbCrLf + ClassDatabase.exceptionmsg
             Return Nothing
@@ -65,8 +65,8 @@ Public Class ClassDbCtrl
         SelectDbByCmdArray = collectionHead
     End Function
     '◇抽出結果がデータテーブル型で返る
-    Function SelectDbByCmdTable(ByVal cmdtext As String) As DataTable
-        SelectDbByCmdTable = CDbAccess.SelectRecord(cmdtext)
+    Function SelectDbByCmdTable(ByVal cmdtext As String, ByVal ParamArray values() As Object) As DataTable
+        SelectDbByCmdTable = CDbAccess.SelectRecord(cmdtext, values)
         If (SelectDbByCmdTable Is Nothing) Then
             LastErrorMessage = ClassDatabase.CDBERR_MESSAGE(ClassDatabase.errno) + vbCrLf + ClassDatabase.exceptionmsg
         End If
@@ -76,9 +76,9 @@ Public Class ClassDbCtrl
     ' ・SQLiteクエリーの成功は適用行数であって、必ずしも指定された行数とは一致しない。
     '   データの内容によってはゼロも返る。またAs文を使用したときは-1が返ったりもする。
     ' ・よってSQL制御実行結果(SELECT以外)が失敗した行数が返る。
-    Function QueryDbByCmdExecute(ByVal cmdtext As String) As Integer
+    Function QueryDbByCmdExecute(ByVal cmdtext As String, ByVal ParamArray values() As Object) As Integer
         ' Zero affected rows is not a failure; only a negative result sets LastErrorMessage.
-        QueryDbByCmdExecute = CDbAccess.ExecuteNonQueryInsUpdDel(cmdtext)
+        QueryDbByCmdExecute = CDbAccess.ExecuteNonQueryInsUpdDel(cmdtext, values)
         If (QueryDbByCmdExecute < 0) Then
             LastErrorMessage = ClassDatabase.CDBERR_MESSAGE(ClassDatabase.errno) + vbCrLf + ClassDatabase.exceptionmsg
         End If
