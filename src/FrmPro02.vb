@@ -159,11 +159,11 @@ Public Class FrmPro02
         Dim iNo As Integer = GridIndexMax + 1
         If TableLayoutPanel7.Tag = 2 Then
             iNo = CInt(DataGridView1.CurrentRow.Cells("連番").Value)
-            Call CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp入荷登録 WHERE 端末番号 = " & gTerminalNo.ToString & " AND 連番 = " & iNo.ToString)
+            Call CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp入荷登録 WHERE 端末番号 = ? AND 連番 = ?", gTerminalNo, iNo)
         End If
         sSql = "INSERT INTO Temp入荷登録 (端末番号, 連番, 入荷日付, 発注番号, 棚番コード, 物品コード, ロット番号, 入庫数, 受入単価, 仕入先コード, 担当者コード, Excel取込) VALUES( " _
-             & gTerminalNo.ToString & ", " & iNo.ToString & ",'" & Format(DateTimePicker2.Value, "yyyy/MM/dd") & "'," & FieldValues() & ",'' )"
-        If CDbCtrl.QueryDbByCmdExecute(sSql) < 0 Then
+             & "?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?,'' )"
+        If CDbCtrl.QueryDbByCmdExecute(sSql, New Object() {gTerminalNo, iNo, Format(DateTimePicker2.Value, "yyyy/MM/dd")}.Concat(FieldValues()).ToArray()) < 0 Then
             MsgBox("入力用テーブル登録でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
         End If
@@ -225,7 +225,7 @@ Public Class FrmPro02
             DataGridView1.Focus()
             Exit Sub
         End If
-        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp入荷登録 WHERE 端末番号 = " & gTerminalNo.ToString & " AND 連番 = " & Trim(DataGridView1.CurrentRow.Cells("連番").Value)) < 0 Then
+        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp入荷登録 WHERE 端末番号 = ? AND 連番 = ?", gTerminalNo, CInt(DataGridView1.CurrentRow.Cells("連番").Value)) < 0 Then
             MsgBox("入力用テーブル削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
         End If
@@ -268,7 +268,7 @@ Public Class FrmPro02
             Exit Sub
         End If
         ' A 単品 line with an auto lot becomes one row per unit.
-        Dim RecG As Collection = New ClassDbCtrl().SelectDbByCmdArray("SELECT IFNULL(SUM(CASE WHEN B.管理区分 = 2 AND A.ロット番号 = '自動割付' THEN A.入庫数 ELSE 1 END), 0) 件数" & PostFrom())
+        Dim RecG As Collection = New ClassDbCtrl().SelectDbByCmdArray("SELECT IFNULL(SUM(CASE WHEN B.管理区分 = 2 AND A.ロット番号 = '自動割付' THEN A.入庫数 ELSE 1 END), 0) 件数" & PostFrom(), gTerminalNo)
         If CheckDemoLimit("入荷データ", Integer.Parse(RecG(1).Item("件数"))) = False Then
             Exit Sub
         End If
@@ -378,7 +378,7 @@ Public Class FrmPro02
     End Sub
 
     Private Sub TempTableClear()
-        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp入荷登録 WHERE 端末番号 = " & gTerminalNo.ToString) < 0 Then
+        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp入荷登録 WHERE 端末番号 = ?", gTerminalNo) < 0 Then
             MsgBox("入力用テーブル削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
         End If
@@ -393,7 +393,7 @@ Public Class FrmPro02
             & " A.仕入先コード, D.仕入先名, A.担当者コード, E.担当者名, A.Excel取込 FROM Temp入荷登録 A" _
             & " LEFT OUTER JOIN 物品マスタ B ON (A.物品コード = B.物品コード) LEFT OUTER JOIN 棚番マスタ C ON (A.棚番コード = C.棚番コード)" _
             & " LEFT OUTER JOIN 仕入先マスタ D ON (A.仕入先コード = D.仕入先コード) LEFT OUTER JOIN 担当者マスタ E ON (A.担当者コード = E.担当者コード)" _
-            & " WHERE A.端末番号 = " & gTerminalNo.ToString & " ORDER BY A.連番")
+            & " WHERE A.端末番号 = ? ORDER BY A.連番", gTerminalNo)
         If GridDT Is Nothing Then
             MsgBox("検索実行でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
@@ -429,17 +429,15 @@ Public Class FrmPro02
         Next
     End Sub
 
-    ''' <summary>The fields from 発注番号 to 担当者CD as SQL values, in the column order of Temp入荷登録.</summary>
-    Private Function FieldValues() As String
-        Return "'" & Replace(Trim(TextBox1.Text), "'", "''") & "','" & Replace(Trim(TextBox2.Text), "'", "''") & "','" _
-             & Replace(Trim(TextBox4.Text), "'", "''") & "','" & Replace(Trim(TextBox6.Text), "'", "''") & "', " _
-             & Trim(TextBox7.Text) & ", " & Trim(TextBox8.Text) & ",'" & Replace(Trim(TextBox9.Text), "'", "''") & "','" _
-             & Replace(Trim(TextBox11.Text), "'", "''") & "'"
+    ''' <summary>The fields from 発注番号 to 担当者CD as SQL parameter values, in the column order of Temp入荷登録.</summary>
+    Private Function FieldValues() As Object()
+        Return New Object() {Trim(TextBox1.Text), Trim(TextBox2.Text), Trim(TextBox4.Text), Trim(TextBox6.Text),
+            Integer.Parse(Trim(TextBox7.Text)), Double.Parse(Trim(TextBox8.Text)), Trim(TextBox9.Text), Trim(TextBox11.Text)}
     End Function
 
-    ''' <summary>The staged lines 更新 posts: Excel取込 empty or 「警告…」.</summary>
+    ''' <summary>The staged lines 更新 posts: Excel取込 empty or 「警告…」. Takes gTerminalNo as its one parameter.</summary>
     Private Function PostFrom() As String
-        Return " FROM Temp入荷登録 A LEFT OUTER JOIN 物品マスタ B ON (A.物品コード = B.物品コード) WHERE A.端末番号 = " & gTerminalNo.ToString _
+        Return " FROM Temp入荷登録 A LEFT OUTER JOIN 物品マスタ B ON (A.物品コード = B.物品コード) WHERE A.端末番号 = ?" _
              & " AND (IFNULL(A.Excel取込, '') = '' OR A.Excel取込 LIKE '警告%')"
     End Function
 
@@ -498,7 +496,7 @@ Public Class FrmPro02
     Private Function MstCheck(ByVal Check As Boolean, ByVal CodeBox As TextBox, ByVal NameBox As TextBox, ByVal Table As String, ByVal CodeCol As String, ByVal NameCol As String, ByVal Caption As String) As Boolean
         NameBox.Text = ""
         If Trim(CodeBox.Text) = "" Then Return True
-        Dim RecG As Collection = New ClassDbCtrl().SelectDbByCmdArray("SELECT " & NameCol & " FROM " & Table & " WHERE " & CodeCol & " = '" & Replace(Trim(CodeBox.Text), "'", "''") & "'")
+        Dim RecG As Collection = New ClassDbCtrl().SelectDbByCmdArray("SELECT " & NameCol & " FROM " & Table & " WHERE " & CodeCol & " = ?", Trim(CodeBox.Text))
         If RecG.Count = 0 Then
             If Check = True Then
                 MsgBox(Caption & "はマスタに未登録です。", MsgBoxStyle.Exclamation, "警告")
@@ -532,7 +530,7 @@ Public Class FrmPro02
             Return False
         End If
         If Trim(TextBox4.Text) <> "" Then
-            Dim Rec As Collection = New ClassDbCtrl().SelectDbByCmdArray("SELECT 受入単価, 仕入先コード, 棚番コード, 管理区分 FROM 物品マスタ WHERE 物品コード = '" & Replace(Trim(TextBox4.Text), "'", "''") & "'")(1)
+            Dim Rec As Collection = New ClassDbCtrl().SelectDbByCmdArray("SELECT 受入単価, 仕入先コード, 棚番コード, 管理区分 FROM 物品マスタ WHERE 物品コード = ?", Trim(TextBox4.Text))(1)
             TextBox4.Tag = CInt(Val(Rec("管理区分")))
             If TextBox2.Tag = 1 Then
                 TextBox2.Text = Rec("棚番コード")
@@ -575,7 +573,7 @@ Public Class FrmPro02
         Dim iSu As Integer
         Dim iCnt As Integer
         CDbPost = New ClassDbCtrl
-        Dim RecG As Collection = CDbPost.SelectDbByCmdArray("SELECT A.*, IFNULL(B.管理区分, 0) 管理区分" & PostFrom() & " ORDER BY A.連番")
+        Dim RecG As Collection = CDbPost.SelectDbByCmdArray("SELECT A.*, IFNULL(B.管理区分, 0) 管理区分" & PostFrom() & " ORDER BY A.連番", gTerminalNo)
         If RecG Is Nothing Then Return False
         For Each Rec As Collection In RecG
             iSu = CInt(Rec("入庫数"))
@@ -587,21 +585,22 @@ Public Class FrmPro02
             For ix As Integer = 1 To iCnt
                 sLot = If(CInt(Rec("管理区分")) = 0, "", Rec("ロット番号"))
                 If sLot = "自動割付" Then sLot = LotNew(Rec("物品コード"), CDate(Rec("入荷日付")))
-                sKey = " WHERE 入荷日付 = '" & Rec("入荷日付") & "' AND 物品コード = '" & Replace(Rec("物品コード"), "'", "''") & "' AND ロット番号 = '" & Replace(sLot, "'", "''") & "'"
-                If CDbPost.SelectDbByCmdArray("SELECT 入庫数 FROM 入荷データ" & sKey).Count = 0 Then
-                    sSql = "INSERT INTO 入荷データ (入荷日付, 発注番号, 棚番コード, 物品コード, ロット番号, 入庫数, 受入単価, 仕入先コード, 担当者コード) VALUES( '" _
-                         & Rec("入荷日付") & "','" & Replace(Rec("発注番号"), "'", "''") & "','" & Replace(Rec("棚番コード"), "'", "''") & "','" _
-                         & Replace(Rec("物品コード"), "'", "''") & "','" & Replace(sLot, "'", "''") & "', " & iSu.ToString & ", " & CDbl(Rec("受入単価")).ToString & ",'" _
-                         & Replace(Rec("仕入先コード"), "'", "''") & "','" & Replace(Rec("担当者コード"), "'", "''") & "' )"
+                sKey = " WHERE 入荷日付 = ? AND 物品コード = ? AND ロット番号 = ?"
+                Dim Vals() As Object
+                If CDbPost.SelectDbByCmdArray("SELECT 入庫数 FROM 入荷データ" & sKey, Rec("入荷日付"), Rec("物品コード"), sLot).Count = 0 Then
+                    sSql = "INSERT INTO 入荷データ (入荷日付, 発注番号, 棚番コード, 物品コード, ロット番号, 入庫数, 受入単価, 仕入先コード, 担当者コード) VALUES( " _
+                         & "?, ?, ?, ?, ?, ?, ?, ?, ? )"
+                    Vals = {Rec("入荷日付"), Rec("発注番号"), Rec("棚番コード"), Rec("物品コード"), sLot, iSu, CDbl(Rec("受入単価")), Rec("仕入先コード"), Rec("担当者コード")}
                 Else
-                    sSql = "UPDATE 入荷データ SET 入庫数 = 入庫数 + " & iSu.ToString & sKey
+                    sSql = "UPDATE 入荷データ SET 入庫数 = 入庫数 + ?" & sKey
+                    Vals = {iSu, Rec("入荷日付"), Rec("物品コード"), sLot}
                 End If
-                If CDbPost.QueryDbByCmdExecute(sSql) < 0 Then
+                If CDbPost.QueryDbByCmdExecute(sSql, Vals) < 0 Then
                     MsgBox("入荷データ書込でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
                     Return False
                 End If
             Next
-            If CDbPost.QueryDbByCmdExecute("DELETE FROM Temp入荷登録 WHERE 端末番号 = " & gTerminalNo.ToString & " AND 連番 = " & Rec("連番").ToString) < 0 Then
+            If CDbPost.QueryDbByCmdExecute("DELETE FROM Temp入荷登録 WHERE 端末番号 = ? AND 連番 = ?", gTerminalNo, CInt(Rec("連番"))) < 0 Then
                 MsgBox("入力用テーブル削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
                 Return False
             End If
