@@ -165,11 +165,11 @@ Public Class FrmPro03
         Dim iNo As Integer = GridIndexMax + 1
         If TableLayoutPanel7.Tag = 2 Then
             iNo = CInt(DataGridView1.CurrentRow.Cells("連番").Value)
-            Call CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp入庫登録 WHERE 端末番号 = " & gTerminalNo.ToString & " AND 連番 = " & iNo.ToString)
+            Call CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp入庫登録 WHERE 端末番号 = ? AND 連番 = ?", gTerminalNo, iNo)
         End If
         sSql = "INSERT INTO Temp入庫登録 (端末番号, 連番, 入庫日付, 発注番号, 棚番コード, 物品コード, ロット番号, 入庫数, 受入単価, 仕入先コード, 担当者コード, 入庫理由, Excel取込) VALUES( " _
-             & gTerminalNo.ToString & ", " & iNo.ToString & ",'" & Format(DateTimePicker2.Value, "yyyy/MM/dd") & "'," & FieldValues() & ",'' )"
-        If CDbCtrl.QueryDbByCmdExecute(sSql) < 0 Then
+             & "?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?,'' )"
+        If CDbCtrl.QueryDbByCmdExecute(sSql, New Object() {gTerminalNo, iNo, Format(DateTimePicker2.Value, "yyyy/MM/dd")}.Concat(FieldValues()).ToArray()) < 0 Then
             MsgBox("入力用テーブル登録でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
         End If
@@ -231,7 +231,7 @@ Public Class FrmPro03
             DataGridView1.Focus()
             Exit Sub
         End If
-        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp入庫登録 WHERE 端末番号 = " & gTerminalNo.ToString & " AND 連番 = " & Trim(DataGridView1.CurrentRow.Cells("連番").Value)) < 0 Then
+        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp入庫登録 WHERE 端末番号 = ? AND 連番 = ?", gTerminalNo, CInt(DataGridView1.CurrentRow.Cells("連番").Value)) < 0 Then
             MsgBox("入力用テーブル削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
         End If
@@ -268,10 +268,10 @@ Public Class FrmPro03
             ' A plan without a shelf cannot be booked until the line is corrected.
             sErr = If(Trim(cItem("棚番コード").ToString) = "", "異常:「棚番CD」未入力", "")
             If CDbCtrl.QueryDbByCmdExecute("INSERT INTO Temp入庫登録 (端末番号, 連番, 入庫日付, 発注番号, 物品コード, 棚番コード, ロット番号, 入庫数, 受入単価, 仕入先コード, 担当者コード, 入庫理由, Excel取込) VALUES( " _
-                    & gTerminalNo.ToString & ", " & GridIndexMax.ToString & ",'" & cItem("入荷日付").ToString & "','" & Replace(cItem("発注番号").ToString, "'", "''") & "','" _
-                    & Replace(cItem("物品コード").ToString, "'", "''") & "','" & Replace(cItem("棚番コード").ToString, "'", "''") & "','" & Replace(cItem("ロット番号").ToString, "'", "''") & "', " _
-                    & CInt(cItem("入庫数")).ToString & ", " & Val(cItem("受入単価").ToString).ToString & ",'" & Replace(cItem("仕入先コード").ToString, "'", "''") & "','" _
-                    & Replace(cItem("担当者コード").ToString, "'", "''") & "','','" & sErr & "' )") < 0 Then
+                    & "?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?,'', ? )", gTerminalNo, GridIndexMax, cItem("入荷日付").ToString, cItem("発注番号").ToString,
+                    cItem("物品コード").ToString, cItem("棚番コード").ToString, cItem("ロット番号").ToString,
+                    CInt(cItem("入庫数")), Val(cItem("受入単価").ToString), cItem("仕入先コード").ToString,
+                    cItem("担当者コード").ToString, sErr) < 0 Then
                 MsgBox("入力用テーブル登録でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
                 Exit For
             End If
@@ -290,7 +290,7 @@ Public Class FrmPro03
             Exit Sub
         End If
         ' A 単品 line with an auto lot becomes one row per unit.
-        Dim RecG As Collection = New ClassDbCtrl().SelectDbByCmdArray("SELECT IFNULL(SUM(CASE WHEN B.管理区分 = 2 AND A.ロット番号 = '自動割付' THEN A.入庫数 ELSE 1 END), 0) 件数" & PostFrom())
+        Dim RecG As Collection = New ClassDbCtrl().SelectDbByCmdArray("SELECT IFNULL(SUM(CASE WHEN B.管理区分 = 2 AND A.ロット番号 = '自動割付' THEN A.入庫数 ELSE 1 END), 0) 件数" & PostFrom(), gTerminalNo)
         If CheckDemoLimit("実績データ", Integer.Parse(RecG(1).Item("件数"))) = False Then
             Exit Sub
         End If
@@ -421,7 +421,7 @@ Public Class FrmPro03
     End Sub
 
     Private Sub TempTableClear()
-        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp入庫登録 WHERE 端末番号 = " & gTerminalNo.ToString) < 0 Then
+        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp入庫登録 WHERE 端末番号 = ?", gTerminalNo) < 0 Then
             MsgBox("入力用テーブル削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
         End If
@@ -436,7 +436,7 @@ Public Class FrmPro03
             & " A.仕入先コード, D.仕入先名, A.担当者コード, E.担当者名, A.入庫理由, A.Excel取込 FROM Temp入庫登録 A" _
             & " LEFT OUTER JOIN 物品マスタ B ON (A.物品コード = B.物品コード) LEFT OUTER JOIN 棚番マスタ C ON (A.棚番コード = C.棚番コード)" _
             & " LEFT OUTER JOIN 仕入先マスタ D ON (A.仕入先コード = D.仕入先コード) LEFT OUTER JOIN 担当者マスタ E ON (A.担当者コード = E.担当者コード)" _
-            & " WHERE A.端末番号 = " & gTerminalNo.ToString & " ORDER BY A.連番")
+            & " WHERE A.端末番号 = ? ORDER BY A.連番", gTerminalNo)
         If GridDT Is Nothing Then
             MsgBox("検索実行でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
@@ -472,17 +472,15 @@ Public Class FrmPro03
         Next
     End Sub
 
-    ''' <summary>The fields from 発注番号 to 入庫理由 as SQL values, in the column order of the INSERT.</summary>
-    Private Function FieldValues() As String
-        Return "'" & Replace(Trim(TextBox1.Text), "'", "''") & "','" & Replace(Trim(TextBox2.Text), "'", "''") & "','" _
-             & Replace(Trim(TextBox4.Text), "'", "''") & "','" & Replace(Trim(TextBox6.Text), "'", "''") & "', " _
-             & Trim(TextBox7.Text) & ", " & Trim(TextBox8.Text) & ",'" & Replace(Trim(TextBox9.Text), "'", "''") & "','" _
-             & Replace(Trim(TextBox11.Text), "'", "''") & "','" & Replace(Trim(TextBox13.Text), "'", "''") & "'"
+    ''' <summary>The fields from 発注番号 to 入庫理由 as SQL parameter values, in the column order of the INSERT.</summary>
+    Private Function FieldValues() As Object()
+        Return New Object() {Trim(TextBox1.Text), Trim(TextBox2.Text), Trim(TextBox4.Text), Trim(TextBox6.Text),
+            Integer.Parse(Trim(TextBox7.Text)), Double.Parse(Trim(TextBox8.Text)), Trim(TextBox9.Text), Trim(TextBox11.Text), Trim(TextBox13.Text)}
     End Function
 
-    ''' <summary>The staged lines 更新 posts: Excel取込 empty or 「警告…」.</summary>
+    ''' <summary>The staged lines 更新 posts: Excel取込 empty or 「警告…」. Takes gTerminalNo as its one parameter.</summary>
     Private Function PostFrom() As String
-        Return " FROM Temp入庫登録 A LEFT OUTER JOIN 物品マスタ B ON (A.物品コード = B.物品コード) WHERE A.端末番号 = " & gTerminalNo.ToString _
+        Return " FROM Temp入庫登録 A LEFT OUTER JOIN 物品マスタ B ON (A.物品コード = B.物品コード) WHERE A.端末番号 = ?" _
              & " AND (IFNULL(A.Excel取込, '') = '' OR A.Excel取込 LIKE '警告%')"
     End Function
 
@@ -547,7 +545,7 @@ Public Class FrmPro03
     Private Function MstCheck(ByVal Check As Boolean, ByVal CodeBox As TextBox, ByVal NameBox As TextBox, ByVal Table As String, ByVal CodeCol As String, ByVal NameCol As String, ByVal Caption As String) As Boolean
         NameBox.Text = ""
         If Trim(CodeBox.Text) = "" Then Return True
-        Dim RecG As Collection = New ClassDbCtrl().SelectDbByCmdArray("SELECT " & NameCol & " FROM " & Table & " WHERE " & CodeCol & " = '" & Replace(Trim(CodeBox.Text), "'", "''") & "'")
+        Dim RecG As Collection = New ClassDbCtrl().SelectDbByCmdArray("SELECT " & NameCol & " FROM " & Table & " WHERE " & CodeCol & " = ?", Trim(CodeBox.Text))
         If RecG.Count = 0 Then
             If Check = True Then
                 MsgBox(Caption & "はマスタに未登録です。", MsgBoxStyle.Exclamation, "警告")
@@ -581,7 +579,7 @@ Public Class FrmPro03
             Return False
         End If
         If Trim(TextBox4.Text) <> "" Then
-            Dim Rec As Collection = New ClassDbCtrl().SelectDbByCmdArray("SELECT 受入単価, 仕入先コード, 棚番コード, 管理区分 FROM 物品マスタ WHERE 物品コード = '" & Replace(Trim(TextBox4.Text), "'", "''") & "'")(1)
+            Dim Rec As Collection = New ClassDbCtrl().SelectDbByCmdArray("SELECT 受入単価, 仕入先コード, 棚番コード, 管理区分 FROM 物品マスタ WHERE 物品コード = ?", Trim(TextBox4.Text))(1)
             TextBox4.Tag = CInt(Val(Rec("管理区分")))
             If TextBox2.Tag = 1 Then
                 TextBox2.Text = Rec("棚番コード")
@@ -627,10 +625,10 @@ Public Class FrmPro03
         Dim iCnt As Integer
         Dim cSeq As Integer = 0
         CDbPost = New ClassDbCtrl
-        Dim RecG As Collection = CDbPost.SelectDbByCmdArray("SELECT A.*, IFNULL(B.管理区分, 0) 管理区分" & PostFrom() & " ORDER BY A.連番")
+        Dim RecG As Collection = CDbPost.SelectDbByCmdArray("SELECT A.*, IFNULL(B.管理区分, 0) 管理区分" & PostFrom() & " ORDER BY A.連番", gTerminalNo)
         If RecG Is Nothing Then Return False
         For Each Rec As Collection In RecG
-            sHin = Replace(Rec("物品コード"), "'", "''")
+            sHin = Rec("物品コード")
             sDate = Rec("入庫日付")
             iSu = CInt(Rec("入庫数"))
             iCnt = 1
@@ -641,40 +639,40 @@ Public Class FrmPro03
             For ix As Integer = 1 To iCnt
                 sLot = If(CInt(Rec("管理区分")) = 0, "", Rec("ロット番号"))
                 If sLot = "自動割付" Then sLot = LotNew(Rec("物品コード"), CDate(sDate))
-                sLot = Replace(sLot, "'", "''")
                 cSeq += 1
-                If PostExec("INSERT INTO 実績データ (実績日付, 実績時刻, 実績日時, 実績順序, 端末番号, 処理日付, 処理モード, 物品コード, 棚番コード, ロット番号, 担当者コード, 仕入先コード, 出荷先コード, 受入単価, 払出単価, 入庫数, 出庫数, 返却数, 入庫回数, 出庫回数, 返却回数, 出庫理由, 発注番号, 出荷番号, 備考) VALUES( '" _
-                    & Format(DateTime.Now, "yyyy/MM/dd") & "','" & Format(DateTime.Now, "HH:mm:ss") & "','" & Format(DateTime.Now, "yyyy/MM/dd HH:mm:ss") & "', " _
-                    & cSeq.ToString & ", " & gTerminalNo.ToString & ",'" & sDate & "', 1,'" & sHin & "','" & Replace(Rec("棚番コード"), "'", "''") & "','" & sLot & "','" _
-                    & Replace(Rec("担当者コード"), "'", "''") & "','" & Replace(Rec("仕入先コード"), "'", "''") & "','', " & CDbl(Rec("受入単価")).ToString & ", 0, " _
-                    & iSu.ToString & ", 0, 0, 1, 0, 0,'" & Replace(Rec("入庫理由"), "'", "''") & "','" & Replace(Rec("発注番号"), "'", "''") & "','','' )", "実績データ") = False Then
+                If PostExec("INSERT INTO 実績データ (実績日付, 実績時刻, 実績日時, 実績順序, 端末番号, 処理日付, 処理モード, 物品コード, 棚番コード, ロット番号, 担当者コード, 仕入先コード, 出荷先コード, 受入単価, 払出単価, 入庫数, 出庫数, 返却数, 入庫回数, 出庫回数, 返却回数, 出庫理由, 発注番号, 出荷番号, 備考) VALUES( " _
+                    & "?, ?, ?, ?, ?, ?, 1, ?, ?, ?, ?, ?,'', ?, 0, ?, 0, 0, 1, 0, 0, ?, ?,'','' )", "実績データ",
+                    Format(DateTime.Now, "yyyy/MM/dd"), Format(DateTime.Now, "HH:mm:ss"), Format(DateTime.Now, "yyyy/MM/dd HH:mm:ss"), cSeq, gTerminalNo, sDate,
+                    sHin, Rec("棚番コード"), sLot, Rec("担当者コード"), Rec("仕入先コード"), CDbl(Rec("受入単価")), iSu, Rec("入庫理由"), Rec("発注番号")) = False Then
                     Return False
                 End If
-                sKey = " WHERE 物品コード = '" & sHin & "' AND 棚番コード = '" & Replace(Rec("棚番コード"), "'", "''") & "' AND ロット番号 = '" & sLot & "'"
-                If CDbPost.SelectDbByCmdArray("SELECT 在庫数 FROM 在庫マスタ" & sKey).Count = 0 Then
-                    If PostExec("INSERT INTO 在庫マスタ (物品コード, 棚番コード, ロット番号, 仕入先コード, 受入単価, 在庫数, 登録日付, 入庫日付, 出庫日付, 返却日付) VALUES( '" _
-                        & sHin & "','" & Replace(Rec("棚番コード"), "'", "''") & "','" & sLot & "','" & Replace(Rec("仕入先コード"), "'", "''") & "', " _
-                        & CDbl(Rec("受入単価")).ToString & ", " & iSu.ToString & ",'" & Format(DateTime.Now, "yyyy/MM/dd") & "','" & sDate & "','','' )", "在庫マスタ") = False Then
+                sKey = " WHERE 物品コード = ? AND 棚番コード = ? AND ロット番号 = ?"
+                If CDbPost.SelectDbByCmdArray("SELECT 在庫数 FROM 在庫マスタ" & sKey, sHin, Rec("棚番コード"), sLot).Count = 0 Then
+                    If PostExec("INSERT INTO 在庫マスタ (物品コード, 棚番コード, ロット番号, 仕入先コード, 受入単価, 在庫数, 登録日付, 入庫日付, 出庫日付, 返却日付) VALUES( " _
+                        & "?, ?, ?, ?, ?, ?, ?, ?,'','' )", "在庫マスタ",
+                        sHin, Rec("棚番コード"), sLot, Rec("仕入先コード"), CDbl(Rec("受入単価")), iSu, Format(DateTime.Now, "yyyy/MM/dd"), sDate) = False Then
                         Return False
                     End If
-                ElseIf PostExec("UPDATE 在庫マスタ SET 仕入先コード = '" & Replace(Rec("仕入先コード"), "'", "''") & "', 受入単価 = " & CDbl(Rec("受入単価")).ToString _
-                        & ", 在庫数 = 在庫数 + " & iSu.ToString & ", 入庫日付 = '" & sDate & "'" & sKey, "在庫マスタ") = False Then
+                ElseIf PostExec("UPDATE 在庫マスタ SET 仕入先コード = ?, 受入単価 = ?, 在庫数 = 在庫数 + ?, 入庫日付 = ?" & sKey, "在庫マスタ",
+                        Rec("仕入先コード"), CDbl(Rec("受入単価")), iSu, sDate, sHin, Rec("棚番コード"), sLot) = False Then
                     Return False
                 End If
                 ' The plan of that date, item and lot counts as received.
-                sKey = " WHERE 入荷日付 = '" & sDate & "' AND 物品コード = '" & sHin & "' AND ロット番号 = '" & sLot & "'"
-                If PostExec("UPDATE 入荷データ SET 入庫数 = 入庫数 - " & iSu.ToString & sKey, "入荷データ") = False _
-                Or PostExec("DELETE FROM 入荷データ" & sKey & " AND 入庫数 <= 0", "入荷データ") = False Then
+                sKey = " WHERE 入荷日付 = ? AND 物品コード = ? AND ロット番号 = ?"
+                If PostExec("UPDATE 入荷データ SET 入庫数 = 入庫数 - ?" & sKey, "入荷データ", iSu, sDate, sHin, sLot) = False _
+                Or PostExec("DELETE FROM 入荷データ" & sKey & " AND 入庫数 <= 0", "入荷データ", sDate, sHin, sLot) = False Then
                     Return False
                 End If
             Next
             ' 物品マスタ.在庫数 is the sum of its 在庫マスタ rows; 最終受入単価 also keeps the price.
-            If PostExec("UPDATE 物品マスタ SET 在庫数 = (SELECT IFNULL(SUM(在庫数), 0) FROM 在庫マスタ WHERE 物品コード = '" & sHin & "')" _
-                & If(TextBox8.Tag = 1, ", 受入単価 = " & CDbl(Rec("受入単価")).ToString, "") & ", 更新日付 = '" & Format(DateTime.Now, "yyyy/MM/dd") _
-                & "', 更新時刻 = '" & Format(DateTime.Now, "HH:mm:ss") & "', 更新日時 = '" & Format(DateTime.Now, "yyyy/MM/dd HH:mm:ss") & "' WHERE 物品コード = '" & sHin & "'", "物品マスタ") = False Then
+            Dim Vals As New List(Of Object) From {sHin}
+            If TextBox8.Tag = 1 Then Vals.Add(CDbl(Rec("受入単価")))
+            Vals.AddRange({Format(DateTime.Now, "yyyy/MM/dd"), Format(DateTime.Now, "HH:mm:ss"), Format(DateTime.Now, "yyyy/MM/dd HH:mm:ss"), sHin})
+            If PostExec("UPDATE 物品マスタ SET 在庫数 = (SELECT IFNULL(SUM(在庫数), 0) FROM 在庫マスタ WHERE 物品コード = ?)" _
+                & If(TextBox8.Tag = 1, ", 受入単価 = ?", "") & ", 更新日付 = ?, 更新時刻 = ?, 更新日時 = ? WHERE 物品コード = ?", "物品マスタ", Vals.ToArray()) = False Then
                 Return False
             End If
-            If CDbPost.QueryDbByCmdExecute("DELETE FROM Temp入庫登録 WHERE 端末番号 = " & gTerminalNo.ToString & " AND 連番 = " & Rec("連番").ToString) < 0 Then
+            If CDbPost.QueryDbByCmdExecute("DELETE FROM Temp入庫登録 WHERE 端末番号 = ? AND 連番 = ?", gTerminalNo, CInt(Rec("連番"))) < 0 Then
                 MsgBox("入力用テーブル削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
                 Return False
             End If
@@ -682,8 +680,8 @@ Public Class FrmPro03
         Return True
     End Function
 
-    Private Function PostExec(ByVal sSql As String, ByVal sTable As String) As Boolean
-        If CDbPost.QueryDbByCmdExecute(sSql) < 0 Then
+    Private Function PostExec(ByVal sSql As String, ByVal sTable As String, ByVal ParamArray values() As Object) As Boolean
+        If CDbPost.QueryDbByCmdExecute(sSql, values) < 0 Then
             MsgBox(sTable & "書込でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Return False
         End If
