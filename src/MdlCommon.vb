@@ -1304,7 +1304,7 @@ NoPut2:
         Dim sLot As String = Format(LotDate, "yy") & MonthMark(LotDate.Month) & Format(LotDate, "dd")
         Dim LastNo As Integer = 0
         For Each sTable As String In New String() {"入荷データ", "実績データ", "在庫マスタ"}
-            Dim RecG As Collection = New ClassDbCtrl().SelectDbByCmdArray("SELECT MAX(ロット番号) 最大ロット FROM " & sTable & " WHERE 物品コード = '" & Replace(Trim(HinCode), "'", "''") & "' AND ロット番号 LIKE '" & sLot & "%'")
+            Dim RecG As Collection = New ClassDbCtrl().SelectDbByCmdArray("SELECT MAX(ロット番号) 最大ロット FROM " & sTable & " WHERE 物品コード = ? AND ロット番号 LIKE ?", Trim(HinCode), sLot & "%")
             If RecG.Count <> 0 AndAlso chkLength(RecG(1).Item("最大ロット")) = 10 Then
                 LastNo = Math.Max(LastNo, Integer.Parse(getMidB(RecG(1).Item("最大ロット"), 5, 5)))
             End If
