@@ -202,18 +202,20 @@ Public Class FrmPro04
             Exit Sub
         End If
         Dim sSql As String
+        Dim Vals() As Object
         If TableLayoutPanel7.Tag = 2 Then
-            sSql = "UPDATE Temp出荷登録 SET 出荷日付 = '" & Format(DateTimePicker2.Value, "yyyy/MM/dd") & "', 出荷番号 = " & SqlStr(TextBox1.Text) _
-                & ", 出荷先コード = " & SqlStr(TextBox2.Text) & ", 担当者コード = " & SqlStr(TextBox4.Text) & ", 物品コード = " & SqlStr(TextBox6.Text) _
-                & ", ロット番号 = " & SqlStr(TextBox8.Text) & ", 棚番コード = " & SqlStr(TextBox9.Text) & ", 出庫数 = " & Trim(TextBox11.Text) _
-                & ", 払出単価 = " & Trim(TextBox12.Text) & " WHERE 端末番号 = " & gTerminalNo.ToString & " AND 連番 = " & Trim(DataGridView1.CurrentRow.Cells(0).Value)
+            sSql = "UPDATE Temp出荷登録 SET 出荷日付 = ?, 出荷番号 = ?, 出荷先コード = ?, 担当者コード = ?, 物品コード = ?" _
+                & ", ロット番号 = ?, 棚番コード = ?, 出庫数 = ?, 払出単価 = ? WHERE 端末番号 = ? AND 連番 = ?"
+            Vals = {Format(DateTimePicker2.Value, "yyyy/MM/dd"), SqlStr(TextBox1.Text), SqlStr(TextBox2.Text), SqlStr(TextBox4.Text), SqlStr(TextBox6.Text),
+                SqlStr(TextBox8.Text), SqlStr(TextBox9.Text), Integer.Parse(Trim(TextBox11.Text)), Double.Parse(Trim(TextBox12.Text)), gTerminalNo, CInt(DataGridView1.CurrentRow.Cells(0).Value)}
         Else
             GridIndexMax += 1
             sSql = "INSERT INTO Temp出荷登録 (端末番号, 連番, 出荷日付, 出荷番号, 棚番コード, 物品コード, ロット番号, 出庫数, 払出単価, 出荷先コード, 担当者コード, Excel取込) VALUES( " _
-                & gTerminalNo.ToString & ", " & GridIndexMax.ToString & ", '" & Format(DateTimePicker2.Value, "yyyy/MM/dd") & "', " & SqlStr(TextBox1.Text) & ", " & SqlStr(TextBox9.Text) _
-                & ", " & SqlStr(TextBox6.Text) & ", " & SqlStr(TextBox8.Text) & ", " & Trim(TextBox11.Text) & ", " & Trim(TextBox12.Text) & ", " & SqlStr(TextBox2.Text) & ", " & SqlStr(TextBox4.Text) & ", '' )"
+                & "?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, '' )"
+            Vals = {gTerminalNo, GridIndexMax, Format(DateTimePicker2.Value, "yyyy/MM/dd"), SqlStr(TextBox1.Text), SqlStr(TextBox9.Text),
+                SqlStr(TextBox6.Text), SqlStr(TextBox8.Text), Integer.Parse(Trim(TextBox11.Text)), Double.Parse(Trim(TextBox12.Text)), SqlStr(TextBox2.Text), SqlStr(TextBox4.Text)}
         End If
-        If CDbCtrl.QueryDbByCmdExecute(sSql) < 0 Then
+        If CDbCtrl.QueryDbByCmdExecute(sSql, Vals) < 0 Then
             MsgBox("入力用テーブル登録でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
         End If
@@ -266,7 +268,7 @@ Public Class FrmPro04
             DataGridView1.Focus()
             Exit Sub
         End If
-        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp出荷登録 WHERE 端末番号 = " & gTerminalNo.ToString & " AND 連番 = " & Trim(DataGridView1.CurrentRow.Cells(0).Value)) < 0 Then
+        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp出荷登録 WHERE 端末番号 = ? AND 連番 = ?", gTerminalNo, CInt(DataGridView1.CurrentRow.Cells(0).Value)) < 0 Then
             MsgBox("入力用テーブル削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
         End If
@@ -310,8 +312,8 @@ Public Class FrmPro04
             Exit Sub
         End If
         ' Only lines whose plan does not exist yet add a 出荷データ row; the others add to its 出庫数.
-        Dim AddCnt As Integer = CInt(New ClassDbCtrl().SelectDbByCmdArray("SELECT COUNT(*) 件数 FROM (SELECT DISTINCT 出荷日付, 物品コード, ロット番号, 出荷先コード FROM Temp出荷登録 A WHERE 端末番号 = " & gTerminalNo.ToString _
-            & " AND NOT EXISTS (SELECT * FROM 出荷データ B WHERE B.出荷日付 = A.出荷日付 AND B.物品コード = A.物品コード AND B.ロット番号 = A.ロット番号 AND B.出荷先コード = A.出荷先コード))").Item(1).Item("件数"))
+        Dim AddCnt As Integer = CInt(New ClassDbCtrl().SelectDbByCmdArray("SELECT COUNT(*) 件数 FROM (SELECT DISTINCT 出荷日付, 物品コード, ロット番号, 出荷先コード FROM Temp出荷登録 A WHERE 端末番号 = ?" _
+            & " AND NOT EXISTS (SELECT * FROM 出荷データ B WHERE B.出荷日付 = A.出荷日付 AND B.物品コード = A.物品コード AND B.ロット番号 = A.ロット番号 AND B.出荷先コード = A.出荷先コード))", gTerminalNo).Item(1).Item("件数"))
         If AddCnt > 0 AndAlso CheckDemoLimit("出荷データ", AddCnt) = False Then
             Exit Sub
         End If
@@ -406,7 +408,7 @@ Public Class FrmPro04
     End Sub
 
     Private Sub TempTableClear()
-        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp出荷登録 WHERE 端末番号 = " & gTerminalNo.ToString) < 0 Then
+        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp出荷登録 WHERE 端末番号 = ?", gTerminalNo) < 0 Then
             MsgBox("入力用テーブル削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
         End If
@@ -421,7 +423,7 @@ Public Class FrmPro04
         GridDT = CDbCtrl.SelectDbByCmdTable("SELECT A.連番, A.出荷日付, A.出荷番号, A.出荷先コード, C.出荷先名, A.担当者コード, D.担当者名, A.物品コード, B.物品名, A.ロット番号, A.棚番コード, E.棚番名, A.出庫数, A.払出単価 FROM Temp出荷登録 A" _
             & " LEFT OUTER JOIN 物品マスタ B ON (A.物品コード = B.物品コード) LEFT OUTER JOIN 出荷先マスタ C ON (A.出荷先コード = C.出荷先コード)" _
             & " LEFT OUTER JOIN 担当者マスタ D ON (A.担当者コード = D.担当者コード) LEFT OUTER JOIN 棚番マスタ E ON (A.棚番コード = E.棚番コード)" _
-            & " WHERE A.端末番号 = " & gTerminalNo.ToString & " ORDER BY A.連番")
+            & " WHERE A.端末番号 = ? ORDER BY A.連番", gTerminalNo)
         If GridDT Is Nothing Then
             MsgBox("検索実行でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
@@ -458,17 +460,17 @@ Public Class FrmPro04
             Dim HinCD As String = SqlStr(Row("物品コード"))
             Dim LotNo As String = SqlStr(Row("ロット番号"))
             Dim TokCD As String = SqlStr(Row("出荷先コード"))
-            Dim Suu As String = Row("出庫数").ToString
-            Dim Cnt As Integer = CDbPost.QueryDbByCmdExecute("UPDATE 出荷データ SET 出庫数 = 出庫数 + " & Suu & " WHERE 出荷日付 = " & SyuDate & " AND 物品コード = " & HinCD & " AND ロット番号 = " & LotNo & " AND 出荷先コード = " & TokCD)
+            Dim Suu As Integer = CInt(Row("出庫数"))
+            Dim Cnt As Integer = CDbPost.QueryDbByCmdExecute("UPDATE 出荷データ SET 出庫数 = 出庫数 + ? WHERE 出荷日付 = ? AND 物品コード = ? AND ロット番号 = ? AND 出荷先コード = ?", Suu, SyuDate, HinCD, LotNo, TokCD)
             If Cnt = 0 Then
-                Cnt = CDbPost.QueryDbByCmdExecute("INSERT INTO 出荷データ (出荷日付, 出荷番号, 棚番コード, 物品コード, ロット番号, 出庫数, 払出単価, 出荷先コード, 担当者コード) VALUES( " & SyuDate & ", " & SqlStr(Row("出荷番号")) _
-                    & ", " & SqlStr(Row("棚番コード")) & ", " & HinCD & ", " & LotNo & ", " & Suu & ", " & Val(Row("払出単価") & "").ToString & ", " & TokCD & ", " & SqlStr(Row("担当者コード")) & " )")
+                Cnt = CDbPost.QueryDbByCmdExecute("INSERT INTO 出荷データ (出荷日付, 出荷番号, 棚番コード, 物品コード, ロット番号, 出庫数, 払出単価, 出荷先コード, 担当者コード) VALUES( ?, ?, ?, ?, ?, ?, ?, ?, ? )",
+                    SyuDate, SqlStr(Row("出荷番号")), SqlStr(Row("棚番コード")), HinCD, LotNo, Suu, Val(Row("払出単価") & ""), TokCD, SqlStr(Row("担当者コード")))
             End If
             If Cnt < 0 Then
                 MsgBox("出荷データ書込でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
                 Return False
             End If
-            If CDbPost.QueryDbByCmdExecute("DELETE FROM Temp出荷登録 WHERE 端末番号 = " & gTerminalNo.ToString & " AND 連番 = " & Row("連番").ToString) < 0 Then
+            If CDbPost.QueryDbByCmdExecute("DELETE FROM Temp出荷登録 WHERE 端末番号 = ? AND 連番 = ?", gTerminalNo, CInt(Row("連番"))) < 0 Then
                 MsgBox("入力用テーブル削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
                 Return False
             End If
@@ -476,8 +478,9 @@ Public Class FrmPro04
         Return True
     End Function
 
+    ''' <summary>A text as an SQL parameter value: trimmed, with Nothing or DBNull as "".</summary>
     Private Function SqlStr(ByVal Text As Object) As String
-        Return "'" & Replace(Trim(Text & ""), "'", "''") & "'"
+        Return Trim(Text & "")
     End Function
 
     ''' <summary>
@@ -490,7 +493,7 @@ Public Class FrmPro04
             Return True
         End If
         CDbCtrl = New ClassDbCtrl
-        Dim TbRec As Collection = CDbCtrl.SelectDbByCmdArray("SELECT 物品名, 払出単価, 管理区分, 棚番コード FROM 物品マスタ WHERE 物品コード = " & SqlStr(TextBox6.Text))
+        Dim TbRec As Collection = CDbCtrl.SelectDbByCmdArray("SELECT 物品名, 払出単価, 管理区分, 棚番コード FROM 物品マスタ WHERE 物品コード = ?", SqlStr(TextBox6.Text))
         If TbRec.Count = 0 Then
             If Check = True Then
                 MsgBox("物品CDはマスタに未登録です。", MsgBoxStyle.Exclamation, "警告")
@@ -539,7 +542,7 @@ Public Class FrmPro04
             Return True
         End If
         CDbCtrl = New ClassDbCtrl
-        Dim TbRec As Collection = CDbCtrl.SelectDbByCmdArray("SELECT " & NameCol & " FROM " & Table & " WHERE " & CodeCol & " = " & SqlStr(CodeBox.Text))
+        Dim TbRec As Collection = CDbCtrl.SelectDbByCmdArray("SELECT " & NameCol & " FROM " & Table & " WHERE " & CodeCol & " = ?", SqlStr(CodeBox.Text))
         If TbRec.Count = 0 Then
             If Check = True Then
                 MsgBox(Caption & "CDはマスタに未登録です。", MsgBoxStyle.Exclamation, "警告")
