@@ -230,12 +230,10 @@ Public Class FrmPro05
         End If
         Dim SyoDate As String = Format(DateTimePicker2.Value, "yyyy/MM/dd")
         If TableLayoutPanel7.Tag = 2 Then
-            Dim sSql As String = "UPDATE Temp出庫登録 SET 出庫日付 = '" & SyoDate & "', 出荷番号 = " & SqlStr(TextBox1.Text) _
-                & ", 出荷先コード = " & SqlStr(TextBox2.Text) & ", 担当者コード = " & SqlStr(TextBox4.Text) & ", 物品コード = " & SqlStr(TextBox6.Text) _
-                & ", 棚番コード = " & SqlStr(TextBox9.Text) & ", ロット番号 = " & SqlStr(TextBox8.Text) & ", 出庫数 = " & Suu.ToString _
-                & ", 払出単価 = " & Trim(TextBox12.Text) & ", 出庫理由 = " & SqlStr(TextBox13.Text) _
-                & " WHERE 端末番号 = " & gTerminalNo.ToString & " AND 連番 = " & Seq.ToString
-            If CDbCtrl.QueryDbByCmdExecute(sSql) < 0 Then
+            Dim sSql As String = "UPDATE Temp出庫登録 SET 出庫日付 = ?, 出荷番号 = ?, 出荷先コード = ?, 担当者コード = ?, 物品コード = ?" _
+                & ", 棚番コード = ?, ロット番号 = ?, 出庫数 = ?, 払出単価 = ?, 出庫理由 = ? WHERE 端末番号 = ? AND 連番 = ?"
+            If CDbCtrl.QueryDbByCmdExecute(sSql, SyoDate, SqlStr(TextBox1.Text), SqlStr(TextBox2.Text), SqlStr(TextBox4.Text), SqlStr(TextBox6.Text),
+                    SqlStr(TextBox9.Text), SqlStr(TextBox8.Text), Suu, Double.Parse(Trim(TextBox12.Text)), SqlStr(TextBox13.Text), gTerminalNo, Seq) < 0 Then
                 MsgBox("入力用テーブル登録でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
                 Exit Sub
             End If
@@ -314,7 +312,7 @@ Public Class FrmPro05
             DataGridView1.Focus()
             Exit Sub
         End If
-        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp出庫登録 WHERE 端末番号 = " & gTerminalNo.ToString & " AND 連番 = " & Trim(DataGridView1.CurrentRow.Cells(0).Value)) < 0 Then
+        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp出庫登録 WHERE 端末番号 = ? AND 連番 = ?", gTerminalNo, CInt(DataGridView1.CurrentRow.Cells(0).Value)) < 0 Then
             MsgBox("入力用テーブル削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
         End If
@@ -498,7 +496,7 @@ Public Class FrmPro05
     End Sub
 
     Private Sub TempTableClear()
-        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp出庫登録 WHERE 端末番号 = " & gTerminalNo.ToString) < 0 Then
+        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp出庫登録 WHERE 端末番号 = ?", gTerminalNo) < 0 Then
             MsgBox("入力用テーブル削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
         End If
@@ -513,7 +511,7 @@ Public Class FrmPro05
         GridDT = CDbCtrl.SelectDbByCmdTable("SELECT A.連番, A.出庫日付, A.出荷番号, A.出荷先コード, C.出荷先名, A.担当者コード, D.担当者名, A.物品コード, B.物品名, A.ロット番号, A.棚番コード, E.棚番名, A.出庫数, A.払出単価, A.出庫理由 FROM Temp出庫登録 A" _
             & " LEFT OUTER JOIN 物品マスタ B ON (A.物品コード = B.物品コード) LEFT OUTER JOIN 出荷先マスタ C ON (A.出荷先コード = C.出荷先コード)" _
             & " LEFT OUTER JOIN 担当者マスタ D ON (A.担当者コード = D.担当者コード) LEFT OUTER JOIN 棚番マスタ E ON (A.棚番コード = E.棚番コード)" _
-            & " WHERE A.端末番号 = " & gTerminalNo.ToString & " ORDER BY A.連番")
+            & " WHERE A.端末番号 = ? ORDER BY A.連番", gTerminalNo)
         If GridDT Is Nothing Then
             MsgBox("検索実行でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
@@ -544,9 +542,9 @@ Public Class FrmPro05
     Private Function LineAdd(SyoDate As String, SyuNo As String, TokCD As String, SyaCD As String, HinCD As String, LocCD As String, LotNo As String, Suu As Integer, Tanka As String, Riyu As String) As Boolean
         GridIndexMax += 1
         Dim sSql As String = "INSERT INTO Temp出庫登録 (端末番号, 連番, 出庫日付, 出荷番号, 物品コード, 棚番コード, ロット番号, 出庫数, 払出単価, 出荷先コード, 担当者コード, 出庫理由, Excel取込) VALUES( " _
-            & gTerminalNo.ToString & ", " & GridIndexMax.ToString & ", " & SqlStr(SyoDate) & ", " & SqlStr(SyuNo) & ", " & SqlStr(HinCD) & ", " & SqlStr(LocCD) _
-            & ", " & SqlStr(LotNo) & ", " & Suu.ToString & ", " & Val(Tanka).ToString & ", " & SqlStr(TokCD) & ", " & SqlStr(SyaCD) & ", " & SqlStr(Riyu) & ", '' )"
-        If CDbCtrl.QueryDbByCmdExecute(sSql) < 0 Then
+            & "?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, '' )"
+        If CDbCtrl.QueryDbByCmdExecute(sSql, gTerminalNo, GridIndexMax, SqlStr(SyoDate), SqlStr(SyuNo), SqlStr(HinCD), SqlStr(LocCD),
+                SqlStr(LotNo), Suu, Val(Tanka), SqlStr(TokCD), SqlStr(SyaCD), SqlStr(Riyu)) < 0 Then
             MsgBox("入力用テーブル登録でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Return False
         End If
@@ -558,14 +556,18 @@ Public Class FrmPro05
     ''' leaving out line Seq.
     ''' </summary>
     Private Function ZaiSuuGet(ByVal LocCD As String, ByVal LotNo As String, ByVal Seq As Integer) As Integer
-        Dim sWhere As String = "物品コード = " & SqlStr(TextBox6.Text)
+        Dim sWhere As String = "物品コード = ?"
+        Dim WhereV As New List(Of Object) From {SqlStr(TextBox6.Text)}
         If LocCD <> "" Then
-            sWhere = sWhere & " AND 棚番コード = " & SqlStr(LocCD)
+            sWhere = sWhere & " AND 棚番コード = ?"
+            WhereV.Add(SqlStr(LocCD))
         End If
         If LotNo <> "" Then
-            sWhere = sWhere & " AND ロット番号 = " & SqlStr(LotNo)
+            sWhere = sWhere & " AND ロット番号 = ?"
+            WhereV.Add(SqlStr(LotNo))
         End If
-        Dim TbRec As Collection = New ClassDbCtrl().SelectDbByCmdArray("SELECT (SELECT IFNULL(SUM(在庫数), 0) FROM 在庫マスタ WHERE " & sWhere & ") - (SELECT IFNULL(SUM(出庫数), 0) FROM Temp出庫登録 WHERE 端末番号 = " & gTerminalNo.ToString & " AND 連番 <> " & Seq.ToString & " AND " & sWhere & ") 残数")
+        Dim TbRec As Collection = New ClassDbCtrl().SelectDbByCmdArray("SELECT (SELECT IFNULL(SUM(在庫数), 0) FROM 在庫マスタ WHERE " & sWhere & ") - (SELECT IFNULL(SUM(出庫数), 0) FROM Temp出庫登録 WHERE 端末番号 = ? AND 連番 <> ? AND " & sWhere & ") 残数",
+            WhereV.Concat(New Object() {gTerminalNo, Seq}).Concat(WhereV).ToArray())
         Return CInt(TbRec.Item(1).Item("残数"))
     End Function
 
@@ -584,35 +586,38 @@ Public Class FrmPro05
             Dim LocCD As String = SqlStr(Row("棚番コード"))
             Dim LotNo As String = SqlStr(Row("ロット番号"))
             Dim TokCD As String = SqlStr(Row("出荷先コード"))
-            Dim Suu As String = Row("出庫数").ToString
+            Dim Suu As Integer = CInt(Row("出庫数"))
             Seq += 1
-            Dim sSql As String = "INSERT INTO 実績データ (実績日付, 実績時刻, 実績日時, 実績順序, 端末番号, 処理日付, 処理モード, 物品コード, 棚番コード, ロット番号, 担当者コード, 仕入先コード, 出荷先コード, 受入単価, 払出単価, 入庫数, 出庫数, 返却数, 入庫回数, 出庫回数, 返却回数, 出庫理由, 発注番号, 出荷番号, 備考) VALUES( '" _
-                & sNow.Substring(0, 10) & "','" & sNow.Substring(11) & "','" & sNow & "', " & Seq.ToString & ", " & gTerminalNo.ToString & ", " & SyoDate & ", 2, " & HinCD & ", " & LocCD & ", " & LotNo _
-                & ", " & SqlStr(Row("担当者コード")) & ", '', " & TokCD & ", 0, " & Val(Row("払出単価") & "").ToString & ", 0, " & Suu & ", 0, 0, 1, 0, " & SqlStr(Row("出庫理由")) & ", '', " & SqlStr(Row("出荷番号")) & ", '' )"
-            If CDbPost.QueryDbByCmdExecute(sSql) < 0 Then
+            Dim sSql As String = "INSERT INTO 実績データ (実績日付, 実績時刻, 実績日時, 実績順序, 端末番号, 処理日付, 処理モード, 物品コード, 棚番コード, ロット番号, 担当者コード, 仕入先コード, 出荷先コード, 受入単価, 払出単価, 入庫数, 出庫数, 返却数, 入庫回数, 出庫回数, 返却回数, 出庫理由, 発注番号, 出荷番号, 備考) VALUES( " _
+                & "?, ?, ?, ?, ?, ?, 2, ?, ?, ?, ?, '', ?, 0, ?, 0, ?, 0, 0, 1, 0, ?, '', ?, '' )"
+            If CDbPost.QueryDbByCmdExecute(sSql, sNow.Substring(0, 10), sNow.Substring(11), sNow, Seq, gTerminalNo, SyoDate, HinCD, LocCD, LotNo,
+                    SqlStr(Row("担当者コード")), TokCD, Val(Row("払出単価") & ""), Suu, SqlStr(Row("出庫理由")), SqlStr(Row("出荷番号"))) < 0 Then
                 MsgBox("実績データ書込でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
                 Return False
             End If
-            Dim sKey As String = " WHERE 物品コード = " & HinCD & " AND 棚番コード = " & LocCD & " AND ロット番号 = " & LotNo
-            Dim Cnt As Integer = CDbPost.QueryDbByCmdExecute("UPDATE 在庫マスタ SET 在庫数 = 在庫数 - " & Suu & ", 出庫日付 = " & SyoDate & sKey)
+            Dim sKey As String = " WHERE 物品コード = ? AND 棚番コード = ? AND ロット番号 = ?"
+            Dim Cnt As Integer = CDbPost.QueryDbByCmdExecute("UPDATE 在庫マスタ SET 在庫数 = 在庫数 - ?, 出庫日付 = ?" & sKey, Suu, SyoDate, HinCD, LocCD, LotNo)
             If Cnt = 0 Then
-                Cnt = CDbPost.QueryDbByCmdExecute("INSERT INTO 在庫マスタ (物品コード, 棚番コード, ロット番号, 仕入先コード, 受入単価, 在庫数, 登録日付, 入庫日付, 出庫日付, 返却日付) SELECT 物品コード, " & LocCD & ", " & LotNo & ", '', 受入単価, -" & Suu & ", '" & sNow.Substring(0, 10) & "', '', " & SyoDate & ", '' FROM 物品マスタ WHERE 物品コード = " & HinCD)
+                Cnt = CDbPost.QueryDbByCmdExecute("INSERT INTO 在庫マスタ (物品コード, 棚番コード, ロット番号, 仕入先コード, 受入単価, 在庫数, 登録日付, 入庫日付, 出庫日付, 返却日付) SELECT 物品コード, ?, ?, '', 受入単価, -?, ?, '', ?, '' FROM 物品マスタ WHERE 物品コード = ?",
+                    LocCD, LotNo, Suu, sNow.Substring(0, 10), SyoDate, HinCD)
             End If
             If Cnt < 0 Then
                 MsgBox("在庫マスタ書込でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
                 Return False
             End If
-            If CDbPost.QueryDbByCmdExecute("UPDATE 物品マスタ SET 在庫数 = (SELECT IFNULL(SUM(在庫数), 0) FROM 在庫マスタ WHERE 物品コード = " & HinCD & "), 更新日付 = '" & sNow.Substring(0, 10) & "', 更新時刻 = '" & sNow.Substring(11) & "', 更新日時 = '" & sNow & "' WHERE 物品コード = " & HinCD) < 0 Then
+            If CDbPost.QueryDbByCmdExecute("UPDATE 物品マスタ SET 在庫数 = (SELECT IFNULL(SUM(在庫数), 0) FROM 在庫マスタ WHERE 物品コード = ?), 更新日付 = ?, 更新時刻 = ?, 更新日時 = ? WHERE 物品コード = ?",
+                    HinCD, sNow.Substring(0, 10), sNow.Substring(11), sNow, HinCD) < 0 Then
                 MsgBox("物品マスタ書込でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
                 Return False
             End If
             ' The plan this line fulfils: otherwise it stays red on the menu and in 商品出納帳's 予定.
-            sKey = " WHERE 出荷日付 = " & SyoDate & " AND 物品コード = " & HinCD & " AND 出荷先コード = " & TokCD & " AND (ロット番号 = '' OR ロット番号 = " & LotNo & ")"
-            If CDbPost.QueryDbByCmdExecute("UPDATE 出荷データ SET 出庫数 = 出庫数 - " & Suu & sKey) < 0 Or CDbPost.QueryDbByCmdExecute("DELETE FROM 出荷データ" & sKey & " AND 出庫数 <= 0") < 0 Then
+            sKey = " WHERE 出荷日付 = ? AND 物品コード = ? AND 出荷先コード = ? AND (ロット番号 = '' OR ロット番号 = ?)"
+            If CDbPost.QueryDbByCmdExecute("UPDATE 出荷データ SET 出庫数 = 出庫数 - ?" & sKey, Suu, SyoDate, HinCD, TokCD, LotNo) < 0 _
+            Or CDbPost.QueryDbByCmdExecute("DELETE FROM 出荷データ" & sKey & " AND 出庫数 <= 0", SyoDate, HinCD, TokCD, LotNo) < 0 Then
                 MsgBox("出荷データ書込でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
                 Return False
             End If
-            If CDbPost.QueryDbByCmdExecute("DELETE FROM Temp出庫登録 WHERE 端末番号 = " & gTerminalNo.ToString & " AND 連番 = " & Row("連番").ToString) < 0 Then
+            If CDbPost.QueryDbByCmdExecute("DELETE FROM Temp出庫登録 WHERE 端末番号 = ? AND 連番 = ?", gTerminalNo, CInt(Row("連番"))) < 0 Then
                 MsgBox("入力用テーブル削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
                 Return False
             End If
@@ -620,12 +625,13 @@ Public Class FrmPro05
         Return True
     End Function
 
+    ''' <summary>A text as an SQL parameter value: trimmed, with Nothing or DBNull as "".</summary>
     Private Function SqlStr(ByVal Text As Object) As String
-        Return "'" & Replace(Trim(Text & ""), "'", "''") & "'"
+        Return Trim(Text & "")
     End Function
 
     Private Function HinLocGet(ByVal HinCode As String) As String
-        Dim TbRec As Collection = New ClassDbCtrl().SelectDbByCmdArray("SELECT 棚番コード FROM 物品マスタ WHERE 物品コード = " & SqlStr(HinCode))
+        Dim TbRec As Collection = New ClassDbCtrl().SelectDbByCmdArray("SELECT 棚番コード FROM 物品マスタ WHERE 物品コード = ?", SqlStr(HinCode))
         If TbRec.Count = 0 Then
             Return ""
         End If
@@ -642,7 +648,7 @@ Public Class FrmPro05
             Return True
         End If
         CDbCtrl = New ClassDbCtrl
-        Dim TbRec As Collection = CDbCtrl.SelectDbByCmdArray("SELECT 物品名, 払出単価, 管理区分, 棚番コード FROM 物品マスタ WHERE 物品コード = " & SqlStr(TextBox6.Text))
+        Dim TbRec As Collection = CDbCtrl.SelectDbByCmdArray("SELECT 物品名, 払出単価, 管理区分, 棚番コード FROM 物品マスタ WHERE 物品コード = ?", SqlStr(TextBox6.Text))
         If TbRec.Count = 0 Then
             If Check = True Then
                 MsgBox("物品CDはマスタに未登録です。", MsgBoxStyle.Exclamation, "警告")
@@ -691,7 +697,7 @@ Public Class FrmPro05
             Return True
         End If
         CDbCtrl = New ClassDbCtrl
-        Dim TbRec As Collection = CDbCtrl.SelectDbByCmdArray("SELECT " & NameCol & " FROM " & Table & " WHERE " & CodeCol & " = " & SqlStr(CodeBox.Text))
+        Dim TbRec As Collection = CDbCtrl.SelectDbByCmdArray("SELECT " & NameCol & " FROM " & Table & " WHERE " & CodeCol & " = ?", SqlStr(CodeBox.Text))
         If TbRec.Count = 0 Then
             If Check = True Then
                 MsgBox(Caption & "CDはマスタに未登録です。", MsgBoxStyle.Exclamation, "警告")
