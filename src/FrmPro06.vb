@@ -173,6 +173,7 @@ Public Class FrmPro06
     ''' </summary>
     Private Sub BtnFnc01_Click(sender As Object, e As EventArgs) Handles BtnFnc01.Click
         Dim sSql As String
+        Dim Values() As Object
         If Not (LenCheck(TextBox1, "物品CD") AndAlso LenCheck(TextBox3, "棚番CD") AndAlso LenCheck(TextBox5, "LotNo.") _
                 AndAlso LenCheck(TextBox6, "返却数") AndAlso LenCheck(TextBox7, "在庫単価") AndAlso LenCheck(TextBox8, "出荷先CD") _
                 AndAlso LenCheck(TextBox10, "担当者CD") AndAlso LenCheck(TextBox12, "返却理由")) Then
@@ -219,28 +220,16 @@ Public Class FrmPro06
         If TableLayoutPanel7.Tag = 1 Then
             GridIndexMax += 1
             sSql = "INSERT INTO Temp返却登録 (端末番号, 連番, 返却日付, 物品コード, 棚番コード, ロット番号, 返却数, 在庫単価, 出荷先コード, 担当者コード, 返却理由, Excel取込) VALUES( " _
-                 & gTerminalNo.ToString & ", " & GridIndexMax.ToString & ",'" _
-                 & Format(DateTimePicker2.Value, "yyyy/MM/dd") & "','" _
-                 & Replace(Trim(TextBox1.Text), "'", "''") & "','" _
-                 & Replace(Trim(TextBox3.Text), "'", "''") & "','" _
-                 & Replace(Trim(TextBox5.Text), "'", "''") & "', " _
-                 & Trim(TextBox6.Text) & ", " & Trim(TextBox7.Text) & ",'" _
-                 & Replace(Trim(TextBox8.Text), "'", "''") & "','" _
-                 & Replace(Trim(TextBox10.Text), "'", "''") & "','" _
-                 & Replace(Trim(TextBox12.Text), "'", "''") & "','' )"
+                 & "?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?,'' )"
+            Values = {gTerminalNo, GridIndexMax, Format(DateTimePicker2.Value, "yyyy/MM/dd"), Trim(TextBox1.Text), Trim(TextBox3.Text), Trim(TextBox5.Text), _
+                      CInt(Trim(TextBox6.Text)), CDbl(Trim(TextBox7.Text)), Trim(TextBox8.Text), Trim(TextBox10.Text), Trim(TextBox12.Text)}
         Else
-            sSql = "UPDATE Temp返却登録 SET 返却日付 = '" & Format(DateTimePicker2.Value, "yyyy/MM/dd") _
-                 & "',物品コード = '" & Replace(Trim(TextBox1.Text), "'", "''") _
-                 & "',棚番コード = '" & Replace(Trim(TextBox3.Text), "'", "''") _
-                 & "',ロット番号 = '" & Replace(Trim(TextBox5.Text), "'", "''") _
-                 & "',返却数 = " & Trim(TextBox6.Text) & ",在庫単価 = " & Trim(TextBox7.Text) _
-                 & ",出荷先コード = '" & Replace(Trim(TextBox8.Text), "'", "''") _
-                 & "',担当者コード = '" & Replace(Trim(TextBox10.Text), "'", "''") _
-                 & "',返却理由 = '" & Replace(Trim(TextBox12.Text), "'", "''") _
-                 & "',Excel取込 = '' WHERE 端末番号 = " & gTerminalNo.ToString _
-                 & " AND 連番 = " & Trim(DataGridView1.CurrentRow.Cells(0).Value)
+            sSql = "UPDATE Temp返却登録 SET 返却日付 = ?,物品コード = ?,棚番コード = ?,ロット番号 = ?,返却数 = ?,在庫単価 = ?" _
+                 & ",出荷先コード = ?,担当者コード = ?,返却理由 = ?,Excel取込 = '' WHERE 端末番号 = ? AND 連番 = ?"
+            Values = {Format(DateTimePicker2.Value, "yyyy/MM/dd"), Trim(TextBox1.Text), Trim(TextBox3.Text), Trim(TextBox5.Text), CInt(Trim(TextBox6.Text)), CDbl(Trim(TextBox7.Text)), _
+                      Trim(TextBox8.Text), Trim(TextBox10.Text), Trim(TextBox12.Text), gTerminalNo, CInt(DataGridView1.CurrentRow.Cells(0).Value)}
         End If
-        If CDbCtrl.QueryDbByCmdExecute(sSql) < 0 Then
+        If CDbCtrl.QueryDbByCmdExecute(sSql, Values) < 0 Then
             MsgBox("入力用テーブル登録でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
         End If
@@ -305,7 +294,7 @@ Public Class FrmPro06
             DataGridView1.Focus()
             Exit Sub
         End If
-        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp返却登録 WHERE 端末番号 = " & gTerminalNo.ToString & " AND 連番 = " & Trim(DataGridView1.CurrentRow.Cells(0).Value)) < 0 Then
+        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp返却登録 WHERE 端末番号 = ? AND 連番 = ?", gTerminalNo, CInt(DataGridView1.CurrentRow.Cells(0).Value)) < 0 Then
             MsgBox("入力用テーブル削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
         End If
@@ -455,7 +444,7 @@ Public Class FrmPro06
     End Sub
 
     Private Sub TempTableClear()
-        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp返却登録 WHERE 端末番号 = " & gTerminalNo.ToString) < 0 Then
+        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp返却登録 WHERE 端末番号 = ?", gTerminalNo) < 0 Then
             MsgBox("入力用テーブル削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
         End If
@@ -472,7 +461,7 @@ Public Class FrmPro06
         GridDT = CDbCtrl.SelectDbByCmdTable("SELECT A.連番, A.返却日付, A.物品コード, B.物品名, A.棚番コード, C.棚番名, A.ロット番号, A.返却数, A.在庫単価, A.出荷先コード, D.出荷先名, A.担当者コード, E.担当者名, A.返却理由, A.Excel取込 FROM Temp返却登録 A" _
             & " LEFT OUTER JOIN 物品マスタ B ON (A.物品コード = B.物品コード) LEFT OUTER JOIN 棚番マスタ C ON (A.棚番コード = C.棚番コード)" _
             & " LEFT OUTER JOIN 出荷先マスタ D ON (A.出荷先コード = D.出荷先コード) LEFT OUTER JOIN 担当者マスタ E ON (A.担当者コード = E.担当者コード)" _
-            & " WHERE A.端末番号 = " & gTerminalNo.ToString & " ORDER BY A.連番")
+            & " WHERE A.端末番号 = ? ORDER BY A.連番", gTerminalNo)
         If GridDT Is Nothing Then
             MsgBox("検索実行でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
@@ -551,7 +540,7 @@ Public Class FrmPro06
             TextBox6.ReadOnly = False
             Return True
         End If
-        TbRec = New ClassDbCtrl().SelectDbByCmdArray("SELECT 物品名, 受入単価, 管理区分 FROM 物品マスタ WHERE 物品コード = '" & Replace(Trim(TextBox1.Text), "'", "''") & "'")
+        TbRec = New ClassDbCtrl().SelectDbByCmdArray("SELECT 物品名, 受入単価, 管理区分 FROM 物品マスタ WHERE 物品コード = ?", Trim(TextBox1.Text))
         If TbRec.Count = 0 Then
             If Check = True Then
                 MsgBox("物品CDはマスタに未登録です。", MsgBoxStyle.Exclamation, "警告")
@@ -585,7 +574,7 @@ Public Class FrmPro06
             NameBox.Text = ""
             Return True
         End If
-        TbRec = New ClassDbCtrl().SelectDbByCmdArray("SELECT " & Table & "名 FROM " & Table & "マスタ WHERE " & Table & "コード = '" & Replace(Trim(CodeBox.Text), "'", "''") & "'")
+        TbRec = New ClassDbCtrl().SelectDbByCmdArray("SELECT " & Table & "名 FROM " & Table & "マスタ WHERE " & Table & "コード = ?", Trim(CodeBox.Text))
         If TbRec.Count = 0 Then
             If Check = True Then
                 MsgBox(Caption & "はマスタに未登録です。", MsgBoxStyle.Exclamation, "警告")
@@ -612,8 +601,8 @@ Public Class FrmPro06
     End Function
 
     ''' <summary>Runs one write of the posting; a failure shows which table it was.</summary>
-    Private Function Post(ByVal sSql As String, ByVal Target As String) As Boolean
-        If CDbPost.QueryDbByCmdExecute(sSql) < 0 Then
+    Private Function Post(ByVal sSql As String, ByVal Target As String, ByVal ParamArray Values() As Object) As Boolean
+        If CDbPost.QueryDbByCmdExecute(sSql, Values) < 0 Then
             MsgBox(Target & "でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Return False
         End If
@@ -631,39 +620,36 @@ Public Class FrmPro06
         Dim cSeq As Integer = 0
         Dim sHin, sLoc, sLot, sKey, sSql As String
         CDbPost = New ClassDbCtrl
-        TbRec = CDbPost.SelectDbByCmdArray("SELECT * FROM Temp返却登録 WHERE 端末番号 = " & gTerminalNo.ToString & " ORDER BY 連番")
+        TbRec = CDbPost.SelectDbByCmdArray("SELECT * FROM Temp返却登録 WHERE 端末番号 = ? ORDER BY 連番", gTerminalNo)
         For Each Rec As Collection In TbRec
-            sHin = Replace(Rec("物品コード"), "'", "''")
-            sLoc = Replace(Rec("棚番コード"), "'", "''")
-            sLot = Replace(Rec("ロット番号"), "'", "''")
-            sKey = " WHERE 物品コード = '" & sHin & "' AND 棚番コード = '" & sLoc & "' AND ロット番号 = '" & sLot & "'"
+            sHin = Rec("物品コード")
+            sLoc = Rec("棚番コード")
+            sLot = Rec("ロット番号")
+            sKey = " WHERE 物品コード = ? AND 棚番コード = ? AND ロット番号 = ?"
             cSeq += 1
-            sSql = "INSERT INTO 実績データ (実績日付, 実績時刻, 実績日時, 実績順序, 端末番号, 処理日付, 処理モード, 物品コード, 棚番コード, ロット番号, 担当者コード, 仕入先コード, 出荷先コード, 受入単価, 払出単価, 入庫数, 出庫数, 返却数, 入庫回数, 出庫回数, 返却回数, 出庫理由, 発注番号, 出荷番号, 備考) VALUES( '" _
-                 & Format(sNow, "yyyy/MM/dd") & "','" & Format(sNow, "HH:mm:ss") & "','" & Format(sNow, "yyyy/MM/dd HH:mm:ss") & "', " _
-                 & cSeq.ToString & ", " & gTerminalNo.ToString & ",'" & Rec("返却日付") & "', 3,'" & sHin & "','" & sLoc & "','" & sLot & "','" _
-                 & Replace(Rec("担当者コード"), "'", "''") & "','','" & Replace(Rec("出荷先コード"), "'", "''") & "', " _
-                 & Rec("在庫単価").ToString & ", 0, 0, 0, " & Rec("返却数").ToString & ", 0, 0, 1,'" _
-                 & Replace(Rec("返却理由"), "'", "''") & "','','','' )"
-            If Post(sSql, "実績データ書込") = False Then
+            sSql = "INSERT INTO 実績データ (実績日付, 実績時刻, 実績日時, 実績順序, 端末番号, 処理日付, 処理モード, 物品コード, 棚番コード, ロット番号, 担当者コード, 仕入先コード, 出荷先コード, 受入単価, 払出単価, 入庫数, 出庫数, 返却数, 入庫回数, 出庫回数, 返却回数, 出庫理由, 発注番号, 出荷番号, 備考) VALUES( " _
+                 & "?, ?, ?, ?, ?, ?, 3, ?, ?, ?, ?,'', ?, ?, 0, 0, 0, ?, 0, 0, 1, ?,'','','' )"
+            If Post(sSql, "実績データ書込", Format(sNow, "yyyy/MM/dd"), Format(sNow, "HH:mm:ss"), Format(sNow, "yyyy/MM/dd HH:mm:ss"), cSeq, gTerminalNo, Rec("返却日付"), _
+                    sHin, sLoc, sLot, Rec("担当者コード"), Rec("出荷先コード"), CDbl(Rec("在庫単価")), CInt(Rec("返却数")), Rec("返却理由")) = False Then
                 Return False
             End If
-            If CDbPost.SelectDbByCmdArray("SELECT 在庫数 FROM 在庫マスタ" & sKey).Count = 0 Then
-                sSql = "INSERT INTO 在庫マスタ (物品コード, 棚番コード, ロット番号, 仕入先コード, 受入単価, 在庫数, 登録日付, 入庫日付, 出庫日付, 返却日付) VALUES( '" _
-                     & sHin & "','" & sLoc & "','" & sLot & "','', " & Rec("在庫単価").ToString & ", 0,'" & Format(sNow, "yyyy/MM/dd") & "','','','' )"
-                If Post(sSql, "在庫マスタ書込") = False Then
+            If CDbPost.SelectDbByCmdArray("SELECT 在庫数 FROM 在庫マスタ" & sKey, sHin, sLoc, sLot).Count = 0 Then
+                sSql = "INSERT INTO 在庫マスタ (物品コード, 棚番コード, ロット番号, 仕入先コード, 受入単価, 在庫数, 登録日付, 入庫日付, 出庫日付, 返却日付) VALUES( " _
+                     & "?, ?, ?,'', ?, 0, ?,'','','' )"
+                If Post(sSql, "在庫マスタ書込", sHin, sLoc, sLot, CDbl(Rec("在庫単価")), Format(sNow, "yyyy/MM/dd")) = False Then
                     Return False
                 End If
             End If
-            If Post("UPDATE 在庫マスタ SET 在庫数 = 在庫数 + " & Rec("返却数").ToString & ", 返却日付 = '" & Rec("返却日付") & "'" & sKey, "在庫マスタ書込") = False Then
+            If Post("UPDATE 在庫マスタ SET 在庫数 = 在庫数 + ?, 返却日付 = ?" & sKey, "在庫マスタ書込", CInt(Rec("返却数")), Rec("返却日付"), sHin, sLoc, sLot) = False Then
                 Return False
             End If
-            sSql = "UPDATE 物品マスタ SET 在庫数 = (SELECT IFNULL(SUM(在庫数), 0) FROM 在庫マスタ WHERE 物品コード = '" & sHin & "')" _
-                 & ",更新日付 = '" & Format(sNow, "yyyy/MM/dd") & "',更新時刻 = '" & Format(sNow, "HH:mm:ss") & "',更新日時 = '" & Format(sNow, "yyyy/MM/dd HH:mm:ss") & "'" _
-                 & " WHERE 物品コード = '" & sHin & "'"
-            If Post(sSql, "物品マスタ書込") = False Then
+            sSql = "UPDATE 物品マスタ SET 在庫数 = (SELECT IFNULL(SUM(在庫数), 0) FROM 在庫マスタ WHERE 物品コード = ?)" _
+                 & ",更新日付 = ?,更新時刻 = ?,更新日時 = ?" _
+                 & " WHERE 物品コード = ?"
+            If Post(sSql, "物品マスタ書込", sHin, Format(sNow, "yyyy/MM/dd"), Format(sNow, "HH:mm:ss"), Format(sNow, "yyyy/MM/dd HH:mm:ss"), sHin) = False Then
                 Return False
             End If
-            If Post("DELETE FROM Temp返却登録 WHERE 端末番号 = " & gTerminalNo.ToString & " AND 連番 = " & Rec("連番").ToString, "入力用テーブル削除") = False Then
+            If Post("DELETE FROM Temp返却登録 WHERE 端末番号 = ? AND 連番 = ?", "入力用テーブル削除", gTerminalNo, CInt(Rec("連番"))) = False Then
                 Return False
             End If
         Next
