@@ -153,6 +153,7 @@ Public Class FrmPro07
     ''' </summary>
     Private Sub BtnFnc01_Click(sender As Object, e As EventArgs) Handles BtnFnc01.Click
         Dim sSql As String
+        Dim Values() As Object
         If Not (LenCheck(TextBox1, "物品CD") AndAlso LenCheck(TextBox3, "移動元CD") AndAlso LenCheck(TextBox5, "LotNo.") _
                 AndAlso LenCheck(TextBox6, "移動先CD") AndAlso LenCheck(TextBox8, "移動数") AndAlso LenCheck(TextBox9, "担当者CD")) Then
             Exit Sub
@@ -199,8 +200,8 @@ Public Class FrmPro07
             Exit Sub
         End If
         If TextBox8.Tag = 1 Then
-            sSql = "SELECT IFNULL(SUM(在庫数), 0) 在庫数 FROM 在庫マスタ" & ZaiKey(TextBox1.Text, TextBox3.Text, TextBox5.Text)
-            If Integer.Parse(Trim(TextBox8.Text)) > CInt(New ClassDbCtrl().SelectDbByCmdArray(sSql).Item(1).Item("在庫数")) Then
+            sSql = "SELECT IFNULL(SUM(在庫数), 0) 在庫数 FROM 在庫マスタ" & ZaiKey
+            If Integer.Parse(Trim(TextBox8.Text)) > CInt(New ClassDbCtrl().SelectDbByCmdArray(sSql, Trim(TextBox1.Text), Trim(TextBox3.Text), Trim(TextBox5.Text)).Item(1).Item("在庫数")) Then
                 MsgBox("移動数に対して在庫数が不足しています。", MsgBoxStyle.Exclamation, "警告")
                 TextBox8.SelectAll()
                 TextBox8.Focus()
@@ -217,26 +218,16 @@ Public Class FrmPro07
         If TableLayoutPanel7.Tag = 1 Then
             GridIndexMax += 1
             sSql = "INSERT INTO Temp移動登録 (端末番号, 連番, 移動日付, 物品コード, 移動元コード, 移動先コード, ロット番号, 移動数, 担当者コード, Excel取込) VALUES( " _
-                 & gTerminalNo.ToString & ", " & GridIndexMax.ToString & ",'" _
-                 & Format(DateTimePicker2.Value, "yyyy/MM/dd") & "','" _
-                 & Replace(Trim(TextBox1.Text), "'", "''") & "','" _
-                 & Replace(Trim(TextBox3.Text), "'", "''") & "','" _
-                 & Replace(Trim(TextBox6.Text), "'", "''") & "','" _
-                 & Replace(Trim(TextBox5.Text), "'", "''") & "', " _
-                 & Trim(TextBox8.Text) & ",'" _
-                 & Replace(Trim(TextBox9.Text), "'", "''") & "','' )"
+                 & "?, ?, ?, ?, ?, ?, ?, ?, ?,'' )"
+            Values = {gTerminalNo, GridIndexMax, Format(DateTimePicker2.Value, "yyyy/MM/dd"), Trim(TextBox1.Text), Trim(TextBox3.Text), Trim(TextBox6.Text), _
+                      Trim(TextBox5.Text), CInt(Trim(TextBox8.Text)), Trim(TextBox9.Text)}
         Else
-            sSql = "UPDATE Temp移動登録 SET 移動日付 = '" & Format(DateTimePicker2.Value, "yyyy/MM/dd") _
-                 & "',物品コード = '" & Replace(Trim(TextBox1.Text), "'", "''") _
-                 & "',移動元コード = '" & Replace(Trim(TextBox3.Text), "'", "''") _
-                 & "',移動先コード = '" & Replace(Trim(TextBox6.Text), "'", "''") _
-                 & "',ロット番号 = '" & Replace(Trim(TextBox5.Text), "'", "''") _
-                 & "',移動数 = " & Trim(TextBox8.Text) _
-                 & ",担当者コード = '" & Replace(Trim(TextBox9.Text), "'", "''") _
-                 & "',Excel取込 = '' WHERE 端末番号 = " & gTerminalNo.ToString _
-                 & " AND 連番 = " & Trim(DataGridView1.CurrentRow.Cells(0).Value)
+            sSql = "UPDATE Temp移動登録 SET 移動日付 = ?,物品コード = ?,移動元コード = ?,移動先コード = ?,ロット番号 = ?,移動数 = ?" _
+                 & ",担当者コード = ?,Excel取込 = '' WHERE 端末番号 = ? AND 連番 = ?"
+            Values = {Format(DateTimePicker2.Value, "yyyy/MM/dd"), Trim(TextBox1.Text), Trim(TextBox3.Text), Trim(TextBox6.Text), Trim(TextBox5.Text), CInt(Trim(TextBox8.Text)), _
+                      Trim(TextBox9.Text), gTerminalNo, CInt(DataGridView1.CurrentRow.Cells(0).Value)}
         End If
-        If CDbCtrl.QueryDbByCmdExecute(sSql) < 0 Then
+        If CDbCtrl.QueryDbByCmdExecute(sSql, Values) < 0 Then
             MsgBox("入力用テーブル登録でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
         End If
@@ -301,7 +292,7 @@ Public Class FrmPro07
             DataGridView1.Focus()
             Exit Sub
         End If
-        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp移動登録 WHERE 端末番号 = " & gTerminalNo.ToString & " AND 連番 = " & Trim(DataGridView1.CurrentRow.Cells(0).Value)) < 0 Then
+        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp移動登録 WHERE 端末番号 = ? AND 連番 = ?", gTerminalNo, CInt(DataGridView1.CurrentRow.Cells(0).Value)) < 0 Then
             MsgBox("入力用テーブル削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
         End If
@@ -448,7 +439,7 @@ Public Class FrmPro07
     End Sub
 
     Private Sub TempTableClear()
-        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp移動登録 WHERE 端末番号 = " & gTerminalNo.ToString) < 0 Then
+        If CDbCtrl.QueryDbByCmdExecute("DELETE FROM Temp移動登録 WHERE 端末番号 = ?", gTerminalNo) < 0 Then
             MsgBox("入力用テーブル削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
         End If
@@ -464,7 +455,7 @@ Public Class FrmPro07
         GridDT = CDbCtrl.SelectDbByCmdTable("SELECT A.連番, A.移動日付, A.物品コード, B.物品名, A.移動元コード, C.棚番名 移動元名, A.ロット番号, A.移動先コード, D.棚番名 移動先名, A.移動数, A.担当者コード, E.担当者名, A.Excel取込 FROM Temp移動登録 A" _
             & " LEFT OUTER JOIN 物品マスタ B ON (A.物品コード = B.物品コード) LEFT OUTER JOIN 棚番マスタ C ON (A.移動元コード = C.棚番コード)" _
             & " LEFT OUTER JOIN 棚番マスタ D ON (A.移動先コード = D.棚番コード) LEFT OUTER JOIN 担当者マスタ E ON (A.担当者コード = E.担当者コード)" _
-            & " WHERE A.端末番号 = " & gTerminalNo.ToString & " ORDER BY A.連番")
+            & " WHERE A.端末番号 = ? ORDER BY A.連番", gTerminalNo)
         If GridDT Is Nothing Then
             MsgBox("検索実行でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
@@ -542,7 +533,7 @@ Public Class FrmPro07
             TextBox8.ReadOnly = False
             Return True
         End If
-        TbRec = New ClassDbCtrl().SelectDbByCmdArray("SELECT 物品名, 管理区分 FROM 物品マスタ WHERE 物品コード = '" & Replace(Trim(TextBox1.Text), "'", "''") & "'")
+        TbRec = New ClassDbCtrl().SelectDbByCmdArray("SELECT 物品名, 管理区分 FROM 物品マスタ WHERE 物品コード = ?", Trim(TextBox1.Text))
         If TbRec.Count = 0 Then
             If Check = True Then
                 MsgBox("物品CDはマスタに未登録です。", MsgBoxStyle.Exclamation, "警告")
@@ -573,7 +564,7 @@ Public Class FrmPro07
             NameBox.Text = ""
             Return True
         End If
-        TbRec = New ClassDbCtrl().SelectDbByCmdArray("SELECT " & Table & "名 FROM " & Table & "マスタ WHERE " & Table & "コード = '" & Replace(Trim(CodeBox.Text), "'", "''") & "'")
+        TbRec = New ClassDbCtrl().SelectDbByCmdArray("SELECT " & Table & "名 FROM " & Table & "マスタ WHERE " & Table & "コード = ?", Trim(CodeBox.Text))
         If TbRec.Count = 0 Then
             If Check = True Then
                 MsgBox(Caption & "はマスタに未登録です。", MsgBoxStyle.Exclamation, "警告")
@@ -587,14 +578,12 @@ Public Class FrmPro07
         Return True
     End Function
 
-    ''' <summary>WHERE clause of the 在庫マスタ row of an item, shelf and lot.</summary>
-    Private Function ZaiKey(ByVal Hin As String, ByVal Loc As String, ByVal Lot As String) As String
-        Return " WHERE 物品コード = '" & Replace(Trim(Hin), "'", "''") & "' AND 棚番コード = '" & Replace(Trim(Loc), "'", "''") & "' AND ロット番号 = '" & Replace(Trim(Lot), "'", "''") & "'"
-    End Function
+    ''' <summary>WHERE clause of the 在庫マスタ row of an item, shelf and lot; it takes the three codes, trimmed.</summary>
+    Private Const ZaiKey As String = " WHERE 物品コード = ? AND 棚番コード = ? AND ロット番号 = ?"
 
     ''' <summary>Runs one write of the posting; a failure shows which table it was.</summary>
-    Private Function Post(ByVal sSql As String, ByVal Target As String) As Boolean
-        If CDbPost.QueryDbByCmdExecute(sSql) < 0 Then
+    Private Function Post(ByVal sSql As String, ByVal Target As String, ByVal ParamArray Values() As Object) As Boolean
+        If CDbPost.QueryDbByCmdExecute(sSql, Values) < 0 Then
             MsgBox(Target & "でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Return False
         End If
@@ -613,11 +602,11 @@ Public Class FrmPro07
         Dim sSii, sTan, sSql As String
         Dim iSuu As Integer
         CDbPost = New ClassDbCtrl
-        TbRec = CDbPost.SelectDbByCmdArray("SELECT * FROM Temp移動登録 WHERE 端末番号 = " & gTerminalNo.ToString & " ORDER BY 連番")
+        TbRec = CDbPost.SelectDbByCmdArray("SELECT * FROM Temp移動登録 WHERE 端末番号 = ? ORDER BY 連番", gTerminalNo)
         For Each Rec As Collection In TbRec
             iSuu = CInt(Rec("移動数"))
             ' The 仕入先コード and 受入単価 of the 移動元 stock row go into both rows and any new destination row.
-            SrcRec = CDbPost.SelectDbByCmdArray("SELECT 仕入先コード, 受入単価 FROM 在庫マスタ" & ZaiKey(Rec("物品コード"), Rec("移動元コード"), Rec("ロット番号")))
+            SrcRec = CDbPost.SelectDbByCmdArray("SELECT 仕入先コード, 受入単価 FROM 在庫マスタ" & ZaiKey, Trim(Rec("物品コード")), Trim(Rec("移動元コード")), Trim(Rec("ロット番号")))
             sSii = ""
             sTan = "0"
             If SrcRec.Count <> 0 Then
@@ -631,13 +620,13 @@ Public Class FrmPro07
                 Return False
             End If
             cSeq += 2
-            sSql = "UPDATE 物品マスタ SET 在庫数 = (SELECT IFNULL(SUM(在庫数), 0) FROM 在庫マスタ WHERE 物品コード = '" & Replace(Rec("物品コード"), "'", "''") & "')" _
-                 & ",更新日付 = '" & Format(sNow, "yyyy/MM/dd") & "',更新時刻 = '" & Format(sNow, "HH:mm:ss") & "',更新日時 = '" & Format(sNow, "yyyy/MM/dd HH:mm:ss") & "'" _
-                 & " WHERE 物品コード = '" & Replace(Rec("物品コード"), "'", "''") & "'"
-            If Post(sSql, "物品マスタ書込") = False Then
+            sSql = "UPDATE 物品マスタ SET 在庫数 = (SELECT IFNULL(SUM(在庫数), 0) FROM 在庫マスタ WHERE 物品コード = ?)" _
+                 & ",更新日付 = ?,更新時刻 = ?,更新日時 = ?" _
+                 & " WHERE 物品コード = ?"
+            If Post(sSql, "物品マスタ書込", Rec("物品コード"), Format(sNow, "yyyy/MM/dd"), Format(sNow, "HH:mm:ss"), Format(sNow, "yyyy/MM/dd HH:mm:ss"), Rec("物品コード")) = False Then
                 Return False
             End If
-            If Post("DELETE FROM Temp移動登録 WHERE 端末番号 = " & gTerminalNo.ToString & " AND 連番 = " & Rec("連番").ToString, "入力用テーブル削除") = False Then
+            If Post("DELETE FROM Temp移動登録 WHERE 端末番号 = ? AND 連番 = ?", "入力用テーブル削除", gTerminalNo, CInt(Rec("連番"))) = False Then
                 Return False
             End If
         Next
@@ -649,26 +638,22 @@ Public Class FrmPro07
     ''' 在庫数 + InSuu − OutSuu, the stock row being inserted at 0 first when missing, with Sii and Tan.
     ''' </summary>
     Private Function MovePost(ByVal sNow As DateTime, ByVal cSeq As Integer, ByVal Rec As Collection, ByVal Mode As Integer, ByVal Loc As String, ByVal InSuu As Integer, ByVal OutSuu As Integer, ByVal Sii As String, ByVal Tan As String) As Boolean
-        Dim sKey As String = ZaiKey(Rec("物品コード"), Loc, Rec("ロット番号"))
+        Dim KeyValues() As Object = {Trim(Rec("物品コード")), Trim(Loc), Trim(Rec("ロット番号"))}
         Dim sSql As String
-        sSql = "INSERT INTO 実績データ (実績日付, 実績時刻, 実績日時, 実績順序, 端末番号, 処理日付, 処理モード, 物品コード, 棚番コード, ロット番号, 担当者コード, 仕入先コード, 出荷先コード, 受入単価, 払出単価, 入庫数, 出庫数, 返却数, 入庫回数, 出庫回数, 返却回数, 出庫理由, 発注番号, 出荷番号, 備考) VALUES( '" _
-             & Format(sNow, "yyyy/MM/dd") & "','" & Format(sNow, "HH:mm:ss") & "','" & Format(sNow, "yyyy/MM/dd HH:mm:ss") & "', " _
-             & cSeq.ToString & ", " & gTerminalNo.ToString & ",'" & Rec("移動日付") & "', " & Mode.ToString & ",'" _
-             & Replace(Rec("物品コード"), "'", "''") & "','" & Replace(Loc, "'", "''") & "','" & Replace(Rec("ロット番号"), "'", "''") & "','" _
-             & Replace(Rec("担当者コード"), "'", "''") & "','" & Replace(Sii, "'", "''") & "','', " & Tan & ", 0, " _
-             & InSuu.ToString & ", " & OutSuu.ToString & ", 0, " & If(InSuu > 0, "1, 0", "0, 1") & ", 0,'','','','' )"
-        If Post(sSql, "実績データ書込") = False Then
+        sSql = "INSERT INTO 実績データ (実績日付, 実績時刻, 実績日時, 実績順序, 端末番号, 処理日付, 処理モード, 物品コード, 棚番コード, ロット番号, 担当者コード, 仕入先コード, 出荷先コード, 受入単価, 払出単価, 入庫数, 出庫数, 返却数, 入庫回数, 出庫回数, 返却回数, 出庫理由, 発注番号, 出荷番号, 備考) VALUES( " _
+             & "?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?,'', ?, 0, ?, ?, 0, ?, ?, 0,'','','','' )"
+        If Post(sSql, "実績データ書込", Format(sNow, "yyyy/MM/dd"), Format(sNow, "HH:mm:ss"), Format(sNow, "yyyy/MM/dd HH:mm:ss"), cSeq, gTerminalNo, Rec("移動日付"), Mode, _
+                Rec("物品コード"), Loc, Rec("ロット番号"), Rec("担当者コード"), Sii, CDbl(Tan), InSuu, OutSuu, If(InSuu > 0, 1, 0), If(InSuu > 0, 0, 1)) = False Then
             Return False
         End If
-        If CDbPost.SelectDbByCmdArray("SELECT 在庫数 FROM 在庫マスタ" & sKey).Count = 0 Then
-            sSql = "INSERT INTO 在庫マスタ (物品コード, 棚番コード, ロット番号, 仕入先コード, 受入単価, 在庫数, 登録日付, 入庫日付, 出庫日付, 返却日付) VALUES( '" _
-                 & Replace(Rec("物品コード"), "'", "''") & "','" & Replace(Loc, "'", "''") & "','" & Replace(Rec("ロット番号"), "'", "''") & "','" _
-                 & Replace(Sii, "'", "''") & "', " & Tan & ", 0,'" & Format(sNow, "yyyy/MM/dd") & "','','','' )"
-            If Post(sSql, "在庫マスタ書込") = False Then
+        If CDbPost.SelectDbByCmdArray("SELECT 在庫数 FROM 在庫マスタ" & ZaiKey, KeyValues).Count = 0 Then
+            sSql = "INSERT INTO 在庫マスタ (物品コード, 棚番コード, ロット番号, 仕入先コード, 受入単価, 在庫数, 登録日付, 入庫日付, 出庫日付, 返却日付) VALUES( " _
+                 & "?, ?, ?, ?, ?, 0, ?,'','','' )"
+            If Post(sSql, "在庫マスタ書込", Rec("物品コード"), Loc, Rec("ロット番号"), Sii, CDbl(Tan), Format(sNow, "yyyy/MM/dd")) = False Then
                 Return False
             End If
         End If
-        Return Post("UPDATE 在庫マスタ SET 在庫数 = 在庫数 + " & (InSuu - OutSuu).ToString & sKey, "在庫マスタ書込")
+        Return Post("UPDATE 在庫マスタ SET 在庫数 = 在庫数 + ?" & ZaiKey, "在庫マスタ書込", InSuu - OutSuu, KeyValues(0), KeyValues(1), KeyValues(2))
     End Function
 
 End Class
