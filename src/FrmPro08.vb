@@ -224,8 +224,8 @@ Public Class FrmPro08
         ElseIf TableLayoutPanel7.Tag = 2 Then
             Dim sSql As String
             ' An empty Excel取込 clears any import error, so a corrected line can be judged.
-            sSql = "UPDATE Temp棚卸登録 SET 棚卸日付 = '" & Format(DateTimePicker1.Value, "yyyy/MM/dd") & "',棚番コード = '" & Replace(Trim(TextBox1.Text), "'", "''") & "',物品コード = '" & Replace(Trim(TextBox3.Text), "'", "''") & "',ロット番号 = '" & Replace(Trim(TextBox5.Text), "'", "''") & "',棚卸数 = " & Trim(TextBox6.Text) & ",担当者コード = '" & Replace(Trim(TextBox7.Text), "'", "''") & "',Excel取込 = '' WHERE 端末番号 = " & gTerminalNo.ToString & " AND 連番 = " & Trim(DataGridView1.CurrentRow.Cells(0).Value)
-            If CDbCtrl.QueryDbByCmdExecute(sSql) < 0 Then
+            sSql = "UPDATE Temp棚卸登録 SET 棚卸日付 = ?,棚番コード = ?,物品コード = ?,ロット番号 = ?,棚卸数 = ?,担当者コード = ?,Excel取込 = '' WHERE 端末番号 = ? AND 連番 = ?"
+            If CDbCtrl.QueryDbByCmdExecute(sSql, Format(DateTimePicker1.Value, "yyyy/MM/dd"), Trim(TextBox1.Text), Trim(TextBox3.Text), Trim(TextBox5.Text), CInt(Trim(TextBox6.Text)), Trim(TextBox7.Text), gTerminalNo, CInt(DataGridView1.CurrentRow.Cells(0).Value)) < 0 Then
                 MsgBox("入力用テーブル登録でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
                 Exit Sub
             End If
@@ -316,8 +316,8 @@ Public Class FrmPro08
             Exit Sub
         End If
         Dim sSql As String
-        sSql = "DELETE FROM Temp棚卸登録 WHERE 端末番号 = " & gTerminalNo.ToString & " AND 連番 = " & Trim(DataGridView1.CurrentRow.Cells(0).Value)
-        If CDbCtrl.QueryDbByCmdExecute(sSql) < 0 Then
+        sSql = "DELETE FROM Temp棚卸登録 WHERE 端末番号 = ? AND 連番 = ?"
+        If CDbCtrl.QueryDbByCmdExecute(sSql, gTerminalNo, CInt(DataGridView1.CurrentRow.Cells(0).Value)) < 0 Then
             MsgBox("入力用テーブル削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
         End If
@@ -355,8 +355,8 @@ Public Class FrmPro08
         End If
         Dim sSql As String
         Dim TbRec As Collection
-        sSql = "SELECT 物品コード, ロット番号, 在庫数 FROM 在庫マスタ WHERE 棚番コード = '" & Replace(LocWin.LocCode, "'", "''") & "' ORDER BY 物品コード, ロット番号"
-        TbRec = New ClassDbCtrl().SelectDbByCmdArray(sSql)
+        sSql = "SELECT 物品コード, ロット番号, 在庫数 FROM 在庫マスタ WHERE 棚番コード = ? ORDER BY 物品コード, ロット番号"
+        TbRec = New ClassDbCtrl().SelectDbByCmdArray(sSql, LocWin.LocCode)
         For Each Rec As Collection In TbRec
             If StageLine(LocWin.LocCode, Rec.Item("物品コード"), Rec.Item("ロット番号"), CInt(Rec.Item("在庫数")), NewSyaCode(), "") = False Then
                 Exit For
@@ -527,8 +527,8 @@ Public Class FrmPro08
 
     Private Sub TempTableClear()
         Dim sSql As String
-        sSql = "DELETE FROM Temp棚卸登録 WHERE 端末番号 = " & gTerminalNo.ToString
-        If CDbCtrl.QueryDbByCmdExecute(sSql) < 0 Then
+        sSql = "DELETE FROM Temp棚卸登録 WHERE 端末番号 = ?"
+        If CDbCtrl.QueryDbByCmdExecute(sSql, gTerminalNo) < 0 Then
             MsgBox("入力用テーブル削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
         End If
@@ -549,8 +549,8 @@ Public Class FrmPro08
         ' Cells(n) indexes used on this screen: 0 連番, 1 棚卸日付, 2 棚番コード, 3 棚番名, 4 物品コード, 5 物品名,
         ' 6 ロット番号, 7 棚卸数, 8 担当者コード, 9 担当者名, 10 管理区分, 11 Excel取込. The LEFT OUTER JOINs keep
         ' imported lines whose codes are not in the masters.
-        sSql = "SELECT A.連番, A.棚卸日付, A.棚番コード, C.棚番名, A.物品コード, B.物品名, A.ロット番号, A.棚卸数, A.担当者コード, D.担当者名, B.管理区分, A.Excel取込 FROM Temp棚卸登録 A LEFT OUTER JOIN 物品マスタ B ON (A.物品コード = B.物品コード) LEFT OUTER JOIN 棚番マスタ C ON (A.棚番コード = C.棚番コード) LEFT OUTER JOIN 担当者マスタ D ON (A.担当者コード = D.担当者コード) WHERE A.端末番号 = " & gTerminalNo.ToString & " ORDER BY A.連番"
-        GridDT = CDbCtrl.SelectDbByCmdTable(sSql)
+        sSql = "SELECT A.連番, A.棚卸日付, A.棚番コード, C.棚番名, A.物品コード, B.物品名, A.ロット番号, A.棚卸数, A.担当者コード, D.担当者名, B.管理区分, A.Excel取込 FROM Temp棚卸登録 A LEFT OUTER JOIN 物品マスタ B ON (A.物品コード = B.物品コード) LEFT OUTER JOIN 棚番マスタ C ON (A.棚番コード = C.棚番コード) LEFT OUTER JOIN 担当者マスタ D ON (A.担当者コード = D.担当者コード) WHERE A.端末番号 = ? ORDER BY A.連番"
+        GridDT = CDbCtrl.SelectDbByCmdTable(sSql, gTerminalNo)
         If GridDT Is Nothing Then
             MsgBox("検索実行でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
@@ -605,7 +605,7 @@ Public Class FrmPro08
         If Trim(TextBox1.Text) = "" Then
             Return True
         End If
-        Dim TbRec As Collection = New ClassDbCtrl().SelectDbByCmdArray("SELECT 棚番コード, 棚番名 FROM 棚番マスタ WHERE 棚番コード = '" & Replace(Trim(TextBox1.Text), "'", "''") & "'")
+        Dim TbRec As Collection = New ClassDbCtrl().SelectDbByCmdArray("SELECT 棚番コード, 棚番名 FROM 棚番マスタ WHERE 棚番コード = ?", Trim(TextBox1.Text))
         If TbRec.Count = 0 Then
             If Check = True Then
                 MsgBox("棚番CDはマスタに未登録です。", MsgBoxStyle.Exclamation, "警告")
@@ -630,7 +630,7 @@ Public Class FrmPro08
             TextBox6.ReadOnly = False
             Return True
         End If
-        Dim TbRec As Collection = New ClassDbCtrl().SelectDbByCmdArray("SELECT 物品コード, 物品名, 管理区分 FROM 物品マスタ WHERE 物品コード = '" & Replace(Trim(TextBox3.Text), "'", "''") & "'")
+        Dim TbRec As Collection = New ClassDbCtrl().SelectDbByCmdArray("SELECT 物品コード, 物品名, 管理区分 FROM 物品マスタ WHERE 物品コード = ?", Trim(TextBox3.Text))
         If TbRec.Count = 0 Then
             If Check = True Then
                 MsgBox("物品CDはマスタに未登録です。", MsgBoxStyle.Exclamation, "警告")
@@ -675,7 +675,7 @@ Public Class FrmPro08
         If Trim(TextBox7.Text) = "" Then
             Return True
         End If
-        Dim TbRec As Collection = New ClassDbCtrl().SelectDbByCmdArray("SELECT 担当者コード, 担当者名 FROM 担当者マスタ WHERE 担当者コード = '" & Replace(Trim(TextBox7.Text), "'", "''") & "'")
+        Dim TbRec As Collection = New ClassDbCtrl().SelectDbByCmdArray("SELECT 担当者コード, 担当者名 FROM 担当者マスタ WHERE 担当者コード = ?", Trim(TextBox7.Text))
         If TbRec.Count = 0 Then
             If Check = True Then
                 MsgBox("担当者CDはマスタに未登録です。", MsgBoxStyle.Exclamation, "警告")
@@ -695,8 +695,8 @@ Public Class FrmPro08
     Private Function StageLine(ByVal LocCode As String, ByVal HinCode As String, ByVal LotNo As String, ByVal Count As Integer, ByVal SyaCode As String, ByVal ErrText As String) As Boolean
         Dim sSql As String
         GridIndexMax += 1
-        sSql = "INSERT INTO Temp棚卸登録 (端末番号, 連番, 棚卸日付, 棚番コード, 物品コード, ロット番号, 棚卸数, 担当者コード, Excel取込) VALUES( " & gTerminalNo.ToString & ", " & GridIndexMax.ToString & ",'" & Format(DateTimePicker1.Value, "yyyy/MM/dd") & "','" & Replace(LocCode, "'", "''") & "','" & Replace(HinCode, "'", "''") & "','" & Replace(LotNo, "'", "''") & "', " & Count.ToString & ",'" & Replace(SyaCode, "'", "''") & "','" & Replace(ErrText, "'", "''") & "' )"
-        If CDbCtrl.QueryDbByCmdExecute(sSql) < 0 Then
+        sSql = "INSERT INTO Temp棚卸登録 (端末番号, 連番, 棚卸日付, 棚番コード, 物品コード, ロット番号, 棚卸数, 担当者コード, Excel取込) VALUES( ?, ?, ?, ?, ?, ?, ?, ?, ? )"
+        If CDbCtrl.QueryDbByCmdExecute(sSql, gTerminalNo, GridIndexMax, Format(DateTimePicker1.Value, "yyyy/MM/dd"), LocCode, HinCode, LotNo, Count, SyaCode, ErrText) < 0 Then
             MsgBox("入力用テーブル登録でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Return False
         End If
@@ -750,11 +750,11 @@ Public Class FrmPro08
             Err001 = "異常:「担当者CD」桁溢れ"
             iSya = getMidB(iSya, 0, 5)
         End If
-        TbRec = New ClassDbCtrl().SelectDbByCmdArray("SELECT 棚番コード FROM 棚番マスタ WHERE 棚番コード = '" & Replace(iLoc, "'", "''") & "'")
+        TbRec = New ClassDbCtrl().SelectDbByCmdArray("SELECT 棚番コード FROM 棚番マスタ WHERE 棚番コード = ?", iLoc)
         If TbRec.Count = 0 Then
             Err001 = "異常:「棚番CD」マスタ未登録"
         End If
-        TbRec = New ClassDbCtrl().SelectDbByCmdArray("SELECT 物品コード, 管理区分 FROM 物品マスタ WHERE 物品コード = '" & Replace(iHin, "'", "''") & "'")
+        TbRec = New ClassDbCtrl().SelectDbByCmdArray("SELECT 物品コード, 管理区分 FROM 物品マスタ WHERE 物品コード = ?", iHin)
         If TbRec.Count = 0 Then
             Err001 = "異常:「物品CD」マスタ未登録"
         Else
@@ -775,7 +775,7 @@ Public Class FrmPro08
             End If
         End If
         If iSya <> "" Then
-            TbRec = New ClassDbCtrl().SelectDbByCmdArray("SELECT 担当者コード FROM 担当者マスタ WHERE 担当者コード = '" & Replace(iSya, "'", "''") & "'")
+            TbRec = New ClassDbCtrl().SelectDbByCmdArray("SELECT 担当者コード FROM 担当者マスタ WHERE 担当者コード = ?", iSya)
             If TbRec.Count = 0 Then
                 Err001 = "異常:「担当者CD」マスタ未登録"
             End If
