@@ -223,6 +223,7 @@ Public Class FrmPro31
     Private Sub BtnFnc01_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnFnc01.Click
 
         Dim strSQL As String
+        Dim Values() As Object
 
         '入力チェック
         If InputCheck() = False Then
@@ -250,65 +251,47 @@ Public Class FrmPro31
             strSQL = "INSERT INTO 物品マスタ " & _
                      "(物品コード, 物品名, 型式, 形状寸法, メーカー, 入数, 単位, 受入単価, 払出単価, 最低在庫数, 在庫数, 棚番コード, 仕入先コード, 管理区分, " & _
                      "その他1, その他2, その他3, 備考, 写真1, 写真2, 写真3, 登録日付, 更新日付, 更新時刻, 更新日時) " & _
-                     "VALUES( " & _
-                     "'" & SqlText(Trim(TextBox1.Text)) & "'," & _
-                     "'" & SqlText(Trim(TextBox2.Text)) & "'," & _
-                     "'" & SqlText(Trim(ComboBox1.Text)) & "'," & _
-                     "'" & SqlText(Trim(TextBox3.Text)) & "'," & _
-                     "'" & SqlText(Trim(TextBox4.Text)) & "'," & _
-                     Trim(TextBox5.Text) & "," & _
-                     "'" & SqlText(Trim(TextBox6.Text)) & "'," & _
-                     Trim(TextBox7.Text) & "," & _
-                     Trim(TextBox8.Text) & "," & _
-                     Trim(TextBox9.Text) & "," & _
-                     "0," & _
-                     "'" & SqlText(Trim(TextBox10.Text)) & "'," & _
-                     "'" & SqlText(Trim(TextBox11.Text)) & "'," & _
-                     ComboBox2.SelectedIndex & "," & _
-                     "'" & SqlText(Trim(TextBox12.Text)) & "'," & _
-                     "'" & SqlText(Trim(TextBox13.Text)) & "'," & _
-                     "'" & SqlText(Trim(TextBox14.Text)) & "'," & _
-                     "'" & SqlText(Trim(TextBox15.Text)) & "'," & _
-                     "'" & SqlText(PhotoName(0)) & "'," & _
-                     "'" & SqlText(PhotoName(1)) & "'," & _
-                     "'" & SqlText(PhotoName(2)) & "'," & _
-                     "'" & Format(Date.Now(), "yyyy/MM/dd") & "'," & _
-                     "'" & Format(Date.Now(), "yyyy/MM/dd") & "'," & _
-                     "'" & Format(Date.Now(), "HH:mm:ss") & "'," & _
-                     "'" & Format(Date.Now(), "yyyy/MM/dd HH:mm:ss") & "'" & _
-                     " )"
+                     "VALUES( ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, 0, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ? )"
+            Values = {Trim(TextBox1.Text), Trim(TextBox2.Text), Trim(ComboBox1.Text), Trim(TextBox3.Text), Trim(TextBox4.Text), CInt(Trim(TextBox5.Text)), _
+                      Trim(TextBox6.Text), CDbl(Trim(TextBox7.Text)), CDbl(Trim(TextBox8.Text)), CInt(Trim(TextBox9.Text)), Trim(TextBox10.Text), Trim(TextBox11.Text), _
+                      ComboBox2.SelectedIndex, Trim(TextBox12.Text), Trim(TextBox13.Text), Trim(TextBox14.Text), Trim(TextBox15.Text), PhotoName(0), PhotoName(1), PhotoName(2), _
+                      Format(Date.Now(), "yyyy/MM/dd"), Format(Date.Now(), "yyyy/MM/dd"), Format(Date.Now(), "HH:mm:ss"), Format(Date.Now(), "yyyy/MM/dd HH:mm:ss")}
         Else
             ' 在庫数 is left to the stock screens, and the registration date is left unchanged.
             strSQL = "UPDATE " & _
                      "物品マスタ " & _
                      "SET " & _
-                     "物品名 = " & "'" & SqlText(Trim(TextBox2.Text)) & "'," & _
-                     "型式 = " & "'" & SqlText(Trim(ComboBox1.Text)) & "'," & _
-                     "形状寸法 = " & "'" & SqlText(Trim(TextBox3.Text)) & "'," & _
-                     "メーカー = " & "'" & SqlText(Trim(TextBox4.Text)) & "'," & _
-                     "入数 = " & Trim(TextBox5.Text) & "," & _
-                     "単位 = " & "'" & SqlText(Trim(TextBox6.Text)) & "'," & _
-                     "受入単価 = " & Trim(TextBox7.Text) & "," & _
-                     "払出単価 = " & Trim(TextBox8.Text) & "," & _
-                     "最低在庫数 = " & Trim(TextBox9.Text) & "," & _
-                     "棚番コード = " & "'" & SqlText(Trim(TextBox10.Text)) & "'," & _
-                     "仕入先コード = " & "'" & SqlText(Trim(TextBox11.Text)) & "'," & _
-                     "管理区分 = " & ComboBox2.SelectedIndex & "," & _
-                     "その他1 = " & "'" & SqlText(Trim(TextBox12.Text)) & "'," & _
-                     "その他2 = " & "'" & SqlText(Trim(TextBox13.Text)) & "'," & _
-                     "その他3 = " & "'" & SqlText(Trim(TextBox14.Text)) & "'," & _
-                     "備考 = " & "'" & SqlText(Trim(TextBox15.Text)) & "'," & _
-                     "写真1 = " & "'" & SqlText(PhotoName(0)) & "'," & _
-                     "写真2 = " & "'" & SqlText(PhotoName(1)) & "'," & _
-                     "写真3 = " & "'" & SqlText(PhotoName(2)) & "'," & _
-                     "更新日付 = " & "'" & Format(Date.Now(), "yyyy/MM/dd") & "'," & _
-                     "更新時刻 = " & "'" & Format(Date.Now(), "HH:mm:ss") & "'," & _
-                     "更新日時 = " & "'" & Format(Date.Now(), "yyyy/MM/dd HH:mm:ss") & "'" & _
+                     "物品名 = ?," & _
+                     "型式 = ?," & _
+                     "形状寸法 = ?," & _
+                     "メーカー = ?," & _
+                     "入数 = ?," & _
+                     "単位 = ?," & _
+                     "受入単価 = ?," & _
+                     "払出単価 = ?," & _
+                     "最低在庫数 = ?," & _
+                     "棚番コード = ?," & _
+                     "仕入先コード = ?," & _
+                     "管理区分 = ?," & _
+                     "その他1 = ?," & _
+                     "その他2 = ?," & _
+                     "その他3 = ?," & _
+                     "備考 = ?," & _
+                     "写真1 = ?," & _
+                     "写真2 = ?," & _
+                     "写真3 = ?," & _
+                     "更新日付 = ?," & _
+                     "更新時刻 = ?," & _
+                     "更新日時 = ?" & _
                      " " & _
                      "WHERE " & _
-                     "物品コード = " & "'" & SqlText(Trim(TextBox1.Text)) & "'"
+                     "物品コード = ?"
+            Values = {Trim(TextBox2.Text), Trim(ComboBox1.Text), Trim(TextBox3.Text), Trim(TextBox4.Text), CInt(Trim(TextBox5.Text)), _
+                      Trim(TextBox6.Text), CDbl(Trim(TextBox7.Text)), CDbl(Trim(TextBox8.Text)), CInt(Trim(TextBox9.Text)), Trim(TextBox10.Text), Trim(TextBox11.Text), _
+                      ComboBox2.SelectedIndex, Trim(TextBox12.Text), Trim(TextBox13.Text), Trim(TextBox14.Text), Trim(TextBox15.Text), PhotoName(0), PhotoName(1), PhotoName(2), _
+                      Format(Date.Now(), "yyyy/MM/dd"), Format(Date.Now(), "HH:mm:ss"), Format(Date.Now(), "yyyy/MM/dd HH:mm:ss"), Trim(TextBox1.Text)}
         End If
-        If (CDbCtrl.QueryDbByCmdExecute(strSQL) < 0) Then
+        If (CDbCtrl.QueryDbByCmdExecute(strSQL, Values) < 0) Then
             MsgBox("物品マスタ登録でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
         End If
@@ -349,11 +332,11 @@ Public Class FrmPro31
     ''' </summary>
     Private Sub BtnFnc06_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnFnc06.Click
 
-        Dim strCode As String = "'" & SqlText(Trim(TextBox1.Text)) & "'"
+        Dim strCode As String = Trim(TextBox1.Text)
 
         '在庫存在チェック
         Dim wCol As Collection = New ClassDbCtrl().SelectDbByCmdArray( _
-            "SELECT 物品コード FROM 在庫マスタ WHERE 物品コード = " & strCode & " AND 在庫数 <> 0")
+            "SELECT 物品コード FROM 在庫マスタ WHERE 物品コード = ? AND 在庫数 <> 0", strCode)
         If wCol.Count <> 0 Then
             MsgBox("関連する在庫が存在している為、削除できません。", MsgBoxStyle.Exclamation, "警告")
             TextBox2.SelectAll()
@@ -371,7 +354,7 @@ Public Class FrmPro31
 
         '削除処理(物品マスタ、在庫マスタ、画像データ)
         For Each strTable As String In New String() {"物品マスタ", "在庫マスタ", "画像データ"}
-            If CDbCtrl.QueryDbByCmdExecute("DELETE FROM " & strTable & " WHERE 物品コード = " & strCode) < 0 Then
+            If CDbCtrl.QueryDbByCmdExecute("DELETE FROM " & strTable & " WHERE 物品コード = ?", strCode) < 0 Then
                 MsgBox(strTable & "削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
                 Exit Sub
             End If
@@ -444,8 +427,8 @@ Public Class FrmPro31
         End If
 
         '読込み処理
-        strSQL = "SELECT * FROM 物品マスタ WHERE 物品コード = " & "'" & SqlText(Trim(TextBox1.Text)) & "'"
-        aCol = CDbCtrl.SelectDbByCmdArray(strSQL)
+        strSQL = "SELECT * FROM 物品マスタ WHERE 物品コード = ?"
+        aCol = CDbCtrl.SelectDbByCmdArray(strSQL, Trim(TextBox1.Text))
         If aCol Is Nothing Then
             MsgBox("読取エラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
@@ -499,7 +482,7 @@ Public Class FrmPro31
             End With
 
             '画像データ表示
-            aCol = New ClassDbCtrl().SelectDbByCmdArray("SELECT 画像1, 画像2, 画像3 FROM 画像データ WHERE 物品コード = " & "'" & SqlText(Trim(TextBox1.Text)) & "'")
+            aCol = New ClassDbCtrl().SelectDbByCmdArray("SELECT 画像1, 画像2, 画像3 FROM 画像データ WHERE 物品コード = ?", Trim(TextBox1.Text))
             If aCol IsNot Nothing AndAlso aCol.Count <> 0 Then
                 Dim pics As PictureBox() = {PictureBox1, PictureBox2, PictureBox3}
                 For i As Integer = 0 To 2
@@ -549,13 +532,13 @@ Public Class FrmPro31
             If wCol.Count <> 0 AndAlso Val(wCol(1).Item("棚番区分")) = 1 Then
                 Return InputError(TextBox10, "棚番CDが未入力です。")
             End If
-        ElseIf New ClassDbCtrl().SelectDbByCmdArray("SELECT 棚番コード FROM 棚番マスタ WHERE 棚番コード = '" & SqlText(Trim(TextBox10.Text)) & "'").Count = 0 Then
+        ElseIf New ClassDbCtrl().SelectDbByCmdArray("SELECT 棚番コード FROM 棚番マスタ WHERE 棚番コード = ?", Trim(TextBox10.Text)).Count = 0 Then
             Return InputError(TextBox10, "棚番CDはマスタに未登録です。")
         End If
 
         '仕入先CDチェック
         If Trim(TextBox11.Text) <> "" AndAlso _
-           New ClassDbCtrl().SelectDbByCmdArray("SELECT 仕入先コード FROM 仕入先マスタ WHERE 仕入先コード = '" & SqlText(Trim(TextBox11.Text)) & "'").Count = 0 Then
+           New ClassDbCtrl().SelectDbByCmdArray("SELECT 仕入先コード FROM 仕入先マスタ WHERE 仕入先コード = ?", Trim(TextBox11.Text)).Count = 0 Then
             Return InputError(TextBox11, "仕入先CDはマスタに未登録です。")
         End If
 
@@ -628,15 +611,6 @@ Public Class FrmPro31
     Private Function PhotoImage(ByVal b As Byte()) As Image
 
         Return New Bitmap(New System.IO.MemoryStream(b))
-
-    End Function
-
-    ''' <summary>
-    ''' ＳＱＬ文字列リテラル用エスケープ処理
-    ''' </summary>
-    Private Function SqlText(ByVal s As String) As String
-
-        Return Replace(s, "'", "''")
 
     End Function
 
