@@ -44,8 +44,8 @@ Public Class FrmPro95
         End If
 
         ' The 在庫確定 snapshot (処理モード 99) is kept: マスタ一括削除 deletes it.
-        Dim serCmd As String = "DELETE FROM 実績データ WHERE 処理日付 >= '" + sFrom + "' AND 処理日付 <= '" + sTo + "' AND 処理モード <> 99"
-        If CDbCtrl.QueryDbByCmdExecute(serCmd) < 0 Then
+        Dim serCmd As String = "DELETE FROM 実績データ WHERE 処理日付 >= ? AND 処理日付 <= ? AND 処理モード <> 99"
+        If CDbCtrl.QueryDbByCmdExecute(serCmd, sFrom, sTo) < 0 Then
             MsgBox("実績データ削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
         End If
