@@ -366,9 +366,9 @@ Public Class FrmPro32
                 Exit Sub
             End If
 
-            ' Show today's date in the 登録日付 cell, matching what the INSERT wrote. DataIns then
-            ' appends a fresh blank row, so the screen stays in add mode for the next entry.
-            DataGridView1.CurrentRow.Cells(7).Value = Format(Date.Now, "yyyy/MM/dd")
+            ' The bound boxes do not write into the grid row under Mono, so the grid is read back from
+            ' 在庫マスタ. DataIns then appends a fresh blank row, so the screen stays in add mode.
+            Call DataRead()
             Call DataIns()
         End If
 
@@ -389,6 +389,7 @@ Public Class FrmPro32
                 Exit Sub
             End If
 
+            Call DataRead()
             Call DataEnd()
         End If
 
@@ -501,10 +502,10 @@ Public Class FrmPro32
             Exit Sub
         End If
 
-        ' The grid row is removed only when the total is rewritten. If that fails, the record is
-        ' already gone from 在庫マスタ but stays listed.
+        ' The grid is read back only when the total is rewritten (under Mono, Rows.RemoveAt on the
+        ' bound grid left the wrong row). If that fails, the record is gone but stays listed.
         If HinUpdate() = True Then
-            DataGridView1.Rows.RemoveAt(DataGridView1.CurrentCell.RowIndex)
+            Call DataRead()
             If DataGridView1.RowCount <> 0 Then
                 DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Selected = True
             End If

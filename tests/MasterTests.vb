@@ -81,6 +81,41 @@ Public Class MasterTests
     End Sub
 
     <Fact>
+    Public Sub StockDataShowsAddedAndCorrectedRowsAndDeletesAnAddedLot()
+        Ui.Run(Sub()
+                   TestEnv.NewRun()
+                   Db.Exec("INSERT INTO 棚番マスタ (棚番コード, 棚番名) VALUES ('S01', '棚1'), ('S02', '棚2')",
+                           "INSERT INTO 物品マスタ (物品コード, 物品名, 管理区分, 在庫数) VALUES ('A001', 'ボルト', 1, 0)")
+                   Dim f As FrmPro32 = Ui.Open(Of FrmPro32)()
+                   Ui.Enter(f.TextBox1, "A001")
+                   For Each r As String() In {New String() {"S01", "L001", "30"}, New String() {"S02", "L002", "3"}}
+                       f.BtnFnc03.PerformClick()
+                       f.TextBox6.Text = r(0)
+                       f.TextBox10.Text = r(1)
+                       f.TextBox11.Text = r(2)
+                       Dialogs.Answer("Yes")
+                       f.BtnFnc01.PerformClick()
+                       f.BtnFnc10.PerformClick()
+                   Next
+                   Assert.Equal(2, f.DataGridView1.RowCount)
+                   Dim line = Function(i As Integer) String.Join(" ", f.DataGridView1.Rows(i).Cells(0).Value, f.DataGridView1.Rows(i).Cells(2).Value, CLng(f.DataGridView1.Rows(i).Cells(3).Value))
+                   Assert.Equal("S02 L002 3", line(1))
+                   f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells(1)
+                   f.BtnFnc04.PerformClick()
+                   f.TextBox11.Text = "8"
+                   Dialogs.Answer("Yes")
+                   f.BtnFnc01.PerformClick()
+                   Assert.Equal("S01 L001 8", line(0))
+                   f.DataGridView1.CurrentCell = f.DataGridView1.Rows(1).Cells(1)
+                   Dialogs.Answer("Yes")
+                   f.BtnFnc05.PerformClick()
+                   Assert.Equal(1, f.DataGridView1.RowCount)
+                   Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM 在庫マスタ WHERE ロット番号 = 'L002'"))
+                   Assert.Equal(8L, CLng(Db.Scalar("SELECT 在庫数 FROM 物品マスタ")))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub SupplierAndDestinationMastersRegisterReadBackAndDelete()
         Ui.Run(Sub()
                    TestEnv.NewRun()
