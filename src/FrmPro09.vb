@@ -291,10 +291,11 @@ Public Class FrmPro09
                 MsgBox("入力用テーブル登録でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
                 Exit Sub
             End If
-            DataGridView1.CurrentRow.Cells(9).Value = ""
             ' Carrying the date into DateTimePicker1 makes the next blank row, opened by DataIns
             ' right after, start with the same date, so consecutive entries keep it.
             DateTimePicker1.Value = DateTimePicker2.Value
+            ' The bound boxes do not write into the grid row under Mono, so the grid is read back.
+            Call DataRead()
             Call DataIns()
         End If
         If TableLayoutPanel7.Tag = 2 Then
@@ -307,7 +308,7 @@ Public Class FrmPro09
                 MsgBox("入力用テーブル登録でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
                 Exit Sub
             End If
-            DataGridView1.CurrentRow.Cells(9).Value = ""
+            Call DataRead()
             Call DataEnd()
         End If
         DataGridView1.Refresh()
@@ -414,13 +415,14 @@ Public Class FrmPro09
             Exit Sub
         End If
         Dim sSql As String
-        ' The table row is deleted before the grid row, so a failed DELETE leaves both unchanged.
+        ' The table row is deleted before the grid is read back (under Mono, Rows.RemoveAt on the
+        ' bound grid left the wrong row), so a failed DELETE leaves both unchanged.
         sSql = "DELETE FROM Temp発行登録 WHERE 端末番号 = " & gTerminalNo.ToString & " AND 連番 = " & Trim(DataGridView1.CurrentRow.Cells(0).Value)
         If CDbCtrl.QueryDbByCmdExecute(sSql) < 0 Then
             MsgBox("入力用テーブル削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
         End If
-        DataGridView1.Rows.RemoveAt(DataGridView1.CurrentCell.RowIndex)
+        Call DataRead()
         If DataGridView1.RowCount <> 0 Then
             DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Selected = True
         End If
