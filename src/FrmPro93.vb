@@ -324,7 +324,7 @@ Public Class FrmPro93
             MsgBox("実績データ削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
         Else
-            DataGridView1.Rows.RemoveAt(DataGridView1.CurrentCell.RowIndex)
+            GridDT.Rows.Remove(CType(DataGridView1.CurrentRow.DataBoundItem, DataRowView).Row)
             If DataGridView1.RowCount = 0 Then
             Else
                 DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Selected = True
