@@ -734,15 +734,13 @@ Public Class FrmPro27
                          & " FROM 実績データ" _
                          & " WHERE 物品コード = '" & SqlStr(HinCode) & "'" _
                          & " AND 処理日付 > " & " '" & SaveZaiDate & "'" _
-                         & " AND 処理日付 <= '" & ZaiDate & "'" _
+                         & " AND 処理日付 < '" & ZaiDate & "'" _
                          & " AND (処理モード = 41 OR 処理モード = 42)" _
                          & " GROUP BY 物品コード" _
                          & " ORDER BY 物品コード"
             If ds IsNot Nothing Then
                 ds = Nothing
             End If
-            ' This query uses <= rather than <, so stocktake differences dated on ZaiDate itself
-            ' are included in the opening figure.
             ds = CDbCtrl.SelectDbByCmdArray(strSQL)
 
             If ds.Count <> 0 Then

@@ -194,4 +194,22 @@ Public Class ReportTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub ItemLedgerCountsAStocktakeOnTheFirstDayOnce()
+        Ui.Run(Sub()
+                   TestEnv.NewRun()
+                   Item()
+                   Record("2025/10/31", 1, 99, 120, 0)
+                   Record("2025/11/01", 1, 42, 0, 5, ret:=120)
+                   Dim f As FrmPro27 = Ui.Open(Of FrmPro27)()
+                   f.ComboBox1.SelectedItem = "2025"
+                   f.ComboBox2.SelectedItem = "11"
+                   Ui.Enter(f.TextBox1, "P001")
+                   Dialogs.Answer("Yes")
+                   f.BtnFnc03.PerformClick()
+                   Dim g As DataGridView = f.DataGridView1
+                   Assert.Equal({"120", "115", "115"}, Enumerable.Range(0, g.RowCount).Select(Function(r) Cells(g, r, 8)(0)))
+               End Sub)
+    End Sub
+
 End Class
