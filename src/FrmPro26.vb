@@ -118,7 +118,7 @@ Public Class FrmPro26
                 Console.WriteLine(CStr(mCols(nDataCount).Item("物品コード")))
                 strHinBCd = mCols(nDataCount).Item("物品コード")
                 nZaiSu1 = ZaiDateSuu(strHinBCd, DateTimePicker1.Text)
-                ' ZaiDateSuu only counts ordinary movements dated strictly before the date it is
+                ' ZaiDateSuu only counts movements dated strictly before the date it is
                 ' given. Passing the day after the period end makes the closing stock include that
                 ' last day's movements.
                 nZaiSu2 = ZaiDateSuu(strHinBCd, Format(DateTimePicker2.Value.AddDays(1), "yyyy/MM/dd"))
@@ -291,7 +291,7 @@ Public Class FrmPro26
         sQuery = "SELECT 物品コード, SUM(入庫数) 入庫数, SUM(出庫数) 出庫数 FROM 実績データ " & _
                     "WHERE 物品コード = '" & Replace(HinCode, "'", "''") & "' " & _
                     "AND 処理日付 >  '" & SaveZaiDate & "' " & _
-                    "AND 処理日付 <= '" & ZaiDate & "' " & _
+                    "AND 処理日付 <  '" & ZaiDate & "' " & _
                     "AND (処理モード = 41 OR 処理モード = 42) " & _
                     "GROUP BY 物品コード ORDER BY 物品コード"
         If mCols IsNot Nothing Then mCols = Nothing

@@ -163,6 +163,23 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub TurnoverListCountsStocktakesOnlyInsideThePeriod()
+        Ui.Run(Sub()
+                   TestEnv.NewRun()
+                   Item()
+                   Record("2025/10/31", 1, 99, 120, 0)
+                   Record("2025/11/01", 1, 42, 0, 5, ret:=120)
+                   Record("2025/12/01", 1, 41, 3, 0, ret:=115)
+                   Dim f As FrmPro26 = Ui.Open(Of FrmPro26)()
+                   f.DateTimePicker1.Value = #11/1/2025#
+                   f.DateTimePicker2.Value = #11/30/2025#
+                   Dialogs.Answer("Yes")
+                   f.BtnFnc03.PerformClick()
+                   Assert.Equal({"120", "5", "115", "117.5"}, Cells(f.DataGridView1, 0, 3, 5, 6, 7))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ItemLedgerRunsFromConfirmedStockThroughTheMonth()
         Ui.Run(Sub()
                    TestEnv.NewRun()
