@@ -369,13 +369,13 @@ Public Class FrmPro26
         '-----------------------------------------------------------------------
         Dim sQuery As String                'Dbコマンド
 
-        ' Closing stock is opening + receipts - issues, e.g. 10 + 25 - 30 = 5. The LEFT JOIN keeps
+        ' Closing stock is twice the average less the opening, returns included: 2 * 31 - 10 = 52. The LEFT JOIN keeps
         ' rows whose product is no longer in the master, with an empty name and unit.
         sQuery = "SELECT A.物品コード, B.物品名, A.回転率, " & _
                     "A.開始日在庫数 期首在庫数, " & _
                     "A.終了日在庫数 期間内入庫数, " & _
                     "A.出庫数 期間内出庫数, " & _
-                    "A.開始日在庫数 + A.終了日在庫数 - A.出庫数 期末在庫数, " & _
+                    "A.平均在庫数 * 2 - A.開始日在庫数 期末在庫数, " & _
                     "A.平均在庫数, B.単位 " & _
                     "FROM Temp回転率リスト A " & _
                     " LEFT JOIN 物品マスタ B ON A.物品コード = B.物品コード " & _

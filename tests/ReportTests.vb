@@ -180,6 +180,22 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub TurnoverListClosingStockCountsReturns()
+        Ui.Run(Sub()
+                   TestEnv.NewRun()
+                   Item()
+                   Record("2025/03/15", 1, 1, 10, 0)
+                   Record("2025/04/25", 1, 3, 0, 0, ret:=3)
+                   Dim f As FrmPro26 = Ui.Open(Of FrmPro26)()
+                   f.DateTimePicker1.Value = #4/1/2025#
+                   f.DateTimePicker2.Value = #4/30/2025#
+                   Dialogs.Answer("Yes")
+                   f.BtnFnc03.PerformClick()
+                   Assert.Equal({"10", "0", "0", "13", "11.5"}, Cells(f.DataGridView1, 0, 3, 4, 5, 6, 7))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ItemLedgerRunsFromConfirmedStockThroughTheMonth()
         Ui.Run(Sub()
                    TestEnv.NewRun()
