@@ -285,10 +285,10 @@ Partial Public Class FrmPro97
 
         Select Case ComboBox1.SelectedIndex
             Case Is = 0    '物品マスタ
-                ' The demo limit is checked against the new codes the update will insert; when it
-                ' refuses, nothing is written and the update stops.
+                ' The demo limit is checked against the new codes the update will insert, if any; when
+                ' it refuses, nothing is written and the update stops.
                 Dim NewHin As Collection = New ClassDbCtrl().SelectDbByCmdArray("SELECT COUNT(DISTINCT 物品コード) AS CNT FROM Temp物品" & String.Format("{0:D3}", gTerminalNo) & " WHERE (Excel取込 = '' OR Excel取込 LIKE '警告%') AND 物品コード NOT IN (SELECT 物品コード FROM 物品マスタ)")
-                If CheckDemoLimit("物品マスタ", CInt(NewHin(1).Item("CNT"))) = False Then Exit Sub
+                If CInt(NewHin(1).Item("CNT")) > 0 AndAlso CheckDemoLimit("物品マスタ", CInt(NewHin(1).Item("CNT"))) = False Then Exit Sub
                 If DataUpdateHin() = False Then
                     MsgBox("データ更新中にエラーが発生しました。", vbCritical, "異常")
                 End If

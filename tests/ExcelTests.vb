@@ -150,4 +150,23 @@ Public Class ExcelTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub UpdateOnlyImportAtTheTrialCapIsAccepted()
+        Ui.Run(Sub()
+                   TestEnv.NewRun(CsvIni)
+                   For i As Integer = 1 To 20
+                       Db.Exec(String.Format("INSERT INTO 物品マスタ (物品コード, 物品名, 在庫数, 管理区分) VALUES ('I{0:D2}', '旧', 0, 0)", i))
+                   Next
+                   Dim f As FrmPro97 = Ui.Open(Of FrmPro97)()
+                   Dialogs.Answer(Dialogs.FileDialog(ItemCsv("I01")), "Yes")
+                   f.BtnFnc02.PerformClick()
+                   f.BtnFnc08.PerformClick()
+                   Ui.Pump(200)
+                   Assert.Equal("データ更新が完了しました。", Dialogs.LastMessage)
+                   Assert.Equal("新I01", Db.Scalar("SELECT 物品名 FROM 物品マスタ WHERE 物品コード = 'I01'"))
+                   Dialogs.Answer("Yes")
+                   f.Close()
+               End Sub)
+    End Sub
+
 End Class
