@@ -163,6 +163,39 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub TurnoverListCountsStocktakesOnlyInsideThePeriod()
+        Ui.Run(Sub()
+                   TestEnv.NewRun()
+                   Item()
+                   Record("2025/10/31", 1, 99, 120, 0)
+                   Record("2025/11/01", 1, 42, 0, 5, ret:=120)
+                   Record("2025/12/01", 1, 41, 3, 0, ret:=115)
+                   Dim f As FrmPro26 = Ui.Open(Of FrmPro26)()
+                   f.DateTimePicker1.Value = #11/1/2025#
+                   f.DateTimePicker2.Value = #11/30/2025#
+                   Dialogs.Answer("Yes")
+                   f.BtnFnc03.PerformClick()
+                   Assert.Equal({"120", "5", "115", "117.5"}, Cells(f.DataGridView1, 0, 3, 5, 6, 7))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TurnoverListClosingStockCountsReturns()
+        Ui.Run(Sub()
+                   TestEnv.NewRun()
+                   Item()
+                   Record("2025/03/15", 1, 1, 10, 0)
+                   Record("2025/04/25", 1, 3, 0, 0, ret:=3)
+                   Dim f As FrmPro26 = Ui.Open(Of FrmPro26)()
+                   f.DateTimePicker1.Value = #4/1/2025#
+                   f.DateTimePicker2.Value = #4/30/2025#
+                   Dialogs.Answer("Yes")
+                   f.BtnFnc03.PerformClick()
+                   Assert.Equal({"10", "0", "0", "13", "11.5"}, Cells(f.DataGridView1, 0, 3, 4, 5, 6, 7))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ItemLedgerRunsFromConfirmedStockThroughTheMonth()
         Ui.Run(Sub()
                    TestEnv.NewRun()
@@ -191,6 +224,24 @@ Public Class ReportTests
                    Ui.Pump(200)
                    ' After the 検索 and 印刷 confirmations (the code then reports iPrintStart's -1 as an error).
                    Assert.Equal("印刷機能は試用版では利用できません。", Dialogs.Messages(2))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ItemLedgerCountsAStocktakeOnTheFirstDayOnce()
+        Ui.Run(Sub()
+                   TestEnv.NewRun()
+                   Item()
+                   Record("2025/10/31", 1, 99, 120, 0)
+                   Record("2025/11/01", 1, 42, 0, 5, ret:=120)
+                   Dim f As FrmPro27 = Ui.Open(Of FrmPro27)()
+                   f.ComboBox1.SelectedItem = "2025"
+                   f.ComboBox2.SelectedItem = "11"
+                   Ui.Enter(f.TextBox1, "P001")
+                   Dialogs.Answer("Yes")
+                   f.BtnFnc03.PerformClick()
+                   Dim g As DataGridView = f.DataGridView1
+                   Assert.Equal({"120", "115", "115"}, Enumerable.Range(0, g.RowCount).Select(Function(r) Cells(g, r, 8)(0)))
                End Sub)
     End Sub
 
