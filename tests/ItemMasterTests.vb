@@ -54,6 +54,24 @@ Public Class ItemMasterTests
     End Sub
 
     <Fact>
+    Public Sub NameWithAQuoteIsStoredAndShownAsTyped()
+        Ui.Run(Sub()
+                   TestEnv.NewRun()
+                   Dim f As FrmPro31 = Ui.Open(Of FrmPro31)()
+                   Ui.Enter(f.TextBox1, "P'01")
+                   f.TextBox2.Text = "O'Neil"
+                   Dialogs.Answer("Yes")
+                   f.BtnFnc01.PerformClick()
+                   Ui.Pump(200)
+                   Assert.Equal("O'Neil", Ui.Open(Of FrmPro31)(Sub(x) x.HinCode = "P'01").TextBox2.Text)
+                   Dim r As FrmPro03 = Ui.Open(Of FrmPro03)()
+                   r.BtnFnc03.PerformClick()
+                   Ui.Enter(r.TextBox4, "P'01")
+                   Assert.Equal("O'Neil", r.TextBox5.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub RefusesBadInputAndWritesNothing()
         Ui.Run(Sub()
                    TestEnv.NewRun()
