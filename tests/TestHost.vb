@@ -13,6 +13,7 @@ Public Module Ui
     Private UiThread As Thread
 
     Public Sub Run(body As Action)
+        Dim test As MethodBase = New StackFrame(1).GetMethod()
         If UiThread Is Nothing Then
             UiThread = New Thread(Sub()
                                       For Each a As Action In Work.GetConsumingEnumerable()
@@ -39,7 +40,11 @@ Public Module Ui
                          done.Set()
                      End Try
                  End Sub)
-        If Not done.Wait(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("UI test did not finish")
+        If Not done.Wait(TimeSpan.FromMinutes(3)) Then
+            ' The UI thread is lost, so no later test could run: end the run here, naming this test.
+            Console.Error.WriteLine("UI test did not finish in 3 minutes: " & test.DeclaringType.Name & "." & test.Name)
+            Environment.Exit(1)
+        End If
         If err IsNot Nothing Then Throw New Exception(err.GetType().Name & ": " & err.Message & vbLf & err.StackTrace, err)
     End Sub
 
@@ -103,6 +108,7 @@ Public Module Dialogs
     Private ReadOnly Answers As New List(Of Object)
     Private ReadOnly Seen As New HashSet(Of Form)
     Private WithEvents Clicker As System.Windows.Forms.Timer
+    Private Idle As ListView
 
     Public Sub Answer(ParamArray items() As Object)
         Answers.AddRange(items)
@@ -169,12 +175,47 @@ Public Module Dialogs
         f.Close()
     End Sub
 
-    ''' <summary>An answer for the next Open or Save file dialog: types the path and confirms.</summary>
+    ''' <summary>
+    ''' An answer for the next Open or Save file dialog: types the path and confirms.
+    ''' Mono's dialog fills its list on a worker thread, then a thumbnail thread loads the images in it and
+    ''' calls Invoke on the list while it holds a lock that closing the dialog takes too: closing it then
+    ''' hangs, or the thread's next Invoke finds the list gone and kills the process. So the answer waits
+    ''' until the list is filled and the thread is not in its Invoke, stops the thread and sends any
+    ''' call it still makes to a no-op on a list that stays open, and confirms while it holds the lock.
+    ''' </summary>
     Public Function FileDialog(fullPath As String) As Action(Of Form)
         Return Sub(f As Form)
-                   AllControls(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = fullPath
-                   ClickButton(f, {"Save", "Open"})
+                   If Idle Is Nothing Then
+                       Idle = New ListView
+                       Idle.CreateControl()
+                   End If
+                   Dim view As Control = AllControls(f).First(Function(c) c.GetType().Name = "MWFFileView")
+                   Dim thumbs As Object = Nothing
+                   Dim until As DateTime = DateTime.Now.AddSeconds(30)
+                   Do
+                       thumbs = Field(view, "thumbCreator").GetValue(view)
+                       If thumbs IsNot Nothing AndAlso Monitor.TryEnter(Field(thumbs, "lockobject").GetValue(thumbs)) Then Exit Do
+                       If DateTime.Now > until Then Throw New TimeoutException("the file dialog did not fill its list")
+                       Ui.Pump(10)
+                   Loop
+                   Try
+                       Field(thumbs, "stopped").SetValue(thumbs, True)
+                       Field(thumbs, "control").SetValue(thumbs, Idle)
+                       Field(thumbs, "thumbnailDelegate").SetValue(thumbs, [Delegate].CreateDelegate(Field(thumbs, "thumbnailDelegate").FieldType,
+                           GetType(Dialogs).GetMethod("NoThumbnail", BindingFlags.Static Or BindingFlags.NonPublic)))
+                       AllControls(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = fullPath
+                       ClickButton(f, {"Save", "Open"})
+                   Finally
+                       Monitor.Exit(Field(thumbs, "lockobject").GetValue(thumbs))
+                   End Try
                End Sub
+    End Function
+
+    Private Sub NoThumbnail(item As Object)
+    End Sub
+
+    Private Function Field(target As Object, name As String) As FieldInfo
+        Return target.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic)
     End Function
 
     Public Function AllControls(parent As Control) As IEnumerable(Of Control)
