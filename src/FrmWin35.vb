@@ -115,20 +115,23 @@ Public Class FrmWin35
         End If
 
         Dim SqlStr As String
+        Dim Values As New List(Of Object)
 
         SqlStr = "SELECT 仕入先コード, 仕入先名 FROM 仕入先マスタ WHERE 仕入先コード IS NOT NULL"
 
         If Trim(TextBox1.Text) <> "" Then
-            SqlStr = SqlStr & " AND 仕入先コード LIKE '%" & Replace(Trim(TextBox1.Text), "'", "''") & "%'"
+            SqlStr = SqlStr & " AND 仕入先コード LIKE ?"
+            Values.Add("%" & Trim(TextBox1.Text) & "%")
         End If
 
         If Trim(TextBox2.Text) <> "" Then
-            SqlStr = SqlStr & " AND 仕入先名 LIKE '%" & Replace(Trim(TextBox2.Text), "'", "''") & "%'"
+            SqlStr = SqlStr & " AND 仕入先名 LIKE ?"
+            Values.Add("%" & Trim(TextBox2.Text) & "%")
         End If
 
         SqlStr = SqlStr & " ORDER BY 仕入先コード"
 
-        GridDT = CDbCtrl.SelectDbByCmdTable(SqlStr)
+        GridDT = CDbCtrl.SelectDbByCmdTable(SqlStr, Values.ToArray())
 
         If GridDT Is Nothing Then
             MsgBox("検索実行でエラーが発生しました。", MsgBoxStyle.Critical, "異常")

@@ -115,20 +115,23 @@ Public Class FrmWin36
         End If
 
         Dim SqlStr As String
+        Dim Values As New List(Of Object)
 
         SqlStr = "SELECT 出荷先コード, 出荷先名 FROM 出荷先マスタ WHERE 出荷先コード IS NOT NULL"
 
         If Trim(TextBox1.Text) <> "" Then
-            SqlStr = SqlStr & " AND 出荷先コード LIKE '%" & Replace(Trim(TextBox1.Text), "'", "''") & "%'"
+            SqlStr = SqlStr & " AND 出荷先コード LIKE ?"
+            Values.Add("%" & Trim(TextBox1.Text) & "%")
         End If
 
         If Trim(TextBox2.Text) <> "" Then
-            SqlStr = SqlStr & " AND 出荷先名 LIKE '%" & Replace(Trim(TextBox2.Text), "'", "''") & "%'"
+            SqlStr = SqlStr & " AND 出荷先名 LIKE ?"
+            Values.Add("%" & Trim(TextBox2.Text) & "%")
         End If
 
         SqlStr = SqlStr & " ORDER BY 出荷先コード"
 
-        GridDT = CDbCtrl.SelectDbByCmdTable(SqlStr)
+        GridDT = CDbCtrl.SelectDbByCmdTable(SqlStr, Values.ToArray())
 
         If GridDT Is Nothing Then
             MsgBox("検索実行でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
