@@ -296,21 +296,12 @@ Public Class FrmPro31
             Exit Sub
         End If
 
-        '画像データ登録(ClassDbCtrlはSQL文字列のみのため、画像はパラメータで同じ接続に書く)
-        Try
-            Dim cmd As New System.Data.SQLite.SQLiteCommand( _
-                "INSERT OR REPLACE INTO 画像データ (物品コード, 画像1, 画像2, 画像3) VALUES (@code, @img1, @img2, @img3)", _
-                CDbCtrl.CDbAccess._connection)
-            cmd.Parameters.AddWithValue("@code", Trim(TextBox1.Text))
-            For i As Integer = 0 To 2
-                cmd.Parameters.AddWithValue("@img" & (i + 1), If(PhotoData(i) Is Nothing, CObj(DBNull.Value), PhotoData(i)))
-            Next
-            cmd.ExecuteNonQuery()
-            cmd.Dispose()
-        Catch
+        '画像データ登録
+        If CDbCtrl.QueryDbByCmdExecute("INSERT OR REPLACE INTO 画像データ (物品コード, 画像1, 画像2, 画像3) VALUES (?, ?, ?, ?)", Trim(TextBox1.Text), _
+                If(PhotoData(0), CObj(DBNull.Value)), If(PhotoData(1), CObj(DBNull.Value)), If(PhotoData(2), CObj(DBNull.Value))) < 0 Then
             MsgBox("画像データ登録でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
-        End Try
+        End If
 
         '登録処理正常終了
         Call DispClear()
