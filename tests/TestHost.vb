@@ -191,10 +191,14 @@ Public Module Dialogs
                    End If
                    Dim view As Control = AllControls(f).First(Function(c) c.GetType().Name = "MWFFileView")
                    Dim thumbs As Object = Nothing
+                   Dim lock As Object = Nothing
                    Dim until As DateTime = DateTime.Now.AddSeconds(30)
                    Do
                        thumbs = Field(view, "thumbCreator").GetValue(view)
-                       If thumbs IsNot Nothing AndAlso Monitor.TryEnter(Field(thumbs, "lockobject").GetValue(thumbs)) Then Exit Do
+                       If thumbs IsNot Nothing Then
+                           lock = Field(thumbs, "lockobject").GetValue(thumbs)
+                           If Monitor.TryEnter(lock) Then Exit Do
+                       End If
                        If DateTime.Now > until Then Throw New TimeoutException("the file dialog did not fill its list")
                        Ui.Pump(10)
                    Loop
@@ -206,7 +210,7 @@ Public Module Dialogs
                        AllControls(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = fullPath
                        ClickButton(f, {"Save", "Open"})
                    Finally
-                       Monitor.Exit(Field(thumbs, "lockobject").GetValue(thumbs))
+                       Monitor.Exit(lock)
                    End Try
                End Sub
     End Function
