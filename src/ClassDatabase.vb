@@ -216,10 +216,9 @@ Public Class ClassDatabase
         Try
             errno = CDBERR_ENUM.END_NORMAL
 
-            ' Clear empties the rows but keeps the tables. Every call therefore returns the same
-            ' DataTable object, and the next call on this instance empties a table returned
-            ' earlier.
-            _DataSetDBAccess.Clear()
+            ' Each call fills a new DataSet, so a table returned earlier is left untouched and
+            ' carries no columns from a previous query.
+            _DataSetDBAccess = New DataSet
 
             '�p�����[�^�[�Ƀf�[�^���Z�b�g
             _CommandDBAccess.Transaction = _SqlTrans
@@ -352,6 +351,7 @@ Public Class ClassDatabase
             '�z�񒷒����Ȃ��ꍇ�͔z��g��
             If index > _connectionPool.GetLength(0) Then
                 loopmax = index - 1
+                _ConnectionPoolCount = index
                 ReDim Preserve _connectionPool(index - 1)
                 ReDim Preserve _SqlTransPool(index - 1)
             End If
