@@ -217,6 +217,8 @@ Partial Public Class FrmPro10
 
         End If
 
+        fWin33.Dispose()
+
         TextBox1.Focus()
 
     End Sub
@@ -236,6 +238,8 @@ Partial Public Class FrmPro10
 
         End If
 
+        fWin31.Dispose()
+
         TextBox3.Focus()
 
     End Sub
@@ -253,6 +257,8 @@ Partial Public Class FrmPro10
             SiiCheck(False)
 
         End If
+
+        fWin35.Dispose()
 
         TextBox5.Focus()
 
@@ -272,6 +278,8 @@ Partial Public Class FrmPro10
 
         End If
 
+        fWin36.Dispose()
+
         TextBox12.Focus()
 
     End Sub
@@ -283,6 +291,7 @@ Partial Public Class FrmPro10
         fPro31.HinCode = Trim(Me.TextBox3.Text)
 
         fPro31.ShowDialog()
+        fPro31.Dispose()
 
         Me.TextBox3.Focus()
 
@@ -295,6 +304,7 @@ Partial Public Class FrmPro10
         fPro35.SiiCode = Trim(Me.TextBox5.Text)
 
         fPro35.ShowDialog()
+        fPro35.Dispose()
 
         Me.TextBox5.Focus()
 
@@ -306,6 +316,7 @@ Partial Public Class FrmPro10
         fPro36.TokCode = Trim(Me.TextBox12.Text)
 
         fPro36.ShowDialog()
+        fPro36.Dispose()
 
         Me.TextBox12.Focus()
 
@@ -324,6 +335,8 @@ Partial Public Class FrmPro10
             SyaCheck(False)
 
         End If
+
+        fWin34.Dispose()
 
         TextBox17.Focus()
 
