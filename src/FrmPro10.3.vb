@@ -714,7 +714,7 @@ Partial Public Class FrmPro10
 
             DataGridView1.Columns(Cindex).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
 
-            DataGridView1.Columns(Cindex).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
+            DataGridView1.Columns(Cindex).AutoSizeMode = DataGridViewAutoSizeColumnMode.NotSet
 
         Next
 
