@@ -403,11 +403,11 @@ Partial Public Class FrmPro10
             Else
                 ' An existing row for the same item, shelf and lot gains the quantity, and its
                 ' supplier, price and receipt date are overwritten.
-                iTorokuNy = iTorokuNy + Integer.Parse(RecG(1).Item("在庫数"))
+                Dim iNewZai As Integer = iTorokuNy + Integer.Parse(RecG(1).Item("在庫数"))
 
                 Cmnd = "UPDATE 在庫マスタ SET 仕入先コード = '" & Trim(sSire) & "'" _
                      & ",受入単価 = " & oUkeTan.ToString _
-                     & ",在庫数 = " & iTorokuNy.ToString _
+                     & ",在庫数 = " & iNewZai.ToString _
                      & ",入庫日付 = '" & Trim(sToday) & "' WHERE 物品コード = '" & Replace(Trim(sHinCode), "'", "''") & "'" _
                      & " AND 棚番コード = '" & Trim(sTanaCode) & "'" _
                      & " AND ロット番号 = '" & Trim(sLot) & "'"
