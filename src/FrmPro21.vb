@@ -18,6 +18,8 @@ Public Class FrmPro21
     ''' confirmation date, or to the fixed start value when there is no mode-99 record.
     ''' </summary>
     Dim SaveZaiDate As String
+    ' View index that built GridDT.
+    Dim GridMode As Integer = -1
 
     Private Sub FrmPro21_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'ＣＬＡＳＳインスタンス生成
@@ -117,7 +119,7 @@ Public Class FrmPro21
     Private Sub DataGridView1_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
         ' Detail windows exist only for the planned-quantity view, whose columns 6 and 8 hold
         ' 出荷予定数 and 入荷予定数.
-        If (ComboBox2.SelectedIndex <> 3) Then Exit Sub
+        If (GridMode <> 3) Then Exit Sub
         ' RowIndex is -1 for header clicks, which are ignored.
         If (e.RowIndex < 0) Then
         Else
@@ -183,6 +185,8 @@ Public Class FrmPro21
         ' Cleared first so a failed search leaves the grid empty instead of showing rows from the
         ' previous search.
         DataGridView1.DataSource = Nothing
+        GridDT = Nothing
+        GridMode = ComboBox2.SelectedIndex
         ' データ検索
         Select Case (ComboBox2.SelectedIndex)
             Case 0
@@ -223,7 +227,7 @@ Public Class FrmPro21
 
         ' Captions are set on GridDT because the exporter receives the DataTable, not the grid
         ' headers. Indexes follow each DataFind's SELECT order.
-        Select Case (ComboBox2.SelectedIndex)
+        Select Case (GridMode)
             '物品CDを個別で表示
             Case 0
                 GridDT.Columns(0).Caption = "棚番CD "
@@ -289,7 +293,7 @@ Public Class FrmPro21
             If (SaveFileDlg.ShowDialog() = DialogResult.OK) Then
                 ' Mode 1 is passed only for the planned-quantity view with zero rows hidden. In
                 ' that case GridDT.Rows still contains the rows the view filter hides.
-                If (ComboBox2.SelectedIndex = 3 And CheckBox1.Checked = False) Then
+                If (GridMode = 3 And CheckBox1.Checked = False) Then
                     XlsFileMake(GridDT, SaveFileDlg.FileName, 1)
                 Else
                     XlsFileMake(GridDT, SaveFileDlg.FileName, 0)
@@ -304,7 +308,7 @@ Public Class FrmPro21
             SaveFileDlg.Filter = "Csv File (*.Csv;*.Txt)|*.Csv;*.Txt|すべてのファイル|*.*"
             SaveFileDlg.InitialDirectory = strDisktopPathName
             If (SaveFileDlg.ShowDialog() = DialogResult.OK) Then
-                If (ComboBox2.SelectedIndex = 3 And CheckBox1.Checked = False) Then
+                If (GridMode = 3 And CheckBox1.Checked = False) Then
                     CsvFileMake(GridDT, SaveFileDlg.FileName, 1)
                 Else
                     CsvFileMake(GridDT, SaveFileDlg.FileName, 0)
@@ -329,7 +333,7 @@ Public Class FrmPro21
 
         ' Label fields are read by the column positions of the per-lot view (DataFind1), so the
         ' other layouts are refused.
-        If (ComboBox2.SelectedIndex <> 0) Then
+        If (GridMode <> 0) Then
             MsgBox("集計条件指定の場合はラベル発行できません。", MsgBoxStyle.Exclamation, "警告")
             Exit Sub
         End If
