@@ -114,6 +114,8 @@ Public Class FrmPro24
         If (ExSrvGdShinasyu.HinCode <> "") Then
             TextBox1.Text = ExSrvGdShinasyu.HinCode
         End If
+
+        ExSrvGdShinasyu.Dispose()
     End Sub
 
     '-- 棚番の検索
@@ -125,6 +127,8 @@ Public Class FrmPro24
         If (ExSrvGdTanaban.LocCode <> "") Then
             TextBox7.Text = ExSrvGdTanaban.LocCode
         End If
+
+        ExSrvGdTanaban.Dispose()
     End Sub
 
     '-- 検索実行
