@@ -122,9 +122,9 @@ Public Class FrmPro29
             End If
             QStr += " GROUP BY A.棚番コード, A.棚番名"
             If ComboBox1.SelectedIndex = 1 Then
-                ' In this mode only shelves with no stock rows count as empty; a shelf whose stock
-                ' total is 0 is not listed.
-                QStr += " HAVING SUM(B.在庫数) IS NULL"
+                ' A shelf with no stock rows or a stock total of 0 counts as empty, matching the
+                ' 空き cases above.
+                QStr += " HAVING SUM(B.在庫数) IS NULL OR SUM(B.在庫数) = 0"
             End If
             QStr += " ORDER BY A.棚番コード"
 
