@@ -327,6 +327,13 @@ Public Class FrmPro34
 
         strSql = "SELECT * FROM 担当者マスタ WHERE 担当者コード <> '99999' ORDER BY 担当者コード"
         oDataList = CDbCtrl.SelectDbByCmdArray(strSql)
+        If oDataList Is Nothing Then
+            ' 読み取りエラー発生
+            MsgBox("読取エラーが発生しました。", vbCritical + vbOKOnly, "異常")
+            TextBox1.SelectAll()
+            TextBox1.Focus()
+            Exit Sub
+        End If
         If oDataList.Count = 0 Then
             ' 印刷対象データが無い
             MsgBox("印刷できるデータが存在しません。", vbExclamation + vbOKOnly, "警告")
