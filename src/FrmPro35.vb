@@ -324,6 +324,12 @@ Public Class FrmPro35
         '読込み処理
         strSQL = "SELECT * FROM 仕入先マスタ ORDER BY 仕入先コード"
         wCol = CDbCtrl.SelectDbByCmdArray(strSQL)
+        If wCol Is Nothing Then
+            MsgBox("読取エラーが発生しました。", MsgBoxStyle.Critical, "異常")
+            TextBox1.SelectAll()
+            TextBox1.Focus()
+            Exit Sub
+        End If
         If (wCol.Count = 0) Then
             MsgBox("印刷できるデータが存在しません。", MsgBoxStyle.Exclamation, "警告")
             TextBox1.SelectAll()
