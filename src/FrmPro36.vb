@@ -75,6 +75,7 @@ Public Class FrmPro36
             Me.TextBox1.Text = FrmPro.TokCode
             Call DataRead()
         End If
+        FrmPro.Dispose()
 
     End Sub
 
@@ -241,6 +242,10 @@ Public Class FrmPro36
 
         strSql = "SELECT * FROM 出荷先マスタ ORDER BY 出荷先コード"
         ColDb = CDbCtrl.SelectDbByCmdArray(strSql)
+        If ColDb Is Nothing Then
+            MsgBox("読取エラーが発生しました。", vbCritical, "異常")
+            Exit Sub
+        End If
         If ColDb.Count = 0 Then
             MsgBox("印刷できるデータが存在しません。", vbExclamation, "警告")
             Me.TextBox1.SelectAll()
