@@ -272,6 +272,11 @@ Public Class FrmPro37
 
     Private Sub DataIns()
 
+        If GridDT Is Nothing Then
+            MsgBox("検索が実行されていません。", MsgBoxStyle.Exclamation, "警告")
+            Exit Sub
+        End If
+
         Dim crow As DataRow = GridDT.NewRow
 
         ' 連番 0 is only a placeholder. The INSERT leaves 連番 out, and the real value arrives with
@@ -360,7 +365,7 @@ Public Class FrmPro37
         strSQL = "SELECT 連番, カテゴリ FROM カテゴリマスタ ORDER BY 連番"
 
         GridDT = CDbCtrl.SelectDbByCmdTable(strSQL)
-        ' On failure GridDT stays Nothing, and 訂正 and 削除 then refuse to run.
+        ' On failure GridDT stays Nothing, and 追加, 訂正 and 削除 then refuse to run.
         If GridDT Is Nothing Then
             MsgBox("検索実行でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
