@@ -188,6 +188,7 @@ Partial Public Class FrmPro97
                     ' table and the list is not refreshed.
                     If Ret < 0 Then
                         MsgBox("入力用テーブル登録でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
+                        Csvdata.Close()
                         Return False
                     End If
                 End If
@@ -259,6 +260,7 @@ Partial Public Class FrmPro97
             Return False
         End Try
 
+        Try
         xlBook = xlApp.Workbooks.Open(XlsFileName)
         ' Only the first worksheet is read.
         xlSheet = xlBook.Worksheets(1)
@@ -397,6 +399,13 @@ Partial Public Class FrmPro97
                 Return False
             End If
         Loop
+        Catch
+            xlApp.Quit()
+            xlSheet = Nothing
+            xlBook = Nothing
+            xlApp = Nothing
+            Throw
+        End Try
 
 ExcelImport_End:
 
@@ -583,6 +592,7 @@ ExcelImport_End:
                     ' table and the list is not refreshed.
                     If Ret < 0 Then
                         MsgBox("入力用テーブル登録でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
+                        Csvdata.Close()
                         Return False
                     End If
                 End If
