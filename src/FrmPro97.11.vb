@@ -46,6 +46,7 @@ Partial Public Class FrmPro97
             Return False
         End Try
 
+        Try
         ocFs = app.Workbooks                                            'http://msdn.microsoft.com/ja-jp/library/cc313120(v=office.12).aspx
         ObjBook = ocFs.Open(XlsFileName)
         objSheet = ObjBook.Worksheets(1)
@@ -129,6 +130,12 @@ Partial Public Class FrmPro97
                 Return False
             End If
         Loop
+        Catch
+            'Excelファイルを解放する
+            If ObjBook IsNot Nothing Then ObjBook.Close()
+            If app IsNot Nothing Then app.Quit()
+            Throw
+        End Try
     End Function
 
     ''' <summary>
@@ -164,6 +171,7 @@ Partial Public Class FrmPro97
         Dim parser As New TextFieldParser(CsvFileName, System.Text.Encoding.GetEncoding("Shift_Jis"))
         parser.TextFieldType = FieldType.Delimited
         parser.SetDelimiters(",")
+        Try
 
         '*****************************************************
         '***         物品Excelファイルの読み込み処理       ***
@@ -220,8 +228,9 @@ Partial Public Class FrmPro97
                 Return False
             End If
         End While
-
-        parser.Close()
+        Finally
+            parser.Close()
+        End Try
 
         DataRead()
 
