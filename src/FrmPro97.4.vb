@@ -61,6 +61,7 @@ Partial Public Class FrmPro97
             Return False
         End Try
 
+        Try
         Wbk = Xls.Workbooks.Open(XlsFileName)
         Wst = Wbk.Worksheets(1)
         ' Set so that Close and Quit later do not stop on an Excel prompt.
@@ -348,6 +349,12 @@ Partial Public Class FrmPro97
                 Return False
             End If
         Loop
+        Catch
+            '' Excel終了処理
+            Xls.DisplayAlerts = False
+            Xls.Quit()
+            Throw
+        End Try
 
         '' Excel終了処理
         Wbk.Close()
