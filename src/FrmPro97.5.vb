@@ -54,7 +54,7 @@ Partial Public Class FrmPro97
         End If
 
         'Create a TextFieldParser Object
-        Dim MyReader As New TextFieldParser(CsvFileName, System.Text.Encoding.GetEncoding("Shift_Jis"))
+        Using MyReader As New TextFieldParser(CsvFileName, System.Text.Encoding.GetEncoding("Shift_Jis"))
 
         ' 区切り文字形式をDelimitedに指定
         MyReader.TextFieldType = FieldType.Delimited
@@ -335,6 +335,7 @@ Partial Public Class FrmPro97
 
 
         MyReader.Close()
+        End Using
         ' This runs only after every row has been inserted.
         DataRead()
         If Err_flag = True Then
