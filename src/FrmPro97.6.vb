@@ -27,7 +27,7 @@ Partial Public Class FrmPro97
         Dim lTanka As Double
         Dim iZaiCnt As Integer
         Dim xlsObj As Object
-        Dim XlsFile As Object
+        Dim XlsFile As Object = Nothing
         Dim xlsSheet As Object
         Try
             xlsObj = CreateObject("Excel.Application")
@@ -36,6 +36,7 @@ Partial Public Class FrmPro97
             Return False
         End Try
 
+        Try
         XlsFile = xlsObj.Workbooks.Open(XlsFileName)
         xlsSheet = XlsFile.Worksheets(1)
 
@@ -217,6 +218,10 @@ Partial Public Class FrmPro97
         xlsSheet = Nothing
         XlsFile = Nothing
         xlsObj = Nothing
+        Finally
+            If XlsFile IsNot Nothing Then XlsFile.Close()
+            If xlsObj IsNot Nothing Then xlsObj.Quit()
+        End Try
 
         '画面表示
         Call DataRead()
@@ -398,6 +403,7 @@ Partial Public Class FrmPro97
 
             If CDbCtrl.QueryDbByCmdExecute(sCmd) < 0 Then
                 MsgBox("入力用テーブル登録でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
+                TextFieldParser1.Close()
                 Return False
             End If
         End While
