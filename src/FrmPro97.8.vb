@@ -57,6 +57,7 @@ Partial Public Class FrmPro97
         End Try
 
         'Excel取込
+        Try
         xlsBook = xlsApp.Workbooks.Open(XlsFileName)
         xlsSheet = xlsBook.Worksheets(1)
 
@@ -224,6 +225,14 @@ Partial Public Class FrmPro97
                 Return False
             End If
         Loop
+        Catch
+            If xlsBook IsNot Nothing Then xlsBook.Close()
+            xlsApp.Quit()
+            xlsSheet = Nothing
+            xlsBook = Nothing
+            xlsApp = Nothing
+            Throw
+        End Try
         xlsBook.Close()
         xlsApp.Quit()
         xlsSheet = Nothing
