@@ -303,6 +303,7 @@ Partial Public Class FrmPro97
                     ' the table.
                     If CDbCtrl.QueryDbByCmdExecute(SqlStr) < 0 Then
                         MsgBox("入力用テーブル登録でエラーが発生しました。", vbCritical + vbOKOnly, "異常")
+                        CsvParser.Close()
                         Return (False)
                     End If
                 End If
@@ -365,6 +366,7 @@ Partial Public Class FrmPro97
         Dim objSheet As Object
 
         ''Excelファイルを開く
+        Try
         objBooks = objExcel.Workbooks
         objBook = objBooks.Open(XlsFileName)
         ' Only the first worksheet is read.
@@ -497,6 +499,11 @@ Partial Public Class FrmPro97
                                           ")"
 
         Loop Until CDbCtrl.QueryDbByCmdExecute(SqlStr) < 0
+        Catch
+            If objBook IsNot Nothing Then objBook.Close()
+            objExcel.Quit()
+            Throw
+        End Try
         ' Reached only when an insert fails. Excel is closed and released here too, and rows
         ' already inserted stay in the table.
         MsgBox("入力用テーブル登録でエラーが発生しました。", vbCritical + vbOKOnly, "異常")
