@@ -172,10 +172,14 @@ Public Class FrmProHt
                 If gBhtCsv = 0 Then
                     ' When phase 3 fails, the rows received so far are still saved, but Status
                     ' stays False.
-                    xlSheet.SaveAs(BhtXlsFile)                 ' 名前を付けて保存
-
-                    ' Excelを閉じる
-                    xlApp.Quit()
+                    Try
+                        xlSheet.SaveAs(BhtXlsFile)                 ' 名前を付けて保存
+                    Catch eh As Exception
+                        MsgBox("Excelが使用中です。" & vbCrLf & eh.Message, + MsgBoxStyle.Critical, "異常")
+                    Finally
+                        ' Excelを閉じる
+                        xlApp.Quit()
+                    End Try
                     xlSheet = Nothing
                     xlBook = Nothing
                     xlApp = Nothing
@@ -212,9 +216,11 @@ Public Class FrmProHt
                     End Select
 
                 Catch eh As Exception
-                    ' A save failure only shows a message. Excel is still quit in Finally, and
-                    ' Status is still set to True below.
+                    ' A save failure shows a message. Excel is still quit in Finally, and the
+                    ' form closes with Status left False.
                     MsgBox("Excelが使用中です。" & vbCrLf & eh.Message, + MsgBoxStyle.Critical, "異常")
+                    Me.Close()
+                    Exit Sub
                 Finally
 
                     ' Excelを閉じる
@@ -509,8 +515,8 @@ Public Class FrmProHt
                         SerialPort1.Read(byteBuffer, 0, byteBuffer.GetLength(0))
                         tTemp = System.Text.Encoding.GetEncoding("SHIFT-JIS").GetString(byteBuffer)
                         sTemp = sTemp & tTemp
-                        ' A chunk that carries the record past Length ends the read. The checksum
-                        ' test below runs only when the length matches exactly.
+                        ' A chunk that carries the record past Length ends the read. Polls read in
+                        ' behind the record are dropped below; any other longer read gets NAK.
                         If chkLength(sTemp) > Length Then
                             Exit While
                         End If
@@ -533,6 +539,10 @@ Public Class FrmProHt
                 End While
 
                 ' ２回目の変更 
+                ' An ENQ that came in behind the record is a poll, answered by the record's ACK.
+                Do While chkLength(sTemp) > Length AndAlso sTemp.Substring(Len(sTemp) - 1, 1) = Chr(&H5)
+                    sTemp = sTemp.Substring(0, Len(sTemp) - 1)
+                Loop
                 If chkLength(sTemp) = Length Then
                     ' チェックサムNG
                     If sTemp.Substring(Len(sTemp) - 1, 1) <> Chr(BccCalc(Trim(sTemp.Substring(1, Len(sTemp) - 2)))) Then
@@ -541,6 +551,9 @@ Public Class FrmProHt
                         SerialPort1.Write(Chr(&H15))      ' NAK返信
                         GoTo ContLoop
                     End If
+                Else
+                    SerialPort1.Write(Chr(&H15))      ' NAK返信
+                    GoTo ContLoop
                 End If
 
                 ' ACK goes out before the row is written, so a failure while writing Excel or CSV
