@@ -303,7 +303,7 @@ Public Class FrmSub02
             '入力値の数値チェック
             Dim DTc As Double = 1
             ' The range is 0 to 99999999.99, and "99999999.99" is 11 characters, the price box's
-            ' MaxLength. Like the quantity, the text is written into the UPDATE unquoted.
+            ' MaxLength. The parsed value, not the text, is bound into the UPDATE.
             If Double.TryParse(Trim(TextBox11.Text), DTc) = False Then '入力文字列が数値に変換できない場合
                 MsgBox("受入単価の値が不正です。", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "警告")
                 TextBox11.SelectAll()
@@ -311,7 +311,7 @@ Public Class FrmSub02
                 Exit Sub
 
                 '入力値の範囲チェック（0から99999999.99）
-            ElseIf Double.Parse(Trim(TextBox11.Text)) < 0 Or Double.Parse(Trim(TextBox11.Text)) > 99999999.99 Then
+            ElseIf Not (Double.Parse(Trim(TextBox11.Text)) >= 0 And Double.Parse(Trim(TextBox11.Text)) <= 99999999.99) Then
                 MsgBox("受入単価の値が不正です。", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "警告")
                 TextBox11.SelectAll()
                 TextBox11.Focus()
@@ -348,12 +348,12 @@ Public Class FrmSub02
                     "仕入先コード = '" & SqlText(Trim(TextBox6.Text)) & "'," & _
                     "担当者コード = '" & SqlText(Trim(TextBox8.Text)) & "'," & _
                     "入庫数 = " & Trim(TextBox10.Text) & "," & _
-                    "受入単価 = " & Trim(TextBox11.Text) & " " & _
+                    "受入単価 = ? " & _
                     "WHERE 物品コード IS NOT NULL AND 入荷日付 = '" & SqlText(NyuDate) & "' " & _
                     "AND 物品コード = '" & SqlText(HinCode) & "' AND ロット番号 = '" & SqlText(LotNo) & "'"
             ' Only a negative result counts as failure, and then the form stays open with the
             ' collection still empty. A result of zero is treated as success.
-            If CDbCtrl.QueryDbByCmdExecute(CmdString) < 0 Then
+            If CDbCtrl.QueryDbByCmdExecute(CmdString, DTc) < 0 Then
                 MsgBox("入荷データ登録でエラーが発生しました。", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "異常")
                 Exit Sub
             End If
