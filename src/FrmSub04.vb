@@ -285,7 +285,7 @@ Public Class FrmSub04
         End If
 
         '　払出単価の入力範囲チェック
-        If Double.Parse(Trim(TextBox11.Text)) < 0 Or Double.Parse(Trim(TextBox11.Text)) > 99999999.99 Then
+        If Not (Double.Parse(Trim(TextBox11.Text)) >= 0 And Double.Parse(Trim(TextBox11.Text)) <= 99999999.99) Then
             MsgBox("払出単価の値が不正です。", vbExclamation, "警告")
             TextBox11.SelectAll()
             TextBox11.Focus()
@@ -315,11 +315,11 @@ Public Class FrmSub04
 
         '　出荷テーブルの更新
         sqlstr = "UPDATE 出荷データ" & _
-                 " SET 出荷日付 = '" & Trim(DateTimePicker1.Text) & "',出荷番号 = '" & SqlEsc(Trim(TextBox2.Text)) & "',棚番コード = '" & SqlEsc(Trim(TextBox12.Text)) & "',出荷先コード = '" & SqlEsc(Trim(TextBox6.Text)) & "',担当者コード = '" & SqlEsc(Trim(TextBox8.Text)) & "',出庫数 = " & Trim(TextBox10.Text) & ",払出単価 = " & Trim(TextBox11.Text) & _
+                 " SET 出荷日付 = '" & Trim(DateTimePicker1.Text) & "',出荷番号 = '" & SqlEsc(Trim(TextBox2.Text)) & "',棚番コード = '" & SqlEsc(Trim(TextBox12.Text)) & "',出荷先コード = '" & SqlEsc(Trim(TextBox6.Text)) & "',担当者コード = '" & SqlEsc(Trim(TextBox8.Text)) & "',出庫数 = " & Trim(TextBox10.Text) & ",払出単価 = ?" & _
                   " WHERE 物品コード IS NOT NULL AND 出荷日付 = '" & SqlEsc(SyuDate) & "' AND 物品コード = '" & SqlEsc(HinCode) & "' AND ロット番号 = '" & SqlEsc(LotNo) & "' AND 出荷先コード = '" & SqlEsc(TokCode) & "'"
         ' Only a negative result counts as failure. On failure the dialog stays open and the list
         ' stays empty.
-        If CDbCtrl.QueryDbByCmdExecute(sqlstr) < 0 Then
+        If CDbCtrl.QueryDbByCmdExecute(sqlstr, Double.Parse(Trim(TextBox11.Text))) < 0 Then
             MsgBox("出荷データ登録でエラーが発生しました。", vbOKOnly + vbCritical, "異常")
             Exit Sub
         End If
@@ -419,7 +419,7 @@ Public Class FrmSub04
         Dim Row As Collection = Nothing
 
         '　出荷日付及び出荷先コードが変更されない場合、FALSEで制御を戻す
-        If DateTimePicker1.Text = SyuDate And TextBox6.Text = TokCode Then
+        If DateTimePicker1.Text = SyuDate And Trim(TextBox6.Text) = TokCode Then
             DataCheck = False
             Exit Function
         End If
@@ -432,7 +432,7 @@ Public Class FrmSub04
 
         '　DB出荷データを読み込み
         sqlstr = "SELECT 出荷日付, 物品コード, ロット番号, 出荷先コード FROM 出荷データ" & _
-                 " WHERE 物品コード IS NOT NULL AND 出荷日付 = '" & DateTimePicker1.Text & "' AND 物品コード = '" & SqlEsc(HinCode) & "' AND ロット番号 = '" & SqlEsc(LotNo) & "' AND 出荷先コード = '" & SqlEsc(TextBox6.Text) & "'"
+                 " WHERE 物品コード IS NOT NULL AND 出荷日付 = '" & DateTimePicker1.Text & "' AND 物品コード = '" & SqlEsc(HinCode) & "' AND ロット番号 = '" & SqlEsc(LotNo) & "' AND 出荷先コード = '" & SqlEsc(Trim(TextBox6.Text)) & "'"
 
         If (Not (Row) Is Nothing) Then
             Row = Nothing
