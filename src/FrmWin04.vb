@@ -396,7 +396,7 @@ Public Class FrmWin04
             Exit Sub
         End If
 
-        If GridDT.Rows.Count = 0 Then
+        If DataGridView1.RowCount = 0 Then
             MsgBox("訂正できるデータが存在しません。", vbExclamation, "警告")
             Exit Sub
         End If
