@@ -216,7 +216,7 @@ Public Class FrmWin05
 
                 DataGridView1.CurrentCell = DataGridView1.Rows(i).Cells(1)
                 ' The picked count in column 5 is compared with the hidden column 7, which is the
-                ' stock before this terminal's reservations.
+                ' stock left after this terminal's reservations.
                 If DataGridView1.CurrentRow.Cells(5).Value > DataGridView1.CurrentRow.Cells(7).Value Then
 
                     MsgBox("在庫数以上の値が設定されています。", vbExclamation + vbOKOnly, "警告")
@@ -488,9 +488,10 @@ Retry:
             If mRec.Count <> 0 Then
 
                 ' This reduces the grid's stock cell, column 5, by what this terminal has already
-                ' reserved. Column 7 keeps the unreduced stock. For example, with stock 5 and 3
-                ' reserved, the grid shows 2.
+                ' reserved. Column 7 is reduced the same way and keeps the free stock. For example,
+                ' with stock 5 and 3 reserved, the grid shows 2.
                 DataGridView1.CurrentRow.Cells(5).Value -= Integer.Parse(CStr(mRec(1).Item("出庫数")))
+                DataGridView1.CurrentRow.Cells(7).Value -= Integer.Parse(CStr(mRec(1).Item("出庫数")))
 
                 ' A lot with less than 1 left after reservations is dropped. mRtn is not advanced,
                 ' because the next row shifts into the same index.
