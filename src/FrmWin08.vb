@@ -82,6 +82,8 @@ Public Class FrmWin08
             TextBox1.Visible = False
             Button1.Visible = False
         End If
+        ' Mono keeps a hidden control in its cell, so the date modes put the picker first to take it.
+        If DispMode <> 0 Then TableLayoutPanel6.Controls.SetChildIndex(DateTimePicker1, 0)
 
         '初期表示（画面表示と同時にセット）
         DateTimePicker1.Value = Today
