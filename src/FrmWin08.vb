@@ -142,6 +142,7 @@ Public Class FrmWin08
 
         '選択データセット
         If Not f.LocCode = "" Then TextBox1.Text = f.LocCode
+        f.Dispose()
 
         '次の入力先フォーカス設定
         TextBox1.Focus()
