@@ -146,17 +146,18 @@ Module MdlCoReports
             sCheckExt = sExt
         End Function
         Public Function sSearch_File(ByRef sTitle As String, ByRef sExt As String, ByRef sFilter As String, ByRef sFile As String) As String
-            Dim saveFiledlg As New SaveFileDialog() With {
+            Using saveFiledlg As New SaveFileDialog() With {
                     .Title = sTitle,
                     .DefaultExt = sExt,
                     .Filter = sFilter,
                     .FileName = sFile
                 }
 
-            ' The dialog result is not read. The caller always gets back whatever FileName holds.
-            saveFiledlg.ShowDialog()
+            ' When the dialog is not confirmed with OK, the caller gets back an empty string.
+            If saveFiledlg.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Return ""
 
             Return saveFiledlg.FileName
+            End Using
 
         End Function
         Public Function sGetPath() As String
