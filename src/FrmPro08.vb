@@ -573,7 +573,7 @@ Public Class FrmPro08
             DataGridView1.Columns(ix).HeaderCell.Style.Alignment = _
                     DataGridViewContentAlignment.MiddleCenter
             DataGridView1.Columns(ix).AutoSizeMode = _
-                    DataGridViewAutoSizeColumnMode.AllCells
+                    DataGridViewAutoSizeColumnMode.NotSet
         Next ix
         DataGridView1.AutoSizeColumnsMode = _
                     DataGridViewAutoSizeColumnsMode.DisplayedCells

@@ -699,7 +699,7 @@ Public Class FrmPro09
             DataGridView1.Columns(ix).HeaderCell.Style.Alignment = _
                     DataGridViewContentAlignment.MiddleCenter
             DataGridView1.Columns(ix).AutoSizeMode = _
-                    DataGridViewAutoSizeColumnMode.AllCells
+                    DataGridViewAutoSizeColumnMode.NotSet
         Next ix
         ' Widths are measured once with automatic sizing and saved in each column's Tag. They are
         ' written back after grid-level sizing is turned off, so the user can resize columns.
