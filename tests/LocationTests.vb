@@ -30,6 +30,13 @@ Public Class LocationTests
                    Dim onClick As MethodInfo = GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.Instance Or BindingFlags.NonPublic)
                    onClick.Invoke(f.DataGridView1, New Object() {New DataGridViewCellEventArgs(3, 0)})
                    Assert.Equal("L01|棚1|True|False|1", seen)
+
+                   ' Free locations: a shelf whose stock rows total 0 is empty too.
+                   Db.Exec("UPDATE 設定データ SET 棚番区分 = 0 WHERE システムキー = 0", "UPDATE 在庫マスタ SET 在庫数 = 0")
+                   Dim free As FrmPro29 = Ui.Open(Of FrmPro29)()
+                   free.ComboBox1.SelectedIndex = 1
+                   free.BtnFnc03.PerformClick()
+                   Assert.Equal(2, free.DataGridView1.RowCount)
                End Sub)
     End Sub
 
