@@ -47,6 +47,14 @@ Public Class ReportTests
                    Assert.Equal(3, lines.Length)
                    Assert.StartsWith("""L01"",""第一棚"",""P001"",""ボルト"",", lines(1))
                    Assert.Equal({"2", """個""", "3.5"}, lines(2).Split(","c).Skip(7).Take(3))
+
+                   ' The export follows the view that was searched, not one picked since.
+                   f.ComboBox2.SelectedIndex = 2
+                   f.BtnFnc03.PerformClick()
+                   f.ComboBox2.SelectedIndex = 0
+                   Dialogs.Answer(Dialogs.FileDialog(file & ".csv"))
+                   f.BtnFnc08.PerformClick()
+                   Assert.StartsWith("物品CD ,", System.IO.File.ReadAllLines(file & ".csv", System.Text.Encoding.GetEncoding("Shift_JIS"))(0))
                End Sub)
     End Sub
 
