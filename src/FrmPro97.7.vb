@@ -54,6 +54,7 @@ Partial Public Class FrmPro97
         End Try
 
         '入力ファイルのオープン
+        Try
         objXlsWb = objXls.Workbooks.Open(XlsFileName)
 
         '１枚目のシートを設定
@@ -142,6 +143,11 @@ Partial Public Class FrmPro97
             End If
 
         Loop Until False
+        Catch
+            'Excel破棄
+            objXls.Quit()
+            Throw
+        End Try
 
         '入力ファイルクローズ
         objXlsWb.Close()
@@ -286,6 +292,7 @@ Partial Public Class FrmPro97
 
                     MsgBox("入力用テーブル登録でエラーが発生しました。", vbCritical + vbOKOnly, "異常")
 
+                    Csv.Close()
                     Return (False)
                 End If
 
