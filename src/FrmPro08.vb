@@ -803,6 +803,7 @@ Public Class FrmPro08
             MsgBox("Microsoft Excel インストールされていません。", MsgBoxStyle.Critical, "異常")
             Return False
         End Try
+        Try
         With objExcel
             Wbk = .Workbooks.Open(XlsFileName)
             Wst = Wbk.Worksheets(1)
@@ -826,6 +827,10 @@ Public Class FrmPro08
                 Return False
             End If
         Loop
+        Catch
+            objExcel.Quit()
+            Throw
+        End Try
 
         Wbk.Close()
         objExcel.Quit()
