@@ -1129,6 +1129,7 @@ Public Class FrmPro09
             MsgBox("Microsoft Excel インストールされていません。", MsgBoxStyle.Critical, "異常")
             Return False
         End Try
+        Try
         'Excel アプリケーション非表示	False
         With objExcel
             'ブックを開く
@@ -1260,6 +1261,10 @@ Public Class FrmPro09
                 Return False
             End If
         Loop
+        Catch
+            objExcel.Quit()
+            Throw
+        End Try
 
         Wbk.Close()
         objExcel.Quit()
@@ -1411,6 +1416,7 @@ Public Class FrmPro09
                     sSql = "INSERT INTO Temp発行登録 (端末番号, 連番, 発行日付, 物品コード, ロット番号, 数量, 受入単価, 発行枚数, Excel取込) VALUES( " & " " & gTerminalNo.ToString & ", " & GridIndexMax.ToString & ",'" & Trim(iNo) & "','" & Replace(Trim(iHin), "'", "''") & "','" & Replace(Trim(iLot), "'", "''") & "', " & iSu.ToString & ", " & iTan.ToString & ", " & iKa.ToString & ",'" & Trim(Err001) & "' )"
                     If CDbCtrl.QueryDbByCmdExecute(sSql) < 0 Then
                         MsgBox("入力用テーブル登録でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
+                        MyReader.Close()
                         Return False
                     End If
                 End If
