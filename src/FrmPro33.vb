@@ -373,6 +373,10 @@ Public Class FrmPro33
 
         '一覧取込
         GridDT = CDbCtrl.SelectDbByCmdArray(strSql)
+        If GridDT Is Nothing Then
+            MsgBox("読取エラーが発生しました。", MsgBoxStyle.Critical, "異常")
+            Exit Sub
+        End If
 
         '棚番が存在しない場合
         If GridDT.Count = 0 Then
