@@ -258,6 +258,10 @@ Public Class FrmPro07
 
     Private Sub BtnFnc03_Click(sender As Object, e As EventArgs) Handles BtnFnc03.Click
         '"追加"
+        If GridDT Is Nothing Then
+            MsgBox("検索が実行されていません。", MsgBoxStyle.Exclamation, "警告")
+            Exit Sub
+        End If
         Call DataIns()
     End Sub
 

@@ -517,6 +517,11 @@ Label1:
     End Sub
     Private Sub BtnFnc03_Click(sender As Object, e As EventArgs) Handles BtnFnc03.Click
         '追加
+        If (Me.GridDT Is Nothing) Then
+            MsgBox("検索が実行されていません。", MsgBoxStyle.Exclamation, "警告")
+            Exit Sub
+        End If
+
         If HinCheck(True) Then
             DataIns()
         End If

@@ -440,6 +440,10 @@ Public Class FrmPro32
     '   *  ファンクション３（追加）
     '   *********************************
     Private Sub BtnFnc03_Click(sender As Object, e As EventArgs) Handles BtnFnc03.Click
+        If GridDT Is Nothing Then
+            MsgBox("検索が実行されていません。", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "警告")
+            Exit Sub
+        End If
         Call DataIns()          '   DataIns()にてtagの更新を行う
     End Sub
     '   *********************************
