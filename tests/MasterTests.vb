@@ -152,6 +152,19 @@ Public Class MasterTests
     End Sub
 
     <Fact>
+    Public Sub CategoryMasterWhoseReadFailedRefusesAdd()
+        Ui.Run(Sub()
+                   TestEnv.NewRun()
+                   ' A database from before the category master: its table is not there yet.
+                   Db.Exec("DROP TABLE カテゴリマスタ")
+                   Dim f As FrmPro37 = Ui.Open(Of FrmPro37)()
+                   Assert.Equal("検索実行でエラーが発生しました。", Dialogs.LastMessage)
+                   f.BtnFnc02.PerformClick()
+                   Assert.Equal("検索が実行されていません。", Dialogs.LastMessage)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub BulkMasterDeleteRefusesItemsWithStockAndKeepsStaff99999()
         Ui.Run(Sub()
                    TestEnv.NewRun()
