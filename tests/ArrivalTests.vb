@@ -39,7 +39,7 @@ Public Class ArrivalTests
                    Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM Temp入荷登録"))
                    Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM 実績データ"))
                    Assert.True(MdlCommon.getNyuDateChk())
-                   ' 一覧 → 訂正 in FrmSub02 to 12.
+                   ' 一覧 → 訂正 in FrmSub02 to 12, the price pasted with a thousands separator.
                    Dim listed As Integer = -1
                    Dialogs.Answer(Sub(w As FrmWin02)
                                       listed = w.DataGridView1.RowCount
@@ -51,11 +51,13 @@ Public Class ArrivalTests
                                   End Sub,
                                   Sub(s As FrmSub02)
                                       s.TextBox10.Text = "12"
+                                      s.TextBox11.Text = "1,000"
                                       s.BeginInvoke(Sub() s.BtnFnc01.PerformClick())
                                   End Sub, "Yes")
                    f.BtnFnc07.PerformClick()
                    Assert.Equal(1, listed)
                    Assert.Equal(12D, CDec(Db.Scalar("SELECT 入庫数 FROM 入荷データ")))
+                   Assert.Equal(1000D, CDec(Db.Scalar("SELECT 受入単価 FROM 入荷データ")))
                    ' A 削除 declined, then 訂正 closed with the title-bar ×: nothing is pasted back into the list.
                    Dialogs.Answer(Sub(w As FrmWin02)
                                       w.BeginInvoke(Sub()

@@ -32,9 +32,15 @@ Public Class SettingsTests
                    Dialogs.Answer("Yes")
                    f.BtnFnc01.PerformClick()
                    Assert.Equal("2", TestEnv.IniValue("SYSTEM", "TERMINAL"))
-                   Dialogs.Answer(Sub(w As FrmWin08) w.BtnFnc01.PerformClick(), "Yes")
+                   Dim at As TableLayoutPanelCellPosition
+                   Dialogs.Answer(Sub(w As FrmWin08)
+                                      at = w.TableLayoutPanel6.GetPositionFromControl(w.DateTimePicker1)
+                                      w.BtnFnc01.PerformClick()
+                                  End Sub, "Yes")
                    f.BtnFnc07.PerformClick()
                    Assert.Equal("在庫確定が完了しました。", Dialogs.LastMessage)
+                   ' The date sits beside its label, in the cell the shelf code takes in 棚番指定取込.
+                   Assert.Equal(New TableLayoutPanelCellPosition(3, 1), at)
                    Dim rows As DataTable = Db.Rows("SELECT 物品コード, 入庫数 FROM 実績データ WHERE 処理モード = 99 ORDER BY 物品コード")
                    Assert.Equal(2, rows.Rows.Count)
                    Assert.Equal(3L, CLng(rows.Rows(0)("入庫数")))

@@ -42,18 +42,20 @@ Public Class ShipmentTests
                    Assert.Equal(150.0, CDbl(plan.Rows(0)("払出単価")))
                    Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM Temp出荷登録"))
                    Assert.True(MdlCommon.getSyuDateChk())
-                   ' 一覧 → 訂正 to 4 in FrmSub04.
+                   ' 一覧 → 訂正 to 4 in FrmSub04, the price pasted with a thousands separator.
                    Dialogs.Answer(Sub(w As FrmWin04) w.BeginInvoke(Sub()
                                                                        w.BtnFnc04.PerformClick()
                                                                        w.Close()
                                                                    End Sub),
                                   Sub(s As FrmSub04) s.BeginInvoke(Sub()
                                                                        s.TextBox10.Text = "4"
+                                                                       s.TextBox11.Text = "1,500"
                                                                        s.BtnFnc01.PerformClick()
                                                                    End Sub),
                                   "Yes")
                    f.BtnFnc07.PerformClick()
                    Assert.Equal(4L, CLng(Db.Scalar("SELECT 出庫数 FROM 出荷データ")))
+                   Assert.Equal(1500.0, CDbl(Db.Scalar("SELECT 払出単価 FROM 出荷データ")))
                End Sub)
     End Sub
 
@@ -77,6 +79,13 @@ Public Class ShipmentTests
                    Assert.Equal("L01", staged.Rows(0)("棚番コード"))
                    Assert.Equal(4L, CLng(staged.Rows(0)("出庫数")))
                    Assert.Equal(sToday, staged.Rows(0)("出庫日付"))
+                   ' The plan is now wholly staged, so the list has nothing left to correct.
+                   Dialogs.Answer(Sub(w As FrmWin04) w.BeginInvoke(Sub()
+                                                                       w.BtnFnc04.PerformClick()
+                                                                       w.Close()
+                                                                   End Sub))
+                   f.BtnFnc07.PerformClick()
+                   Assert.Equal("訂正できるデータが存在しません。", Dialogs.LastMessage)
                    ' 印刷 → 印刷 ends at the trial message.
                    Dialogs.Answer(Sub(s As FrmSub05) s.BeginInvoke(Sub() s.BtnFnc01.PerformClick()), "Yes")
                    f.BtnFnc09.PerformClick()
@@ -116,6 +125,16 @@ Public Class ShipmentTests
                                                              w.DataGridView1.Rows(0).Cells(0).Value = True
                                                              w.BtnFnc01.PerformClick()
                                                          End Sub))
+                   ' With stock on L02 too, a line of 9 may still take no more than the 7 left on L01.
+                   Db.Exec("INSERT INTO 在庫マスタ (物品コード, 棚番コード, ロット番号, 在庫数, 登録日付) VALUES ('A001', 'L02', '', 5, '2026/01/06')")
+                   Line(f.TextBox2, f.TextBox6, f.TextBox11, f.BtnFnc01, "9",
+                        Sub(w As FrmWin05) w.BeginInvoke(Sub()
+                                                             w.DataGridView1.Rows(0).Cells(0).Value = True
+                                                             w.DataGridView1.Rows(0).Cells(5).Value = 9
+                                                             w.BtnFnc01.PerformClick()
+                                                             w.BtnFnc10.PerformClick()
+                                                         End Sub))
+                   Assert.Equal("在庫数以上の値が設定されています。", Dialogs.LastMessage)
                    f.BtnFnc10.PerformClick()
                    Dialogs.Answer("Yes")
                    f.BtnFnc08.PerformClick()
