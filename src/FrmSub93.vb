@@ -282,9 +282,9 @@ Public Class FrmSub93
             TextBox14.Focus()
             Exit Sub
         End If
-        ' The range 0 to 99999999.99 matches the eleven-character price box. The trimmed text, not
-        ' a reformatted number, is what goes into the UPDATE.
-        If (Double.Parse(Trim(TextBox14.Text)) < 0.0 Or Double.Parse(Trim(TextBox14.Text)) > 99999999.99) Then
+        ' The range 0 to 99999999.99 matches the eleven-character price box. The parsed number, not
+        ' the text, is bound into the UPDATE.
+        If Not (Double.Parse(Trim(TextBox14.Text)) >= 0.0 And Double.Parse(Trim(TextBox14.Text)) <= 99999999.99) Then
             MsgBox("受入単価の値が不正です。", MsgBoxStyle.Exclamation, "警告")
             TextBox14.SelectAll()
             TextBox14.Focus()
@@ -299,7 +299,7 @@ Public Class FrmSub93
             TextBox15.Focus()
             Exit Sub
         End If
-        If (Double.Parse(Trim(TextBox15.Text)) < 0.0 Or Double.Parse(Trim(TextBox15.Text)) > 99999999.99) Then
+        If Not (Double.Parse(Trim(TextBox15.Text)) >= 0.0 And Double.Parse(Trim(TextBox15.Text)) <= 99999999.99) Then
             MsgBox("払出単価の値が不正です。", MsgBoxStyle.Exclamation, "警告")
             TextBox15.SelectAll()
             TextBox15.Focus()
@@ -332,8 +332,8 @@ Public Class FrmSub93
                 "仕入先コード = '" & Replace(Trim(TextBox7.Text), "'", "''") & "'," & _
                 "出荷先コード = '" & Replace(Trim(TextBox9.Text), "'", "''") & "'," & _
                 "担当者コード = '" & Replace(Trim(TextBox11.Text), "'", "''") & "'," & _
-                "受入単価 = " & Trim(TextBox14.Text) & "," & _
-                "払出単価 = " & Trim(TextBox15.Text) & "," & _
+                "受入単価 = ?," & _
+                "払出単価 = ?," & _
                 "発注番号 = '" & Replace(Trim(TextBox16.Text), "'", "''") & "'," & _
                 "出荷番号 = '" & Replace(Trim(TextBox17.Text), "'", "''") & "'," & _
                 "出庫理由 = '" & Replace(Trim(TextBox18.Text), "'", "''") & "'"
@@ -358,7 +358,7 @@ Public Class FrmSub93
                 " AND 端末番号 = " & TermNo
         ' Only a negative return from the command is treated as an error. Any other result,
         ' including zero, goes on to build and return the edited values.
-        If (CDbCtrl.QueryDbByCmdExecute(SQL) < 0) Then
+        If (CDbCtrl.QueryDbByCmdExecute(SQL, Double.Parse(Trim(TextBox14.Text)), Double.Parse(Trim(TextBox15.Text))) < 0) Then
             MsgBox("実績データ登録でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
             Exit Sub
         End If
