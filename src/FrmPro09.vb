@@ -253,7 +253,7 @@ Public Class FrmPro09
             Exit Sub
         End If
         ' 99999999.99 is the largest value that fits MaxLength 11 of TextBox5.
-        If Double.Parse(Trim(TextBox5.Text)) < 0 Or Double.Parse(Trim(TextBox5.Text)) > 99999999.99 Then
+        If Not (Double.Parse(Trim(TextBox5.Text)) >= 0 And Double.Parse(Trim(TextBox5.Text)) <= 99999999.99) Then
             MsgBox("受入単価の値が不正です。", MsgBoxStyle.Exclamation, "警告")
             TextBox5.SelectAll()
             TextBox5.Focus()
@@ -283,11 +283,11 @@ Public Class FrmPro09
             Dim sSql As String
             GridIndexMax += 1
             ' GridIndexMax was raised on the line above, so this 連番 equals the one DataIns placed
-            ' on the grid row. Quantity, price and copies are concatenated unquoted as numbers,
-            ' which depends on the parse and range checks above. An empty Excel取込 marks the row as
-            ' printable.
-            sSql = "INSERT INTO Temp発行登録 (端末番号, 連番, 発行日付, 物品コード, ロット番号, 数量, 受入単価, 発行枚数, Excel取込) VALUES( " & " " & gTerminalNo.ToString & ", " & GridIndexMax.ToString & ",'" & Trim(DateTimePicker2.Value) & "','" & Replace(Trim(TextBox1.Text), "'", "''") & "','" & Replace(Trim(TextBox3.Text), "'", "''") & "', " & Trim(TextBox4.Text) & ", " & Trim(TextBox5.Text) & ", " & Trim(TextBox6.Text) & ",'' )"
-            If CDbCtrl.QueryDbByCmdExecute(sSql) < 0 Then
+            ' on the grid row. Quantity and copies are concatenated unquoted as numbers, which
+            ' depends on the parse and range checks above; the parsed price is bound. An empty
+            ' Excel取込 marks the row as printable.
+            sSql = "INSERT INTO Temp発行登録 (端末番号, 連番, 発行日付, 物品コード, ロット番号, 数量, 受入単価, 発行枚数, Excel取込) VALUES( " & " " & gTerminalNo.ToString & ", " & GridIndexMax.ToString & ",'" & Trim(DateTimePicker2.Value) & "','" & Replace(Trim(TextBox1.Text), "'", "''") & "','" & Replace(Trim(TextBox3.Text), "'", "''") & "', " & Trim(TextBox4.Text) & ", ?, " & Trim(TextBox6.Text) & ",'' )"
+            If CDbCtrl.QueryDbByCmdExecute(sSql, Double.Parse(Trim(TextBox5.Text))) < 0 Then
                 MsgBox("入力用テーブル登録でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
                 Exit Sub
             End If
@@ -303,8 +303,8 @@ Public Class FrmPro09
             ' Matching on the hidden 連番 in column 0 and this terminal updates only the current
             ' row. Writing an empty Excel取込 clears any import error, so a corrected row becomes
             ' printable.
-            sSql = "UPDATE Temp発行登録 SET 発行日付 = '" & Trim(DateTimePicker2.Value) & "',物品コード = '" & Replace(Trim(TextBox1.Text), "'", "''") & "',ロット番号 = '" & Replace(Trim(TextBox3.Text), "'", "''") & "',数量 = " & Trim(TextBox4.Text) & ",受入単価 = " & Trim(TextBox5.Text) & ",発行枚数 = " & Trim(TextBox6.Text) & ",Excel取込 = '' WHERE 端末番号 = " & gTerminalNo.ToString & " AND 連番 = " & Trim(DataGridView1.CurrentRow.Cells(0).Value)
-            If CDbCtrl.QueryDbByCmdExecute(sSql) < 0 Then
+            sSql = "UPDATE Temp発行登録 SET 発行日付 = '" & Trim(DateTimePicker2.Value) & "',物品コード = '" & Replace(Trim(TextBox1.Text), "'", "''") & "',ロット番号 = '" & Replace(Trim(TextBox3.Text), "'", "''") & "',数量 = " & Trim(TextBox4.Text) & ",受入単価 = ?,発行枚数 = " & Trim(TextBox6.Text) & ",Excel取込 = '' WHERE 端末番号 = " & gTerminalNo.ToString & " AND 連番 = " & Trim(DataGridView1.CurrentRow.Cells(0).Value)
+            If CDbCtrl.QueryDbByCmdExecute(sSql, Double.Parse(Trim(TextBox5.Text))) < 0 Then
                 MsgBox("入力用テーブル登録でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
                 Exit Sub
             End If
