@@ -299,7 +299,7 @@ Public Class FrmPro32
         End If
 
         '   在庫単価の範囲をチェック
-        If Double.Parse(Trim(TextBox12.Text)) < 0 Or Double.Parse(Trim(TextBox12.Text)) > 99999999.99 Then
+        If Not (Double.Parse(Trim(TextBox12.Text)) >= 0 And Double.Parse(Trim(TextBox12.Text)) <= 99999999.99) Then
             ' 99999999.99 fits the eleven-character field, e.g. "12345678.00".
             MsgBox("在庫単価の値が不正です。", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "警告")
             TextBox12.SelectAll()
@@ -336,8 +336,8 @@ Public Class FrmPro32
 
         If TableLayoutPanel8.Tag = 1 Then
 
-            ' Text values have single quotes doubled, while price and count go in unquoted and
-            ' rely on the numeric checks above. The 入庫, 出庫 and 返却 dates start as empty strings.
+            ' Text values have single quotes doubled; the price is bound and the count goes in
+            ' unquoted, relying on the checks above. The 入庫, 出庫 and 返却 dates start as empty strings.
             SqlText = "INSERT INTO 在庫マスタ (" &
                     "物品コード, " &
                     "棚番コード, " &
@@ -353,7 +353,7 @@ Public Class FrmPro32
                     Replace(Trim(TextBox6.Text), "'", "''") & "','" &
                     Replace(Trim(TextBox10.Text), "'", "''") & "','" &
                     Replace(Trim(TextBox8.Text), "'", "''") & "', " &
-                    Trim(TextBox12.Text) & ", " &
+                    "?, " &
                     Trim(TextBox11.Text) & ",'" &
                     Format(Date.Now, "yyyy/MM/dd") & "','" &
                     "','" &
@@ -361,7 +361,7 @@ Public Class FrmPro32
                     "' )"
 
             '   SQLを実行します。
-            If CDbCtrl.QueryDbByCmdExecute(SqlText) < 0 Then
+            If CDbCtrl.QueryDbByCmdExecute(SqlText, Double.Parse(Trim(TextBox12.Text))) < 0 Then
                 MsgBox("在庫マスタ登録でエラーが発生しました。", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "異常")
                 Exit Sub
             End If
@@ -378,13 +378,13 @@ Public Class FrmPro32
             ' they still hold the stored key and only supplier, price and count change.
             SqlText = "UPDATE 在庫マスタ SET " &
                     "仕入先コード = '" & Replace(Trim(TextBox8.Text), "'", "''") & "'," &
-                    "受入単価 = " & Trim(TextBox12.Text) & "," &
+                    "受入単価 = ?," &
                     "在庫数 = " & Trim(TextBox11.Text) & " WHERE " &
                     "物品コード = '" & Replace(Trim(TextBox1.Text), "'", "''") & "' AND " &
                     "棚番コード = '" & Replace(Trim(TextBox6.Text), "'", "''") & "' AND " &
                     "ロット番号 = '" & Replace(Trim(TextBox10.Text), "'", "''") & "'"
             '   SQLを実行します。
-            If CDbCtrl.QueryDbByCmdExecute(SqlText) < 0 Then
+            If CDbCtrl.QueryDbByCmdExecute(SqlText, Double.Parse(Trim(TextBox12.Text))) < 0 Then
                 MsgBox("在庫マスタ登録でエラーが発生しました。", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "異常")
                 Exit Sub
             End If
