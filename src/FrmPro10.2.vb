@@ -416,7 +416,7 @@ Partial Public Class FrmPro10
                 Me.TextBox15.Focus()
                 Exit Sub
             End If
-            If (Double.Parse(Trim(TextBox15.Text)) < 0 Or Double.Parse(Trim(TextBox15.Text)) > 99999999.99) Then
+            If Not (Double.Parse(Trim(TextBox15.Text)) >= 0 And Double.Parse(Trim(TextBox15.Text)) <= 99999999.99) Then
                 MsgBox("払出単価の値が不正です。", MsgBoxStyle.Exclamation, "警告")
                 Me.TextBox15.SelectAll()
                 Me.TextBox15.Focus()
@@ -438,11 +438,11 @@ Partial Public Class FrmPro10
                             & GridIndexMax.ToString & ",'" _
                             & Trim(CStr(DateTimePicker2.Value)) & "','','',0,0, " _
                             & Trim(TextBox14.Text) & ", " _
-                            & Trim(TextBox15.Text) & ",'','" _
+                            & "?,'','" _
                             & Replace(Trim(TextBox12.Text), "'", "''") & "','" _
                             & Replace(Trim(TextBox16.Text), "'", "''") & "','','' " _
                             & ")"
-                If (CDbCtrl.QueryDbByCmdExecute(SqlText) < 0) Then
+                If (CDbCtrl.QueryDbByCmdExecute(SqlText, Double.Parse(Trim(TextBox15.Text))) < 0) Then
                     MsgBox("入力用テーブル登録でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
                     Exit Sub
                 End If
@@ -456,12 +456,12 @@ Partial Public Class FrmPro10
                 '変更中に"変更ボタン"or"Enter"を押すと
                 SqlText = "UPDATE Temp入出登録 SET 入出庫日付 = '" + Trim(CStr(DateTimePicker2.Value)) + "'" _
                                         & ",出庫数 = " + Trim(Me.TextBox14.Text) _
-                                        & ",払出単価 = " + Trim(Me.TextBox15.Text) _
+                                        & ",払出単価 = ?" _
                                         & ",出荷先コード = '" + Replace(Trim(Me.TextBox12.Text), "'", "''") + "'" _
                                         & ",出庫理由 = '" + Replace(Trim(Me.TextBox16.Text), "'", "''") + "'" _
                                         & " WHERE 端末番号 = " + gTerminalNo.ToString _
                                         & " AND 連番 = " + Trim(CStr(Me.DataGridView1.CurrentRow.Cells(0).Value))
-                If (CDbCtrl.QueryDbByCmdExecute(SqlText) < 0) Then
+                If (CDbCtrl.QueryDbByCmdExecute(SqlText, Double.Parse(Trim(TextBox15.Text))) < 0) Then
                     MsgBox("入力用テーブル登録でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
                     Exit Sub
                 End If
