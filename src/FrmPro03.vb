@@ -522,7 +522,7 @@ Public Class FrmPro03
             Return False
         End If
         If Trim(TextBox8.Text) = "" Then TextBox8.Text = "0.00"
-        If Double.TryParse(Trim(TextBox8.Text), Nothing) = False OrElse Double.Parse(Trim(TextBox8.Text)) < 0 Or Double.Parse(Trim(TextBox8.Text)) > 99999999.99 Then
+        If Double.TryParse(Trim(TextBox8.Text), Nothing) = False OrElse Not (Double.Parse(Trim(TextBox8.Text)) >= 0 And Double.Parse(Trim(TextBox8.Text)) <= 99999999.99) Then
             MsgBox("受入単価の値が不正です。", MsgBoxStyle.Exclamation, "警告")
             TextBox8.SelectAll()
             TextBox8.Focus()

@@ -191,7 +191,7 @@ Public Class FrmPro04
         If Trim(TextBox12.Text) = "" Then
             TextBox12.Text = "0.00"
         End If
-        If Double.TryParse(Trim(TextBox12.Text), 1) = False OrElse Double.Parse(Trim(TextBox12.Text)) < 0 Or Double.Parse(Trim(TextBox12.Text)) > 99999999.99 Then
+        If Double.TryParse(Trim(TextBox12.Text), 1) = False OrElse Not (Double.Parse(Trim(TextBox12.Text)) >= 0 And Double.Parse(Trim(TextBox12.Text)) <= 99999999.99) Then
             MsgBox("払出単価の値が不正です。", MsgBoxStyle.Exclamation, "警告")
             TextBox12.SelectAll()
             TextBox12.Focus()

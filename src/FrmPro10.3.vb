@@ -210,8 +210,8 @@ Partial Public Class FrmPro10
 
         End If
 
-        If Double.Parse(Trim(TextBox9.Text)) < 0 Or
-        Double.Parse(Trim(TextBox9.Text)) > 99999999.99 Then
+        If Not (Double.Parse(Trim(TextBox9.Text)) >= 0 And
+        Double.Parse(Trim(TextBox9.Text)) <= 99999999.99) Then
 
             MsgBox("受入単価の値が不正です。", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "警告")
 
