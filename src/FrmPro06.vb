@@ -521,7 +521,7 @@ Public Class FrmPro06
     ''' <summary>Checks that the box holds a number from Min to Max (a whole number when IsInt).</summary>
     Private Function NumCheck(ByVal Box As TextBox, ByVal Caption As String, ByVal Min As Double, ByVal Max As Double, ByVal IsInt As Boolean) As Boolean
         Dim dNum As Double
-        If Double.TryParse(Trim(Box.Text), dNum) = False OrElse dNum < Min OrElse dNum > Max OrElse (IsInt AndAlso Integer.TryParse(Trim(Box.Text), 0) = False) Then
+        If Double.TryParse(Trim(Box.Text), dNum) = False OrElse Not (dNum >= Min AndAlso dNum <= Max) OrElse (IsInt AndAlso Integer.TryParse(Trim(Box.Text), 0) = False) Then
             MsgBox(Caption & "の値が不正です。", MsgBoxStyle.Exclamation, "警告")
             Box.SelectAll()
             Box.Focus()

@@ -555,7 +555,7 @@ Public Class FrmPro31
             If Integer.TryParse(Trim(t.Text), n) = False Then Return InputError(t, strName & "の値が不正です。")
             d = n
         End If
-        If d < dMin Or d > dMax Then
+        If Not (d >= dMin And d <= dMax) Then
             Return InputError(t, strName & "の値が不正です。")
         End If
         t.Text = If(bDecimal, Format(d, "0.00"), CStr(d))
