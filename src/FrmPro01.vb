@@ -36,6 +36,7 @@ Public Class FrmPro01
             ' Cancelling the dialog ends the program before any system data is read.
             putIniFileString(strAppRunPathName & "\Zaiko10.Ini", "DATABASE", "DB", frmConnect.SelectedDB)
             strDataBaseName = frmConnect.SelectedDB
+            frmConnect.Dispose()
         End If
 
         ' System Data Load
@@ -63,6 +64,7 @@ Public Class FrmPro01
                 Application.Exit()
                 Exit Sub
             End If
+            frmPsPs.Dispose()
         Else
             ' With login off, the logout button is blank and disabled. The maintenance buttons
             ' then ask for the password themselves.
@@ -116,6 +118,7 @@ Public Class FrmPro01
             Application.Exit()
             Exit Sub
         End If
+        frmPsPs.Dispose()
         Status = True
     End Sub
 
@@ -135,6 +138,7 @@ Public Class FrmPro01
 
         Dim frm As New FrmPro02
         frm.ShowDialog()
+        frm.Dispose()
         If gHide = False Then Me.Show()
         ' Refreshes the red markers right away, since this screen can change what is due. Screens
         ' that do not call this leave the markers until the next tick.
@@ -147,6 +151,7 @@ Public Class FrmPro01
 
         Dim frm As New FrmPro03
         frm.ShowDialog()
+        frm.Dispose()
         If gHide = False Then Me.Show()
         Call Timer1_Tick(sender, e)
     End Sub
@@ -157,6 +162,7 @@ Public Class FrmPro01
 
         Dim frm As New FrmPro04
         frm.ShowDialog()
+        frm.Dispose()
         If gHide = False Then Me.Show()
         Call Timer1_Tick(sender, e)
     End Sub
@@ -167,6 +173,7 @@ Public Class FrmPro01
 
         Dim frm As New FrmPro05
         frm.ShowDialog()
+        frm.Dispose()
         If gHide = False Then Me.Show()
         Call Timer1_Tick(sender, e)
     End Sub
@@ -177,6 +184,7 @@ Public Class FrmPro01
 
         Dim frm As New FrmPro06
         frm.ShowDialog()
+        frm.Dispose()
         If gHide = False Then Me.Show()
         Call Timer1_Tick(sender, e)
     End Sub
@@ -187,6 +195,7 @@ Public Class FrmPro01
 
         Dim frm As New FrmPro07
         frm.ShowDialog()
+        frm.Dispose()
         If gHide = False Then Me.Show()
     End Sub
 
@@ -196,6 +205,7 @@ Public Class FrmPro01
 
         Dim frm As New FrmPro08
         frm.ShowDialog()
+        frm.Dispose()
         If gHide = False Then Me.Show()
     End Sub
 
@@ -216,6 +226,7 @@ Public Class FrmPro01
 
         Dim frm As New FrmPro09
         frm.ShowDialog()
+        frm.Dispose()
         If gHide = False Then Me.Show()
     End Sub
 
@@ -225,6 +236,7 @@ Public Class FrmPro01
 
         Dim frm As New FrmPro10
         frm.ShowDialog()
+        frm.Dispose()
         If gHide = False Then Me.Show()
         Call Timer1_Tick(sender, e)
     End Sub
@@ -235,6 +247,7 @@ Public Class FrmPro01
 
         Dim frm As New FrmPro21
         frm.ShowDialog()
+        frm.Dispose()
         If gHide = False Then Me.Show()
     End Sub
 
@@ -244,6 +257,7 @@ Public Class FrmPro01
 
         Dim frm As New FrmPro22
         frm.ShowDialog()
+        frm.Dispose()
         If gHide = False Then Me.Show()
     End Sub
 
@@ -253,6 +267,7 @@ Public Class FrmPro01
 
         Dim frm As New FrmPro23
         frm.ShowDialog()
+        frm.Dispose()
         If gHide = False Then Me.Show()
     End Sub
 
@@ -262,6 +277,7 @@ Public Class FrmPro01
 
         Dim frm As New FrmPro24
         frm.ShowDialog()
+        frm.Dispose()
         If gHide = False Then Me.Show()
     End Sub
 
@@ -271,6 +287,7 @@ Public Class FrmPro01
 
         Dim frm As New FrmPro25
         frm.ShowDialog()
+        frm.Dispose()
         If gHide = False Then Me.Show()
     End Sub
 
@@ -280,6 +297,7 @@ Public Class FrmPro01
 
         Dim frm As New FrmPro26
         frm.ShowDialog()
+        frm.Dispose()
         If gHide = False Then Me.Show()
     End Sub
 
@@ -289,6 +307,7 @@ Public Class FrmPro01
 
         Dim frm As New FrmPro27
         frm.ShowDialog()
+        frm.Dispose()
         If gHide = False Then Me.Show()
     End Sub
 
@@ -298,6 +317,7 @@ Public Class FrmPro01
 
         Dim frm As New FrmPro29
         frm.ShowDialog()
+        frm.Dispose()
         If gHide = False Then Me.Show()
     End Sub
 
@@ -307,6 +327,7 @@ Public Class FrmPro01
 
         Dim frm As New FrmPro31
         frm.ShowDialog()
+        frm.Dispose()
         If gHide = False Then Me.Show()
     End Sub
 
@@ -316,6 +337,7 @@ Public Class FrmPro01
 
         Dim frm As New FrmPro32
         frm.ShowDialog()
+        frm.Dispose()
         If gHide = False Then Me.Show()
     End Sub
 
@@ -326,6 +348,7 @@ Public Class FrmPro01
         Dim frm As New FrmPro33
         frm.DispMode = 0
         frm.ShowDialog()
+        frm.Dispose()
         If gHide = False Then Me.Show()
     End Sub
 
@@ -335,6 +358,7 @@ Public Class FrmPro01
 
         Dim frm As New FrmPro34
         frm.ShowDialog()
+        frm.Dispose()
         If gHide = False Then Me.Show()
     End Sub
 
@@ -344,6 +368,7 @@ Public Class FrmPro01
 
         Dim frm As New FrmPro35
         frm.ShowDialog()
+        frm.Dispose()
         If gHide = False Then Me.Show()
     End Sub
 
@@ -353,6 +378,7 @@ Public Class FrmPro01
 
         Dim frm As New FrmPro36
         frm.ShowDialog()
+        frm.Dispose()
         If gHide = False Then Me.Show()
     End Sub
 
@@ -365,12 +391,14 @@ Public Class FrmPro01
             Dim frmPS As New FrmProPs
             frmPS.ShowDialog()
             If frmPS.Status = False Then Exit Sub
+            frmPS.Dispose()
         End If
 
         If gHide = False Then Me.Hide()
 
         Dim frm As New FrmPro93
         frm.ShowDialog()
+        frm.Dispose()
         If gHide = False Then Me.Show()
     End Sub
 
@@ -380,11 +408,13 @@ Public Class FrmPro01
             Dim frmPS As New FrmProPs
             frmPS.ShowDialog()
             If frmPS.Status = False Then Exit Sub
+            frmPS.Dispose()
         End If
 
         ' This screen opens over the menu without hiding it, whatever gHide says.
         Dim frm As New FrmPro95
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub BtnPro96_Click(sender As Object, e As EventArgs) Handles BtnPro96.Click
@@ -394,10 +424,12 @@ Public Class FrmPro01
             Dim frmPS As New FrmProPs
             frmPS.ShowDialog()
             If frmPS.Status = False Then Exit Sub
+            frmPS.Dispose()
         End If
 
         Dim frm As New FrmPro96
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub BtnPro97_Click(sender As Object, e As EventArgs) Handles BtnPro97.Click
@@ -407,12 +439,14 @@ Public Class FrmPro01
             Dim frmPS As New FrmProPs
             frmPS.ShowDialog()
             If frmPS.Status = False Then Exit Sub
+            frmPS.Dispose()
         End If
 
         If gHide = False Then Me.Hide()
 
         Dim frm As New FrmPro97
         frm.ShowDialog()
+        frm.Dispose()
         If gHide = False Then Me.Show()
     End Sub
 
@@ -423,12 +457,14 @@ Public Class FrmPro01
             Dim frmPS As New FrmProPs
             frmPS.ShowDialog()
             If frmPS.Status = False Then Exit Sub
+            frmPS.Dispose()
         End If
 
         If gHide = False Then Me.Hide()
 
         Dim frm As New FrmPro98
         frm.ShowDialog()
+        frm.Dispose()
         If gHide = False Then Me.Show()
     End Sub
 
@@ -439,12 +475,14 @@ Public Class FrmPro01
             Dim frmPS As New FrmProPs
             frmPS.ShowDialog()
             If frmPS.Status = False Then Exit Sub
+            frmPS.Dispose()
         End If
 
         If gHide = False Then Me.Hide()
 
         Dim frm As New FrmPro99
         frm.ShowDialog()
+        frm.Dispose()
         If gHide = False Then Me.Show()
 
         ' Reapplies gMaxSize as it stands after the settings screen closes.

@@ -111,6 +111,7 @@ Public Class FrmPro02
             TextBox2.Text = fWin33.LocCode
             Call LocCheck(False)
         End If
+        fWin33.Dispose()
         TextBox2.Focus()
     End Sub
 
@@ -123,6 +124,7 @@ Public Class FrmPro02
         Else
             TextBox4.Focus()
         End If
+        fWin31.Dispose()
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
@@ -132,6 +134,7 @@ Public Class FrmPro02
             TextBox9.Text = fWin35.SiiCode
             Call SiiCheck(False)
         End If
+        fWin35.Dispose()
         TextBox9.Focus()
     End Sub
 
@@ -142,6 +145,7 @@ Public Class FrmPro02
             TextBox11.Text = fWin34.SyaCode
             Call SyaCheck(False)
         End If
+        fWin34.Dispose()
         TextBox11.Focus()
     End Sub
 
@@ -259,6 +263,7 @@ Public Class FrmPro02
         Dim fWin02 As New FrmWin02
         fWin02.DispMode = 1
         fWin02.ShowDialog()
+        fWin02.Dispose()
         DataGridView1.Focus()
     End Sub
 

@@ -117,6 +117,7 @@ Public Class FrmPro03
             TextBox2.Text = fWin33.LocCode
             Call LocCheck(False)
         End If
+        fWin33.Dispose()
         TextBox2.Focus()
     End Sub
 
@@ -129,6 +130,7 @@ Public Class FrmPro03
         Else
             TextBox4.Focus()
         End If
+        fWin31.Dispose()
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
@@ -138,6 +140,7 @@ Public Class FrmPro03
             TextBox9.Text = fWin35.SiiCode
             Call SiiCheck(False)
         End If
+        fWin35.Dispose()
         TextBox9.Focus()
     End Sub
 
@@ -148,6 +151,7 @@ Public Class FrmPro03
             TextBox11.Text = fWin34.SyaCode
             Call SyaCheck(False)
         End If
+        fWin34.Dispose()
         TextBox11.Focus()
     End Sub
 
@@ -267,6 +271,7 @@ Public Class FrmPro03
         Dim fWin02 As New FrmWin02
         fWin02.DispMode = 0
         fWin02.ShowDialog()
+        fWin02.Dispose()
         For Each cItem As Collection In cSelectListNyu
             GridIndexMax += 1
             ' A plan without a shelf cannot be booked until the line is corrected.
@@ -330,6 +335,7 @@ Public Class FrmPro03
             Dim CoRep As New MdlCoReports.CCoPrint(FrmPro01.AxCrDraw1)
             Call CoRep.iPrintStart(0, "", "", "CoReports Document")
         End If
+        fSub05.Dispose()
         DataGridView1.Focus()
     End Sub
 

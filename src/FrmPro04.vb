@@ -119,6 +119,7 @@ Public Class FrmPro04
             TextBox6.Text = fWin31.HinCode
             Call HinCheck(False)
         End If
+        fWin31.Dispose()
         TextBox6.Focus()
     End Sub
 
@@ -129,6 +130,7 @@ Public Class FrmPro04
             TextBox2.Text = fWin36.TokCode
             Call TokCheck(False)
         End If
+        fWin36.Dispose()
         TextBox2.Focus()
     End Sub
 
@@ -139,6 +141,7 @@ Public Class FrmPro04
             TextBox4.Text = fWin34.SyaCode
             Call SyaCheck(False)
         End If
+        fWin34.Dispose()
         TextBox4.Focus()
     End Sub
 
@@ -149,6 +152,7 @@ Public Class FrmPro04
             TextBox9.Text = fWin33.LocCode
             Call LocCheck(False)
         End If
+        fWin33.Dispose()
         TextBox9.Focus()
     End Sub
 
@@ -298,6 +302,7 @@ Public Class FrmPro04
         Dim fWin04 As New FrmWin04
         fWin04.DispMode = 1
         fWin04.ShowDialog()
+        fWin04.Dispose()
         DataGridView1.Focus()
     End Sub
 

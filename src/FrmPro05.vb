@@ -125,6 +125,7 @@ Public Class FrmPro05
             TextBox6.Text = fWin31.HinCode
             Call HinCheck(False)
         End If
+        fWin31.Dispose()
         TextBox6.Focus()
     End Sub
 
@@ -135,6 +136,7 @@ Public Class FrmPro05
             TextBox2.Text = fWin36.TokCode
             Call TokCheck(False)
         End If
+        fWin36.Dispose()
         TextBox2.Focus()
     End Sub
 
@@ -145,6 +147,7 @@ Public Class FrmPro05
             TextBox4.Text = fWin34.SyaCode
             Call SyaCheck(False)
         End If
+        fWin34.Dispose()
         TextBox4.Focus()
     End Sub
 
@@ -155,6 +158,7 @@ Public Class FrmPro05
             TextBox9.Text = fWin33.LocCode
             Call LocCheck(False)
         End If
+        fWin33.Dispose()
         TextBox9.Focus()
     End Sub
 
@@ -257,6 +261,7 @@ Public Class FrmPro05
             fWin05.SyuSuu = Suu.ToString
             fWin05.AutoMode = 1
             fWin05.ShowDialog()
+            fWin05.Dispose()
             If cSelectListZai.Count = 0 Then
                 TextBox11.Focus()
                 Exit Sub
@@ -346,6 +351,7 @@ Public Class FrmPro05
         Dim fWin04 As New FrmWin04
         fWin04.DispMode = 0
         fWin04.ShowDialog()
+        fWin04.Dispose()
         Dim SyuList As Collection = cSelectListSyu
         For Each Syu As Collection In SyuList
             cSelectListZai = New Collection
@@ -365,6 +371,7 @@ Public Class FrmPro05
                     Exit For
                 End If
             Next
+            fWin05.Dispose()
         Next
         Call DataRead()
         DataGridView1.Focus()
@@ -418,6 +425,7 @@ Public Class FrmPro05
         If fSub05.PrintMode <> 0 Then
             Call New MdlCoReports.CCoPrint(FrmPro01.AxCrDraw1).iPrintStart(0, "", "", "CoReports Document")
         End If
+        fSub05.Dispose()
         DataGridView1.Focus()
     End Sub
 

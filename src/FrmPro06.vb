@@ -115,6 +115,7 @@ Public Class FrmPro06
             TextBox1.Text = fWin31.HinCode
             Call HinCheck(False)
         End If
+        fWin31.Dispose()
         TextBox1.Focus()
     End Sub
 
@@ -125,6 +126,7 @@ Public Class FrmPro06
             TextBox3.Text = fWin33.LocCode
             Call LocCheck(False)
         End If
+        fWin33.Dispose()
         TextBox3.Focus()
     End Sub
 
@@ -144,6 +146,7 @@ Public Class FrmPro06
             ' Set after HinCheck, which clears the lot of an item kept without lots.
             TextBox5.Text = fWin32.LotNo
         End If
+        fWin32.Dispose()
         TextBox5.Focus()
     End Sub
 
@@ -154,6 +157,7 @@ Public Class FrmPro06
             TextBox8.Text = fWin36.TokCode
             Call TokCheck(False)
         End If
+        fWin36.Dispose()
         TextBox8.Focus()
     End Sub
 
@@ -164,6 +168,7 @@ Public Class FrmPro06
             TextBox10.Text = fWin34.SyaCode
             Call SyaCheck(False)
         End If
+        fWin34.Dispose()
         TextBox10.Focus()
     End Sub
 

@@ -104,6 +104,7 @@ Public Class FrmPro07
             TextBox1.Text = fWin31.HinCode
             Call HinCheck(False)
         End If
+        fWin31.Dispose()
         TextBox1.Focus()
     End Sub
 
@@ -124,6 +125,7 @@ Public Class FrmPro07
             ' Set after HinCheck, which clears the lot of an item kept without lots.
             TextBox5.Text = fWin32.LotNo
         End If
+        fWin32.Dispose()
         TextBox3.Focus()
     End Sub
 
@@ -134,6 +136,7 @@ Public Class FrmPro07
             TextBox6.Text = fWin33.LocCode
             Call MstCheck(False, TextBox6, TextBox7, "棚番", "移動先CD")
         End If
+        fWin33.Dispose()
         TextBox6.Focus()
     End Sub
 
@@ -144,6 +147,7 @@ Public Class FrmPro07
             TextBox9.Text = fWin34.SyaCode
             Call MstCheck(False, TextBox9, TextBox10, "担当者", "担当者CD")
         End If
+        fWin34.Dispose()
         TextBox9.Focus()
     End Sub
 

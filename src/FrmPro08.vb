@@ -107,6 +107,7 @@ Public Class FrmPro08
             TextBox1.Text = LocSel.LocCode
             Call LocCheck(False)
         End If
+        LocSel.Dispose()
         TextBox1.Focus()
     End Sub
 
@@ -117,6 +118,7 @@ Public Class FrmPro08
             TextBox3.Text = HinSel.HinCode
             Call HinCheck(False)
         End If
+        HinSel.Dispose()
         TextBox3.Focus()
     End Sub
 
@@ -127,6 +129,7 @@ Public Class FrmPro08
             TextBox7.Text = SyaSel.SyaCode
             Call SyaCheck(False)
         End If
+        SyaSel.Dispose()
         TextBox7.Focus()
     End Sub
 
@@ -366,6 +369,7 @@ Public Class FrmPro08
                 Exit For
             End If
         Next
+        LocWin.Dispose()
         Call DataRead()
     End Sub
 
@@ -379,6 +383,7 @@ Public Class FrmPro08
         If SubForm.RunMode = True Then
             Call TempTableClear()
         End If
+        SubForm.Dispose()
     End Sub
 
     Private Sub BtnFnc10_Click(sender As Object, e As EventArgs) Handles BtnFnc10.Click

@@ -157,6 +157,7 @@ Public Class FrmPro09
             TextBox2.Text = HinSel.HinName
             Call HinCheck(False)
         End If
+        HinSel.Dispose()
         TextBox1.Focus()
     End Sub
 
@@ -854,6 +855,7 @@ Public Class FrmPro09
             Dim LbForm    As New FrmProLb
             LbForm.LabelType = 0
             LbForm.ShowDialog()
+            LbForm.Dispose()
             If gLabelSize = 0 Then
                 Return True
             End If

@@ -141,6 +141,7 @@ Public Class FrmPro21
                         SecondForm.HinCode = bScode
                         SecondForm.SelDate = CStr(DateTimePicker1.Value)
                         SecondForm.ShowDialog()
+                        SecondForm.Dispose()
                     End If
                 ' Column 8 is 入荷予定数. A 0 there means there is no arrival detail to open.
                 Case 8
@@ -157,6 +158,7 @@ Public Class FrmPro21
                         SecondForm.HinCode = bScode
                         SecondForm.SelDate = CStr(DateTimePicker1.Value)
                         SecondForm.ShowDialog()
+                        SecondForm.Dispose()
                     End If
             End Select
         End If
@@ -170,6 +172,7 @@ Public Class FrmPro21
         If (SecondForm.HinCode <> "") Then
             TextBox1.Text = SecondForm.HinCode
         End If
+        SecondForm.Dispose()
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
@@ -179,6 +182,7 @@ Public Class FrmPro21
         If (SecondForm.LocCode <> "") Then
             TextBox7.Text = SecondForm.LocCode
         End If
+        SecondForm.Dispose()
     End Sub
 
     Private Sub BtnFnc03_Click(sender As Object, e As EventArgs) Handles BtnFnc03.Click
@@ -390,6 +394,7 @@ Public Class FrmPro21
             Dim FrmWin53 As New FrmProLb
             FrmWin53.LabelType = 0
             FrmWin53.ShowDialog()
+            FrmWin53.Dispose()
             If (gLabelSize = 0) Then
                 Exit Sub
             End If
@@ -604,6 +609,7 @@ Public Class FrmPro21
             MsgBox(Err.Description, MsgBoxStyle.Exclamation)
             CfgCoObj.vPrintAbort(0)
         End Try
+        SecondForm.Dispose()
     End Sub
 
     Private Sub BtnFnc10_Click(sender As Object, e As EventArgs) Handles BtnFnc10.Click

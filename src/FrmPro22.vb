@@ -120,6 +120,7 @@ Public Class FrmPro22
             TextBox1.Text = Fw31.HinCode
 
         End If
+        Fw31.Dispose()
 
     End Sub
 

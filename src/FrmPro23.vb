@@ -81,6 +81,7 @@ Public Class FrmPro23
         If wFrmWin31.HinCode <> "" Then
             TextBox1.Text = wFrmWin31.HinCode
         End If
+        wFrmWin31.Dispose()
     End Sub
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         '棚番一覧表
@@ -89,6 +90,7 @@ Public Class FrmPro23
         If wFrmWin33.LocCode <> "" Then
             TextBox8.Text = wFrmWin33.LocCode
         End If
+        wFrmWin33.Dispose()
     End Sub
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         '仕入先一覧表
@@ -97,6 +99,7 @@ Public Class FrmPro23
         If wFrmWin35.SiiCode <> "" Then
             TextBox11.Text = wFrmWin35.SiiCode
         End If
+        wFrmWin35.Dispose()
     End Sub
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         '出荷先一覧表
@@ -105,6 +108,7 @@ Public Class FrmPro23
         If wFrmWin36.TokCode <> "" Then
             TextBox12.Text = wFrmWin36.TokCode
         End If
+        wFrmWin36.Dispose()
     End Sub
     Private Function EscSql(ByVal strValue As String) As String
         'SQL文字列リテラル用に単一引用符を二重化する

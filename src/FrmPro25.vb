@@ -117,6 +117,7 @@ Public Class FrmPro25
         Else
             TextBox1.Text = Win.HinCode                     ' 物品コード
         End If
+        Win.Dispose()
     End Sub
 
     ' 棚番コード検索
@@ -128,6 +129,7 @@ Public Class FrmPro25
         Else
             TextBox7.Text = Win.LocCode                     ' 棚番コード
         End If
+        Win.Dispose()
     End Sub
 
     ' データ抽出 

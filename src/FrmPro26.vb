@@ -507,6 +507,7 @@ Public Class FrmPro26
         Else
             TextBox1.Focus()
         End If
+        SubForm.Dispose()
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
@@ -516,6 +517,7 @@ Public Class FrmPro26
             TextBox2.Text = SubForm.HinCode
             TextBox2.Focus()
         End If
+        SubForm.Dispose()
     End Sub
     Private Function ZaiDateChk() As Boolean
         Dim sQuery As String

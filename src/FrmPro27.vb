@@ -127,6 +127,7 @@ Public Class FrmPro27
 
             Call HinCheck(False)
         End If
+        dlg.Dispose()
 
         TextBox1.Focus()
     End Sub

@@ -79,6 +79,7 @@ Public Class FrmPro29
                 Form.DispMode = 1
                 Form.LocCode = LocCode
                 Form.ShowDialog()
+                Form.Dispose()
 
             End If
         End If
@@ -92,6 +93,7 @@ Public Class FrmPro29
         If Not form.LocCode = "" Then
             TextBox1.Text = form.LocCode
         End If
+        form.Dispose()
     End Sub
 
     Private Sub BtnFnc03_Click(sender As Object, e As EventArgs) Handles BtnFnc03.Click

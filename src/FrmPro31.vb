@@ -129,6 +129,7 @@ Public Class FrmPro31
             TextBox1.Text = w.HinCode
             Call DataRead()
         End If
+        w.Dispose()
 
     End Sub
 
@@ -140,6 +141,7 @@ Public Class FrmPro31
         Dim s As String = ComboBox1.Text
         Dim w As New FrmPro37()
         Call w.ShowDialog()
+        w.Dispose()
 
         'カテゴリ再読込み
         Call CategoryRead()
@@ -158,6 +160,7 @@ Public Class FrmPro31
         If (w.LocCode <> "") Then
             TextBox10.Text = w.LocCode
         End If
+        w.Dispose()
         TextBox10.Focus()
 
     End Sub
@@ -172,6 +175,7 @@ Public Class FrmPro31
         If (w.SiiCode <> "") Then
             TextBox11.Text = w.SiiCode
         End If
+        w.Dispose()
         TextBox11.Focus()
 
     End Sub
@@ -214,6 +218,7 @@ Public Class FrmPro31
         Dim w As New FrmImgDp()
         w.DispImage = pic.Image
         Call w.ShowDialog()
+        w.Dispose()
 
     End Sub
 

@@ -149,6 +149,7 @@ Public Class FrmPro32
             '   読込処理
             Call DataRead()
         End If
+        IDlg.Dispose()
 
     End Sub
     '   *********************************
@@ -165,6 +166,7 @@ Public Class FrmPro32
             Me.TextBox6.Text = IDlg.LocCode
             Me.TextBox7.Text = IDlg.LocName
         End If
+        IDlg.Dispose()
         TextBox6.Focus()
 
         ' Copy the code and name into the current grid row whether or not a shelf was picked. A
@@ -189,6 +191,7 @@ Public Class FrmPro32
             Me.TextBox8.Text = IDlg.SiiCode
             Me.TextBox9.Text = IDlg.SiiName
         End If
+        IDlg.Dispose()
         TextBox8.Focus()
 
         ' Supplier code and name go to cells 5 and 6 of the current row, as for the shelf above.

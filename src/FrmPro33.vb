@@ -142,6 +142,7 @@ Public Class FrmPro33
             TextBox1.Text = frmWin.LocCode
             Call DataRead()                                    'データの読み込み
         End If
+        frmWin.Dispose()
 
     End Sub
 
@@ -394,6 +395,7 @@ Public Class FrmPro33
         Dim ProLb As New FrmProLb
         ProLb.LabelType = 1
         ProLb.ShowDialog()
+        ProLb.Dispose()
 
         'キャンセルの場合は終了
         If MdlCommon.gLabelSize = 0 Then

@@ -100,6 +100,7 @@ Public Class FrmPro34
             ' データ読み取り
             DataRead()
         End If
+        frm.Dispose()
     End Sub
 
     ''****************************************************************
@@ -350,6 +351,7 @@ Public Class FrmPro34
         frm.LabelType = 1
         ' モーダルダイアログ表示
         frm.ShowDialog()
+        frm.Dispose()
         If gLabelSize = 0 Then
             ' 選択をキャンセル
             TextBox1.SelectAll()

@@ -131,6 +131,7 @@ Public Class FrmPro35
             TextBox1.Text = w.SiiCode
             Call DataRead()
         End If
+        w.Dispose()
 
     End Sub
 
@@ -342,6 +343,7 @@ Public Class FrmPro35
         Dim w As New FrmProLb()
         w.LabelType = 1
         w.ShowDialog()
+        w.Dispose()
         ' gLabelSize is reset to 0 before the dialog, so 0 afterwards means no label size was
         ' chosen.
         If (gLabelSize = 0) Then                                            '選択無効処理

@@ -259,6 +259,7 @@ Public Class FrmPro36
         Dim FrmPro As New FrmProLb
         FrmPro.LabelType = 1
         Call FrmPro.ShowDialog()
+        FrmPro.Dispose()
         If gLabelSize = 0 Then
             Me.TextBox1.SelectAll()
             Me.TextBox1.Focus()

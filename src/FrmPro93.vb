@@ -57,12 +57,14 @@ Public Class FrmPro93
         Dim NewWin31 As New FrmWin31
         NewWin31.ShowDialog()
         If NewWin31.HinCode <> "" Then TextBox1.Text = NewWin31.HinCode
+        NewWin31.Dispose()
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         Dim NewWin33 As New FrmWin33
         NewWin33.ShowDialog()
         If NewWin33.LocCode <> "" Then TextBox8.Text = NewWin33.LocCode
+        NewWin33.Dispose()
     End Sub
 
     Private Sub BtnFnc03_Click(sender As Object, e As EventArgs) Handles BtnFnc03.Click
@@ -258,6 +260,7 @@ Public Class FrmPro93
         End With
         cSelectListJis = New Collection
         NewSub.ShowDialog()
+        NewSub.Dispose()
 
         If cSelectListJis.Count <> 0 Then
 

@@ -266,6 +266,7 @@ Public Class FrmPro94
             Else
                 MsgBox("ハンディが接続されていないか。通信が行えない状態です。", MsgBoxStyle.Critical, "異常")
             End If
+            ObjFrmProHt.Dispose()
         End If
 
     End Sub
@@ -446,6 +447,7 @@ Public Class FrmPro94
                     ' Stops at the first failed master; earlier masters have already been sent.
                     Return (True) '中断
                 End If
+                ObjFrmProHt.Dispose()
             End If
 
         Next

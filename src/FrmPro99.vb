@@ -216,6 +216,7 @@ Public Class FrmPro99
         If FrmWin33.LocCode <> "" Then
             TextBox3.Text = FrmWin33.LocCode
         End If
+        FrmWin33.Dispose()
         TextBox3.Focus()
 
     End Sub
@@ -385,6 +386,7 @@ Public Class FrmPro99
 
         Dim FrmSub99 As New FrmSub99
         FrmSub99.ShowDialog()
+        FrmSub99.Dispose()
 
     End Sub
 
@@ -409,6 +411,7 @@ Public Class FrmPro99
         If FrmWin08.RunMode = False Then
             Exit Sub
         End If
+        FrmWin08.Dispose()
 
         'RunMode=True
         Dim CDbCtrl As ClassDbCtrl = Nothing

@@ -98,6 +98,7 @@ Public Class FrmProPs
             TextBox1.Text = frmSelect.SyaCode
             TextBox2.Focus()
         End If
+        frmSelect.Dispose()
     End Sub
 
     Private Sub BtnFnc01_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnFnc01.Click

@@ -162,6 +162,7 @@ Public Class FrmSub02
             ' returned.
             SiiCheck(False)                     '仕入先名等の表示
         End If
+        CFrm.Dispose()
 
         TextBox6.Focus()                        '仕入先CDにフォーカス
 
@@ -179,6 +180,7 @@ Public Class FrmSub02
             TextBox9.Text = CFrm.SyaName
             SyaCheck(False)                     '担当者名等の表示
         End If
+        CFrm.Dispose()
 
         TextBox8.Focus()                        '担当者CDにフォーカス
 
@@ -197,6 +199,7 @@ Public Class FrmSub02
             TextBox13.Text = CFrm.LocName
             LocCheck(False)                     '棚番名等の表示
         End If
+        CFrm.Dispose()
 
         TextBox12.Focus()                        '棚番CDにフォーカス
 

@@ -140,6 +140,7 @@ Public Class FrmSub04
             '　出荷先コード存在チェック
             TokCheck(False)
         End If
+        Win36.Dispose()
 
         TextBox6.Focus()
     End Sub
@@ -156,6 +157,7 @@ Public Class FrmSub04
             '　担当者コード存在チェック
             SyaCheck(False)
         End If
+        Win34.Dispose()
 
         TextBox8.Focus()
 
@@ -173,6 +175,7 @@ Public Class FrmSub04
             '　棚番コード存在チェック
             LocCheck(False)
         End If
+        Win33.Dispose()
 
         TextBox12.Focus()
     End Sub

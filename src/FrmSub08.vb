@@ -138,6 +138,7 @@ Public Class FrmSub08
                 RunMode = True
                 Me.Close()
             End If
+            .Dispose()
         End With
     End Sub
 

@@ -442,6 +442,7 @@ Public Class FrmSub93
             TextBox2.Text = Frm.LocCode
             TextBox3.Text = Frm.LocName
         End If
+        Frm.Dispose()
         TextBox2.Focus()
     End Sub
     '*----------------------------------------------------*
@@ -454,6 +455,7 @@ Public Class FrmSub93
             TextBox4.Text = Frm.HinCode
             TextBox5.Text = Frm.HinName
         End If
+        Frm.Dispose()
         TextBox4.Focus()
     End Sub
     '*----------------------------------------------------*
@@ -466,6 +468,7 @@ Public Class FrmSub93
             TextBox7.Text = Frm.SiiCode
             TextBox8.Text = Frm.SiiName
         End If
+        Frm.Dispose()
         TextBox7.Focus()
     End Sub
     '*----------------------------------------------------*
@@ -478,6 +481,7 @@ Public Class FrmSub93
             TextBox9.Text = Frm.TokCode
             TextBox10.Text = Frm.TokName
         End If
+        Frm.Dispose()
         TextBox9.Focus()
     End Sub
     '*----------------------------------------------------*
@@ -490,6 +494,7 @@ Public Class FrmSub93
             TextBox11.Text = Frm.SyaCode
             TextBox12.Text = Frm.SyaName
         End If
+        Frm.Dispose()
         TextBox11.Focus()
     End Sub
 

@@ -147,6 +147,7 @@ Public Class FrmWin02
             If CDbCtrl Is Nothing Then Exit Sub
             DataFind()
         End If
+        fHinSearch.Dispose()
 
     End Sub
 
@@ -160,6 +161,7 @@ Public Class FrmWin02
             If CDbCtrl Is Nothing Then Exit Sub
             DataFind()
         End If
+        fSiiSearch.Dispose()
 
     End Sub
 
@@ -300,6 +302,7 @@ Public Class FrmWin02
             If CDbCtrl IsNot Nothing Then DataFind()
             DataGridView1.Focus()
         End If
+        fInvDate.Dispose()
 
     End Sub
 
@@ -326,6 +329,7 @@ Public Class FrmWin02
         fSubChg.SiiCode = DataGridView1.CurrentRow.Cells(9).Value
         cSelectListNyu = New Collection
         fSubChg.ShowDialog()
+        fSubChg.Dispose()
 
         If cSelectListNyu.Count <> 0 Then
             For Each cItemColl As Collection In cSelectListNyu

@@ -204,6 +204,7 @@ Public Class FrmWin04
                 DataFind()
             End If
         End If
+        FrmSub.Dispose()
 
     End Sub
 
@@ -222,6 +223,7 @@ Public Class FrmWin04
                 DataFind()
             End If
         End If
+        FrmSub.Dispose()
 
     End Sub
 
@@ -382,6 +384,7 @@ Public Class FrmWin04
             DataGridView1.Focus()
 
         End If
+        frmWin08.Dispose()
         cSelectListSyu = New Collection
 
     End Sub
@@ -407,6 +410,7 @@ Public Class FrmWin04
         FrmSub.LotNo = DataGridView1.CurrentRow.Cells(6).Value
         FrmSub.TokCode = DataGridView1.CurrentRow.Cells(9).Value
         FrmSub.ShowDialog()
+        FrmSub.Dispose()
 
         ' cSelectListSyu is read as filled once FrmSub04 returns. Each entry needs every key read
         ' below, because Collection.Item throws on a missing key. Only grid cells are written

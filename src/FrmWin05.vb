@@ -160,6 +160,7 @@ Public Class FrmWin05
                 Call DataFind()
             End If
         End If
+        MyFrm.Dispose()
     End Sub
 
     Private Sub BtnFnc01_Click(sender As Object, e As EventArgs) Handles BtnFnc01.Click

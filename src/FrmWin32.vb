@@ -123,6 +123,7 @@ Public Class FrmWin32
                 DataFind() 'データ検索
             End If
         End If
+        wFrmWin.Dispose()
 
     End Sub
 
@@ -143,6 +144,7 @@ Public Class FrmWin32
                 DataFind() 'データ検索
             End If
         End If
+        wFrmWin.Dispose()
 
     End Sub
 
