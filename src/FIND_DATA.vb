@@ -4,7 +4,7 @@ Imports System.Diagnostics
 
 ''' <summary>
 ''' The fields are laid out in order and marshalled through an unmanaged buffer in FindDataProc.
-''' Field order, sizes and the 256-character name must not change.
+''' Field order, sizes and the 260-character (MAX_PATH) name must not change.
 ''' </summary>
 <StructLayout(LayoutKind.Sequential, CharSet:=CharSet.Unicode)>
 Public Class FIND_DATA
@@ -20,9 +20,9 @@ Public Class FIND_DATA
     Public nFileSizeLow As Integer
     Public dwOID As Integer
     ''' <summary>
-    ''' With CharSet.Unicode this is a fixed block of 256 UTF-16 characters, or 512 bytes.
+    ''' With CharSet.Unicode this is a fixed block of 260 UTF-16 characters, or 520 bytes.
     ''' </summary>
-    <MarshalAs(UnmanagedType.ByValTStr, sizeconst:=256)> Public sFileName As String
+    <MarshalAs(UnmanagedType.ByValTStr, sizeconst:=260)> Public sFileName As String
 
     Public Const ONE_SECOND = 1000
     'WINCE ����\���̒萔�̒�`
@@ -68,9 +68,10 @@ Public Class FIND_DATA
 
 
     ''' <summary>
-    ''' FindDataProc fills this from index 1 upward; index 0 is never written.
+    ''' FindDataProc fills this from index 1 upward; index 0 is never written. It is Shared, so it is
+    ''' not part of the record that is marshalled.
     ''' </summary>
-    Public gFileName(100) As String
+    Public Shared gFileName(100) As String
 
     'FindFirstFileAni, FindNextFileAni, FindClose Ani ¤ÄÖŸ¤ÏÖŸ¤
 
@@ -83,21 +84,22 @@ Public Class FIND_DATA
     Public Declare Function CeCreateFile Lib "rapi.dll" (ByVal lpFileName As String, ByVal dwDesiredAccess As Integer, ByVal dwShareMode As Integer, ByVal lpSecurityAttributes As SECURITY_ATTRIBUTES, ByVal dwCreationDistribution As Integer, ByVal dwFlagsAndAttributes As Integer, ByVal hTemplateFile As Integer) As Integer
     Public Declare Function CeReadFile Lib "rapi.dll" (ByVal hFile As Integer, ByVal lpBuffer As Byte, ByVal nNumberOfBytesToRead As Integer, ByVal lpNumberOfBytesRead As Integer, ByVal lpOverlapped As Integer) As Boolean
     Public Declare Function CeWriteFile Lib "rapi.dll" (ByVal hFile As Integer, ByVal lpBuffer As Byte, ByVal nNumberOfBytesToWrite As Integer, ByVal lpNumberOfBytesWritten As Integer, ByVal lpOverlapped As Integer) As Boolean
-    Public Declare Function CeCopyFile Lib "rapi.dll" (ByVal lpFromPathName As String, ByVal lpToPathName As String, ByVal bFailIfExists As Boolean) As Boolean
+    Public Declare Unicode Function CeCopyFile Lib "rapi.dll" (ByVal lpFromPathName As String, ByVal lpToPathName As String, ByVal bFailIfExists As Boolean) As Boolean
 
     Public Declare Function WaitForSingleObject Lib "kernel32" (ByVal hHandle As Long, ByVal dwMilliseconds As Long) As Long
 
+    <StructLayout(LayoutKind.Sequential, CharSet:=CharSet.Unicode)>
     Public Structure CEOSVERSIONINFO
         Public dwOSVersionInfoSize As Integer
         Public dwMajorVersion As Integer
         Public dwMinorVersion As Integer
         Public dwBuildNumber As Integer
         Public dwPlatformId As Integer
-        <VBFixedString(128)> Public szCSDVersion As String
+        <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=128)> Public szCSDVersion As String
     End Structure
 
-    Public Declare Function CeGetVersionEx Lib "rapi.dll" _
-    (ByVal lpVersionInformation As CEOSVERSIONINFO) As Boolean
+    Public Declare Unicode Function CeGetVersionEx Lib "rapi.dll" _
+    (ByRef lpVersionInformation As CEOSVERSIONINFO) As Boolean
 
     ''' <summary>
     ''' Returns True only when CeRapiInitEx succeeds and the result reported in hrRapiInit is not
@@ -177,15 +179,15 @@ Handler:
         Dim os As CEOSVERSIONINFO
 
         ' The size field must be set before CeGetVersionEx fills the structure.
-        os.dwOSVersionInfoSize = Len(os)
+        os.dwOSVersionInfoSize = Marshal.SizeOf(os)
 
         If CeGetVersionEx(os) Then
-            ' The service-pack text is cut at its first null. For example, 5, 0 and 1400 give
-            ' "5.0.1400 " followed by that text.
+            ' The service-pack text is cut at its first null, or kept whole when it has none. For
+            ' example, 5, 0 and 1400 give "5.0.1400 " followed by that text.
             RapiGetCEOSVersionString = os.dwMajorVersion & "." & _
                             os.dwMinorVersion & "." & _
                             os.dwBuildNumber & " " & _
-                            Left(os.szCSDVersion, InStr(os.szCSDVersion, vbNullChar) - 1)
+                            Left(os.szCSDVersion, InStr(os.szCSDVersion & vbNullChar, vbNullChar) - 1)
         Else
             RapiGetCEOSVersionString = ""
         End If
