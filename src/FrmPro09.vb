@@ -845,6 +845,8 @@ Public Class FrmPro09
         Dim sSql    As String
         Dim WK      As String
         Dim PrinterName As String
+        ' Rows sent to the printer; they are deleted only once the whole job has ended.
+        Dim Printed As New List(Of Integer)
         PrinterName = getIniFileString(strAppRunPathName & "\Zaiko10.Ini", "LABEL", "PRINTER")
         ' Printing goes through the CoReports control on FrmPro01.
         Dim CoRep   As New MdlCoReports.CCoPrint(FrmPro01.AxCrDraw1)
@@ -1075,12 +1077,7 @@ Public Class FrmPro09
                             End If
                         Next Px
                         Crfx = Nothing
-                        '削除
-                        sSql = "DELETE FROM Temp発行登録 WHERE 端末番号 = " & gTerminalNo.ToString & " AND 連番 = " & Sx.ToString
-                        If CDbCtrl.QueryDbByCmdExecute(sSql) < 0 Then
-                            MsgBox("入力用テーブル削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
-                            Return False
-                        End If
+                        Printed.Add(Sx)
                     End If
                 Next ix
 
@@ -1089,12 +1086,20 @@ Public Class FrmPro09
                 If Ret <> 0 Then
                     Throw New ApplicationException("Print End Error. " & Ret.ToString & ")")
                 End If
+                '削除
+                For Each Sx In Printed
+                    sSql = "DELETE FROM Temp発行登録 WHERE 端末番号 = " & gTerminalNo.ToString & " AND 連番 = " & Sx.ToString
+                    If CDbCtrl.QueryDbByCmdExecute(sSql) < 0 Then
+                        MsgBox("入力用テーブル削除でエラーが発生しました。", MsgBoxStyle.Critical, "異常")
+                        Return False
+                    End If
+                Next Sx
 
             Catch ex As Exception
 
                 ' Any CoReports error is shown and the job is aborted, and the method still
-                ' returns True below, so the caller shows no second message. Rows printed before
-                ' the error are already deleted.
+                ' returns True below, so the caller shows no second message. No row is deleted, so
+                ' every row stays for the next issue.
                 MsgBox(Err.Description, MsgBoxStyle.Exclamation)
 
                 ' CoReports 印刷中止
