@@ -165,6 +165,17 @@ Public Class MasterTests
     End Sub
 
     <Fact>
+    Public Sub ShelfLabelPrintWhoseReadFailedSaysSo()
+        Ui.Run(Sub()
+                   TestEnv.NewRun()
+                   Dim f As FrmPro33 = Ui.Open(Of FrmPro33)(Sub(x) x.DispMode = 0)
+                   Db.Exec("DROP TABLE 棚番マスタ")
+                   f.BtnFnc09.PerformClick()
+                   Assert.Equal("読取エラーが発生しました。", Dialogs.LastMessage)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub BulkMasterDeleteRefusesItemsWithStockAndKeepsStaff99999()
         Ui.Run(Sub()
                    TestEnv.NewRun()

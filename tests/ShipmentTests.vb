@@ -86,11 +86,18 @@ Public Class ShipmentTests
                                                                    End Sub))
                    f.BtnFnc07.PerformClick()
                    Assert.Equal("訂正できるデータが存在しません。", Dialogs.LastMessage)
-                   ' 印刷 → 印刷 ends at the trial message.
-                   Dialogs.Answer(Sub(s As FrmSub05) s.BeginInvoke(Sub() s.BtnFnc01.PerformClick()), "Yes")
+                   ' 印刷 → 印刷 ends at the trial message. トータル with a 出荷番号 order is refused and not saved.
+                   Dialogs.Answer(Sub(s As FrmSub05) s.BeginInvoke(Sub()
+                                                                       s.ComboBox3.SelectedIndex = 1
+                                                                       s.ComboBox1.SelectedIndex = 0
+                                                                       s.BtnFnc01.PerformClick()
+                                                                       s.ComboBox3.SelectedIndex = 0
+                                                                       s.BtnFnc01.PerformClick()
+                                                                   End Sub), "OK", "Yes")
                    f.BtnFnc09.PerformClick()
                    Ui.Pump(200)
                    Assert.Equal("印刷機能は試用版では利用できません。", Dialogs.LastMessage)
+                   Assert.Equal("0", TestEnv.IniValue("PRINTER", "PIC-LIST"))
                    Dialogs.Answer("Yes")
                    f.BtnFnc08.PerformClick()
                    Ui.Pump(100)

@@ -119,6 +119,14 @@ Public Class StartupTests
                        Dim b As Button = CType(menu.Controls.Find(name, True)(0), Button)
                        Assert.True(b.Enabled = enabled.Contains(name), name)
                    Next
+                   ' ログアウト and the same login again: the menu runs its checks and closing prompt again.
+                   Dialogs.Answer(Sub(p As FrmProPs)
+                                      p.TextBox1.Text = "00001"
+                                      p.TextBox2.Text = "pw1"
+                                      p.BtnFnc01.PerformClick()
+                                  End Sub)
+                   menu.BtnFnc01.PerformClick()
+                   Assert.True(menu.Status)
                    menu.Status = False
                    menu.Dispose()
                End Sub)
